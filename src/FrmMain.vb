@@ -311,10 +311,10 @@ Public Class FrmMain
 
             ' Each connection value is stored encrypted in its own column and decrypted
             ' separately.
-            server = Encription.AES_Decrypt(dt.Rows(0)("SERVER"), "YOUR_AES_KEY")
-            database = Encription.AES_Decrypt(dt.Rows(0)("DBNAME"), "YOUR_AES_KEY")
-            Userid = Encription.AES_Decrypt(dt.Rows(0)("USERID"), "YOUR_AES_KEY")
-            password = Encription.AES_Decrypt(dt.Rows(0)("PASSWORD"), "YOUR_AES_KEY")
+            server = Encription.AES_Decrypt(dt.Rows(0)("SERVER"), "ABCDEFG")
+            database = Encription.AES_Decrypt(dt.Rows(0)("DBNAME"), "ABCDEFG")
+            Userid = Encription.AES_Decrypt(dt.Rows(0)("USERID"), "ABCDEFG")
+            password = Encription.AES_Decrypt(dt.Rows(0)("PASSWORD"), "ABCDEFG")
 
 
             Dim SITDAT As String
@@ -344,10 +344,10 @@ Public Class FrmMain
                     ' Re-reads the row, because dt still holds the values that failed to connect.
                     dt = New BaseODBCIO("select * from PJBILLFORMAT where ID='" & ComID & "'", cn_PG).options.QueryDT
 
-                    server = Encription.AES_Decrypt(dt.Rows(0)("SERVER"), "YOUR_AES_KEY")
-                    database = Encription.AES_Decrypt(dt.Rows(0)("DBNAME"), "YOUR_AES_KEY")
-                    Userid = Encription.AES_Decrypt(dt.Rows(0)("USERID"), "YOUR_AES_KEY")
-                    password = Encription.AES_Decrypt(dt.Rows(0)("PASSWORD"), "YOUR_AES_KEY")
+                    server = Encription.AES_Decrypt(dt.Rows(0)("SERVER"), "ABCDEFG")
+                    database = Encription.AES_Decrypt(dt.Rows(0)("DBNAME"), "ABCDEFG")
+                    Userid = Encription.AES_Decrypt(dt.Rows(0)("USERID"), "ABCDEFG")
+                    password = Encription.AES_Decrypt(dt.Rows(0)("PASSWORD"), "ABCDEFG")
 
                     SITDAT = "Provider=SQLOLEDB.1;Password=" & password & ";Persist Security Info=True;User ID= " & Userid & ";Initial Catalog=" & database & ";Data Source=" & server
                     Module1.SITDAT = SITDAT

@@ -150,10 +150,10 @@ Partial Public Class FrmPasteBill
 
                 With xlWorkBook.Sheets("Sheet1").Cells(nRow, 9)
                     ' A bill without a comment gets an empty cell.
-                    If Ck1.Item("Comment", x).Value Is Nothing Then
+                    If Ck1.Item("Comment1", x).Value Is Nothing Then
                         .Value = ""
                     Else
-                        .Value = Ck1.Item("Comment", x).Value
+                        .Value = Ck1.Item("Comment1", x).Value
                     End If
 
                     .NumberFormat = "#.00"
@@ -173,9 +173,9 @@ Partial Public Class FrmPasteBill
         xlApp.Quit()
 
         ' Releasing the COM references and then collecting twice lets the Excel process end after
-        ' Quit.
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlWorkBook)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+        ' Quit. releaseObject ignores an object that is not a COM object.
+        releaseObject(xlWorkBook)
+        releaseObject(xlApp)
 
         xlWorkBook = Nothing
         xlApp = Nothing

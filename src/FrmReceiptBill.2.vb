@@ -164,6 +164,7 @@ Partial Public Class FrmReceiptBill
             s = "Update PJBILLFORMAT SET RECEIPTID2_NEXT=RECEIPTID2_NEXT+1 where ID='" & Module1.ComID & "'"
             C0.Execute(s)
         End If
+        bool = bys
     End Sub
 
 End Class

@@ -1,7 +1,6 @@
 Imports ADODB
 Imports Microsoft.Office.Interop
 Imports Excel = Microsoft.Office.Interop.Excel
-Imports CrystalDecisions
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 Imports BaseClass

@@ -1,6 +1,5 @@
 Imports ADODB
 Imports BaseClass
-Imports CrystalDecisions
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 Imports System.Globalization
@@ -443,9 +442,9 @@ Partial Public Class FrmReceiptBill
 
         If Not CN.State = 1 Then CN.Open(SITDAT)
         If Not CC.State = 1 Then CC.Open(PGCON)
-        If Not C0.State = 1 Then C0.Open(FrmLogin.COMID0)
+        If Not C0.State = 1 Then C0.Open(PGCON)
         Dim SQL As String = "Select * from CONFIG_COMMENT"
-        Dim dt As DataTable = New BaseODBCIO(SQL, CC).options.QueryDT
+        Dim dt As DataTable = New BaseODBCIO(SQL, CN).options.QueryDT
         ' With no CONFIG_COMMENT row the method returns here, skipping the Printsplit layout, the
         ' status check, the labels and the button shuffle below.
         If dt.Rows.Count = 0 Then

@@ -1,0 +1,70 @@
+' Test helpers: the sample server in a temporary folder, and answers to the program's modal windows.
+Imports System.IO
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Module Harness
+    ''' <summary>The program's settings file, beside its assembly.</summary>
+    Public ReadOnly Property IniPath As String
+        Get
+            Return Path.Combine(Path.GetDirectoryName(GetType(ProjectBill.FrmLogin).Assembly.Location), "FMSCONN.ini")
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Makes the sample server in a new temporary folder, points the SQL Server stand-in at it and
+    ''' removes the program's settings, as on a first start.
+    ''' </summary>
+    Public Function NewSample() As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "pbtest" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Environment.SetEnvironmentVariable("PROJECTBILL_SQLSERVERS", folder)
+        Sample.MakeSample.Make(folder)
+        File.Delete(IniPath)
+        Return folder
+    End Function
+
+    ''' <summary>The text of a message box, or the title of any other window.</summary>
+    Public Function MessageOf(f As Form) As String
+        Dim fi = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If fi Is Nothing Then Return f.Text
+        Return CStr(fi.GetValue(f))
+    End Function
+
+    ''' <summary>
+    ''' Runs act. Each modal window that opens meanwhile is handed to answer, which must close it;
+    ''' a message box is closed with Yes when answer leaves it open. Returns the windows' texts.
+    ''' </summary>
+    Public Function Modal(act As Action, Optional answer As Action(Of Form) = Nothing) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim done As New HashSet(Of Form)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.Modal AndAlso f.Visible AndAlso Not done.Contains(f) Then
+                                       done.Add(f)
+                                       seen.Add(MessageOf(f))
+                                       If answer IsNot Nothing Then answer(f)
+                                       If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.Yes
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            act()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    ''' <summary>The text a report preview shows, found in the window's viewer.</summary>
+    Public Function ViewerText(f As Form) As String
+        For Each c As Control In f.Controls
+            If TypeOf c Is CrystalDecisions.Windows.Forms.CrystalReportViewer Then Return c.Text
+        Next
+        Return Nothing
+    End Function
+End Module
