@@ -35,6 +35,7 @@ Public Class frmCombo
     End Sub
 
     Private Sub frmCombo_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        gridView.AutoResizeColumns()
         FocusValue()
     End Sub
 

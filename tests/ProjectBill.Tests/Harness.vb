@@ -8,7 +8,7 @@ Public Module Harness
     ''' <summary>The program's settings file, beside its assembly.</summary>
     Public ReadOnly Property IniPath As String
         Get
-            Return Path.Combine(Path.GetDirectoryName(GetType(ProjectBill.FrmLogin).Assembly.Location), "FMSCONN.ini")
+            Return Path.Combine(ProjectBill.My.MyProject.Application.Info.DirectoryPath, "FMSCONN.ini")
         End Get
     End Property
 
@@ -45,8 +45,13 @@ Public Module Harness
                                    If f.Modal AndAlso f.Visible AndAlso Not done.Contains(f) Then
                                        done.Add(f)
                                        seen.Add(MessageOf(f))
-                                       If answer IsNot Nothing Then answer(f)
-                                       If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.Yes
+                                       ' Answered after the tick returns: the timer does not tick again while
+                                       ' a tick runs, and an answer may open another modal window.
+                                       Dim form = f
+                                       f.BeginInvoke(New MethodInvoker(Sub()
+                                                                           If answer IsNot Nothing Then answer(form)
+                                                                           If form.Visible AndAlso form.GetType().Name = "MessageBoxForm" Then form.DialogResult = DialogResult.Yes
+                                                                       End Sub))
                                    End If
                                Next
                            End Sub
