@@ -25,6 +25,36 @@ Public Module Harness
         Return folder
     End Function
 
+    ''' <summary>
+    ''' The way the program reaches its main window when a company is opened from it: the settings
+    ''' saved through the program config dialog, the sample company added through Set Database, the
+    ''' login window (owned, as Master File > Open Company shows it) and then FrmMain.
+    ''' </summary>
+    Public Function OpenMain() As ProjectBill.FrmMain
+        NewSample()
+        Dim cfg As New ProjectBill.FrmProgramConfig
+        cfg.Show()
+        cfg.txtServerName.Text = "localhost" : cfg.txtDBName.Text = "PJBILL"
+        cfg.txtUsername.Text = "sa" : cfg.txtPassword.Text = "pw"
+        cfg.btnSave.PerformClick()
+        cfg.Close()
+        Dim frm As New ProjectBill.FrmLogin With {.Owner = New Form}
+        frm.Show()
+        Dim db As New ProjectBill.FrmDBconfig
+        db.Show()
+        db.txtComName.Text = "Demo Company" : db.txtServerName.Text = "localhost"
+        db.txtDBName.Text = "DEMO01" : db.txtUsername.Text = "sa" : db.txtPassword.Text = "pw"
+        db.btnSave.PerformClick()
+        db.Close()
+        frm.ShowComName()
+        frm.cbmbo1.SelectedIndex = 1
+        frm.login1.PerformClick()
+        frm.Dispose()
+        Dim main As New ProjectBill.FrmMain
+        main.Show()
+        Return main
+    End Function
+
     ''' <summary>The text of a message box, or the title of any other window.</summary>
     Public Function MessageOf(f As Form) As String
         Dim fi = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
