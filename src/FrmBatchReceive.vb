@@ -100,19 +100,6 @@ Public Class FrmBatchReceive
         Me.Close()
     End Sub
 
-    ''' <summary>
-    ''' Runs a statement with ? placeholders, binding each value in order as an nvarchar input.
-    ''' </summary>
-    Private Sub ExecuteWithParams(ByVal conn As Connection, ByVal sql As String, ByVal ParamArray values() As String)
-        Dim cmd As New Command
-        cmd.ActiveConnection = conn
-        cmd.CommandText = sql
-        For Each v As String In values
-            ' The size is at least 1 so an empty string still gets a valid parameter length.
-            cmd.Parameters.Append(cmd.CreateParameter("", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, Math.Max(1, Len(v)), v))
-        Next
-        cmd.Execute()
-    End Sub
 
 
 

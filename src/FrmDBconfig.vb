@@ -180,17 +180,6 @@ Public Class FrmDBconfig
         End If
     End Sub
 
-    Private Sub ExecuteWithParams(ByVal conn As ADODB.Connection, ByVal sql As String, ByVal ParamArray values() As String)
-        Dim cmd As New ADODB.Command
-        cmd.ActiveConnection = conn
-        cmd.CommandText = sql
-        For Each v As String In values
-            ' The size is at least 1 so an empty string still gets a valid parameter length.
-            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(v)), v))
-        Next
-        cmd.Execute()
-    End Sub
-
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub

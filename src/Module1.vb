@@ -229,4 +229,17 @@ Module Module1
             TryDate = "0"
         End Try
     End Function
+    ''' <summary>
+    ''' Runs a statement with ? placeholders, binding each value in order as an nvarchar input.
+    ''' </summary>
+    Public Sub ExecuteWithParams(ByVal conn As ADODB.Connection, ByVal sql As String, ByVal ParamArray values() As String)
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = conn
+        cmd.CommandText = sql
+        For Each v As String In values
+            ' The size is at least 1 so an empty string still gets a valid parameter length.
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(v)), v))
+        Next
+        cmd.Execute()
+    End Sub
 End Module
