@@ -80,7 +80,7 @@ Public Module Harness
                                        Dim form = f
                                        f.BeginInvoke(New MethodInvoker(Sub()
                                                                            If answer IsNot Nothing Then answer(form)
-                                                                           If form.Visible AndAlso form.GetType().Name = "MessageBoxForm" Then form.DialogResult = DialogResult.Yes
+                                                                           If form.Visible AndAlso form.DialogResult = DialogResult.None AndAlso form.GetType().Name = "MessageBoxForm" Then form.DialogResult = DialogResult.Yes
                                                                        End Sub))
                                    End If
                                Next
