@@ -1,0 +1,150 @@
+Imports System.IO
+Imports System.Drawing
+Imports ProjectBill
+
+''' <summary>
+''' The Setting, Master File, Help and Windows menus of the main window: companies, users, numbering,
+''' comments, help, child windows, background and exit.
+''' </summary>
+Public Class SettingsTests
+    ''' <summary>The rows of a query on the database of the connection string.</summary>
+    Private Function Rows(sql As String, conStr As String) As DataTable
+        Dim cn As New ADODB.Connection
+        cn.Open(conStr)
+        Try
+            Return New BaseClass.BaseODBCIO(sql, cn).options.QueryDT
+        Finally
+            cn.Close()
+        End Try
+    End Function
+
+    ''' <summary>The main window's child window of type T.</summary>
+    Private Function Child(Of T As Form)(main As FrmMain) As T
+        Return main.MdiChildren.OfType(Of T)().Last()
+    End Function
+
+    ''' <summary>A second company database on the sample server, made as the sample's own one is.</summary>
+    Private Sub MakeSecondCompany()
+        Dim other = Path.Combine(Path.GetTempPath(), "pbtest" & Guid.NewGuid().ToString("N"))
+        Sample.MakeSample.Make(other)
+        File.Copy(Path.Combine(other, "localhost", "DEMO01.db"),
+                  Path.Combine(Environment.GetEnvironmentVariable("PROJECTBILL_SQLSERVERS"), "localhost", "DEMO02.db"))
+    End Sub
+
+    ''' <summary>Fills Set Database's boxes for a new company.</summary>
+    Private Sub EnterCompany(db As FrmDBconfig, name As String, database As String)
+        db.btnNew.PerformClick()
+        db.txtComName.Text = name : db.txtServerName.Text = "localhost"
+        db.txtDBName.Text = database : db.txtUsername.Text = "sa" : db.txtPassword.Text = "pw"
+    End Sub
+
+    ''' <summary>
+    ''' Set Database refuses a database that cannot be opened, in its test and on save, and saves a
+    ''' second company encrypted; the login window of Open Company lists both; choosing the second
+    ''' closes the child windows and reloads the main window on its database, where the program's
+    ''' tables are made with all their columns.
+    ''' </summary>
+    <Fact>
+    Public Sub SetDatabaseAddsACompanyThatOpenCompanySwitchesTo()
+        Dim main = OpenMain()
+        MakeSecondCompany()
+        Dim saved = New BaseClass.FILEIO(IniPath).GetPrivateProfileString("CONNECTION", "DBNAME", "")
+        Assert.DoesNotContain("PJBILL", File.ReadAllText(IniPath))
+        Assert.Equal("PJBILL", BaseClass.Encription.AES_Decrypt(saved, "ABCDEFG"))
+
+        main.SetDatabaseToolStripMenuItem.PerformClick()
+        Dim db = Child(Of FrmDBconfig)(main)
+        EnterCompany(db, "Missing Company", "NODB")
+        Dim seen = Modal(Sub()
+                             db.BtnTest.PerformClick()
+                             db.btnSave.PerformClick()
+                         End Sub)
+        Assert.Equal(2, seen.Count)
+        Assert.StartsWith("ไม่สามารถติดต่อกับฐานข้อมูลได้" & vbCrLf, seen(0))
+        Assert.StartsWith("ไม่สามารถติดต่อกับฐานข้อมูลได้ ไม่สามารถบันทึกได้", seen(1))
+        Assert.Equal(Color.Red, db.txtDBName.BackColor)
+
+        EnterCompany(db, "Second Company", "DEMO02")
+        Assert.Empty(Modal(Sub() db.btnSave.PerformClick()))
+        Dim companies = Rows("select COMNAME, SERVER, DBNAME, PASTE_PREFIX, LOGIN from PJBILLFORMAT order by ID", Module1.PGCON)
+        Assert.Equal({"Demo Company", "Second Company"}, companies.Rows.Cast(Of DataRow).Select(Function(r) r("COMNAME").ToString))
+        Assert.Equal("DEMO02", BaseClass.Encription.AES_Decrypt(companies.Rows(1)("DBNAME"), "ABCDEFG"))
+        Assert.Equal("localhost", BaseClass.Encription.AES_Decrypt(companies.Rows(1)("SERVER"), "ABCDEFG"))
+        Assert.Equal("PASTE-", companies.Rows(1)("PASTE_PREFIX"))
+        main.ToolStripMenuItem1.PerformClick()
+        Assert.Equal(2, main.MdiChildren.Length)
+
+        Dim listed As String() = Nothing
+        Modal(Sub() main.OpenCompanyToolStripMenuItem.PerformClick(),
+              Sub(f)
+                  Dim login = DirectCast(f, FrmLogin)
+                  listed = login.cbmbo1.Items.Cast(Of String).ToArray()
+                  login.cbmbo1.SelectedIndex = 2
+                  login.login1.PerformClick()
+              End Sub)
+        Assert.Equal({"Demo Company", "Second Company"}, listed.Skip(1))
+        Assert.Empty(main.MdiChildren)
+        Assert.Contains("Company :[Second Company]", main.ToolStripStatusLabel1.Text)
+        Assert.Contains("SQL Server:[localhost]", main.ToolStripStatusLabel1.Text)
+        Assert.Contains("DB Accpac:[DEMO02]", main.ToolStripStatusLabel1.Text)
+        Assert.Contains("DEMO02", Module1.SITDAT)
+
+        Dim cols = Rows("select TABLE_NAME, COLUMN_NAME from INFORMATION_SCHEMA.COLUMNS", Module1.SITDAT).Rows.Cast(Of DataRow)
+        Dim expected As New Dictionary(Of String, String) From {
+            {"TEMP_HEAD_AR", "ARID DATEOPEN ADDNAME ADDDETAIL TERM COMMENT GROUPNAME DATECHQ VPOST COMMENT2 COMMENT3 COMMENT4 COMMENT5"},
+            {"TEMP_DETAIL_AR", "ARID INVID TYPE POID DATEINV DUEDATE DESC1 VAT AMOUNTVAT AMOUNT AMOUNTDUE CUSTID CUSNAME PORTION"},
+            {"HEAD_PASTE", "BILLID ARID DATEOPEN GROUPNAME ADDNAME ADDDETAIL TERM COMMENT DATECHQ TAXID ID VPOST TTYPE COMMENT2 COMMENT3 COMMENT4 COMMENT5"},
+            {"DETAIL_PASTE", "BILLID INVID TYPE POID DATEINV DUEDATE DESC1 VAT AMOUNTVAT AMOUNT AMOUNT1 AMOUNTDUE CUSTID CUSNAME TAXID ID"},
+            {"TEMP_PASTE_REVERSE", "PASTEID INVID POID DATEINV DUEDATE AMOUNT CUSID"},
+            {"TEMP_RECEIVE_REVERSE", "RECEIVEID PASTEID INVID POID DATEINV DUEDATE AMOUNT CUSID TTYPE"},
+            {"CONFIG_COMMENT", "COM1 COM2 COM3 COM4 COM5"},
+            {"TEMP_DETAIL_AR_PORTION", "INVID TYPE POID DATEINV DUEDATE DESC1 AMOUNT AMOUNTDUE CUSTID CUSNAME"}}
+        For Each t In expected
+            Dim have = cols.Where(Function(r) String.Equals(r("TABLE_NAME").ToString, t.Key, StringComparison.OrdinalIgnoreCase)).
+                Select(Function(r) r("COLUMN_NAME").ToString.ToUpper).OrderBy(Function(s) s)
+            Assert.Equal(t.Value.Split(" "c).OrderBy(Function(s) s), have)
+        Next
+        main.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' A user made in User Authentication with the LOGIN switch on must log in through UserLogin
+    ''' when the company is opened: a wrong password is refused, the right one opens the main window
+    ''' with that user in its status bar.
+    ''' </summary>
+    <Fact>
+    Public Sub UserAuthenticationUsersMustLogInWithTheirPassword()
+        Dim main = OpenMain()
+        main.UserManagemntToolStripMenuItem.PerformClick()
+        Dim users = Child(Of FrmConfigUser)(main)
+        users.chkLogin.Checked = True
+        users.txtUser.Text = "somchai" : users.txtFullName.Text = "Somchai J."
+        users.txtPassword.Text = "s3cret" : users.txtConfirm.Text = "s3cret"
+        users.btnAdd.PerformClick()
+        Assert.Equal("somchai", users.GV_USER.Rows(0).Cells(1).Value)
+        Dim stored = Rows("select PJBILLUSER.PASSWORD, LOGIN from PJBILLUSER, PJBILLFORMAT where PJBILLUSER.COMID = PJBILLFORMAT.ID", Module1.PGCON)
+        Assert.Equal("1", stored.Rows(0)("LOGIN").ToString)
+        Assert.NotEqual("s3cret", stored.Rows(0)("PASSWORD").ToString)
+
+        Dim refused = False
+        Dim seen = Modal(Sub() main.OpenCompanyToolStripMenuItem.PerformClick(),
+                         Sub(f)
+                             If TypeOf f Is FrmLogin Then
+                                 DirectCast(f, FrmLogin).cbmbo1.SelectedIndex = 1
+                                 DirectCast(f, FrmLogin).login1.PerformClick()
+                             ElseIf TypeOf f Is UserLogin Then
+                                 Dim u = DirectCast(f, UserLogin)
+                                 u.txtUser.Text = "SOMCHAI" : u.txtPassword.Text = "wrong"
+                                 u.btnOK.PerformClick()
+                                 refused = u.Visible AndAlso u.DialogResult = DialogResult.None
+                                 u.txtPassword.Text = "s3cret"
+                                 u.btnOK.PerformClick()
+                             End If
+                         End Sub)
+        Assert.True(refused)
+        Assert.Contains("ชื่อผู้ใช้หรือรหัสผ่านไม่ถูกต้อง", seen)
+        Assert.Contains("User:[somchai]", main.ToolStripStatusLabel1.Text)
+        Assert.Equal("Somchai J.", Module1.UserName)
+        main.Dispose()
+    End Sub
+End Class
