@@ -147,4 +147,80 @@ Public Class SettingsTests
         Assert.Equal("Somchai J.", Module1.UserName)
         main.Dispose()
     End Sub
+
+    ''' <summary>
+    ''' Set Format ID shows and saves the prefixes, lengths and next numbers; Set Comment saves the
+    ''' five comments, and changes them in place after Update. The next new paste bill takes its
+    ''' number from the format and its comment column headers from the comments; the next new
+    ''' receipt shows its numbers from the format.
+    ''' </summary>
+    <Fact>
+    Public Sub SetFormatIdAndSetCommentShapeTheNextPasteBillAndReceipt()
+        Dim main = OpenMain()
+        main.ToolStripMenuItem1.PerformClick()
+        Dim fmt = Child(Of FrmConfig)(main)
+        Dim shown = Function() fmt.GV_BASE.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))).ToArray()
+        Assert.Equal({"Paste BIll|5|PASTE-|00001", "Receive Bill|5|RC-|00001", "Receive Tax Bill|5|TAX-|00001"}, shown())
+        fmt.GV_BASE.Rows(0).Cells(1).Value = "4" : fmt.GV_BASE.Rows(0).Cells(2).Value = "PB" : fmt.GV_BASE.Rows(0).Cells(3).Value = "0007"
+        fmt.GV_BASE.Rows(1).Cells(1).Value = "3" : fmt.GV_BASE.Rows(1).Cells(2).Value = "RCX" : fmt.GV_BASE.Rows(1).Cells(3).Value = "012"
+        Assert.Equal({"Save Sucess!"}, Modal(Sub() fmt.btnSave.PerformClick()))
+        fmt.Close()
+        main.ToolStripMenuItem1.PerformClick()
+        fmt = Child(Of FrmConfig)(main)
+        Assert.Equal({"Paste BIll|4|PB|0007", "Receive Bill|3|RCX|012", "Receive Tax Bill|5|TAX-|00001"}, shown())
+
+        main.SetCommentToolStripMenuItem.PerformClick()
+        Dim com = Child(Of FrmConfig_Comment)(main)
+        Dim boxes = {com.txtCom1, com.txtCom2, com.txtCom3, com.txtCom4, com.txtCom5}
+        For i = 0 To 4 : boxes(i).Text = "Note " & "ABCDE"(i) : Next
+        Assert.Equal({"บันทึกข้อมูลเรียบร้อยแล้ว"}, Modal(Sub() com.btnSave.PerformClick()))
+        com.Close()
+        main.SetCommentToolStripMenuItem.PerformClick()
+        com = Child(Of FrmConfig_Comment)(main)
+        Assert.Equal("Note E", com.txtCom5.Text)
+        Assert.False(com.txtCom5.Enabled)
+        com.btnUpdate.PerformClick()
+        com.txtCom5.Text = "Note Z"
+        Assert.Equal({"แก้ไขข้อมูลเรียบร้อยแล้ว"}, Modal(Sub() com.btnSave.PerformClick()))
+        Dim saved = Rows("select COM1, COM5 from CONFIG_COMMENT", Module1.SITDAT)
+        Assert.Equal(1, saved.Rows.Count)
+        Assert.Equal("Note Z", saved.Rows(0)("COM5").ToString.Trim)
+
+        main.PasteBillToolStripMenuItem.PerformClick()
+        Dim headers As String() = Nothing, billId As String = Nothing
+        Modal(Sub() Child(Of FrmBatchPaste)(main).BtNew.PerformClick(),
+              Sub(f)
+                  If TypeOf f Is FrmPasteBill Then
+                      Dim p = DirectCast(f, FrmPasteBill)
+                      headers = Enumerable.Range(1, 5).Select(Function(i) p.Ck1.Columns("Comment" & i).HeaderText).ToArray()
+                      p.btnfind.PerformClick()
+                      p.Ch_showAll.Checked = True
+                      p.Button1.PerformClick()
+                      p.btnsave1.PerformClick()
+                      billId = p.txtbillid.Text
+                      p.Close()
+                  ElseIf TypeOf f Is FrmCusSearch Then
+                      Dim s = DirectCast(f, FrmCusSearch)
+                      s.datag2.Rows(0).Selected = True
+                      s.btnselect.PerformClick()
+                  ElseIf ViewerText(f) IsNot Nothing Then
+                      f.Close()
+                  End If
+              End Sub)
+        Assert.Equal({"Note A", "Note B", "Note C", "Note D", "Note Z"}, headers)
+        Assert.Equal("PB0007", billId)
+        Assert.Equal(1, Rows("select ARID from TEMP_HEAD_AR where ARID = 'PB0007'", Module1.SITDAT).Rows.Count)
+        Assert.Equal("8", Rows("select PASTE_NEXT from PJBILLFORMAT", Module1.PGCON).Rows(0)(0).ToString)
+
+        main.ReceiptBillToolStripMenuItem.PerformClick()
+        Dim numbers As String() = Nothing
+        Modal(Sub() Child(Of FrmBatchReceive)(main).BtNew.PerformClick(),
+              Sub(f)
+                  Dim r = DirectCast(f, FrmReceiptBill)
+                  numbers = {r.tx_RunReceipt.Text, r.tx_RunTax.Text}
+                  r.Close()
+              End Sub)
+        Assert.Equal({"RCX012", "TAX-00001"}, numbers)
+        main.Dispose()
+    End Sub
 End Class
