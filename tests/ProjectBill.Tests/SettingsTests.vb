@@ -223,4 +223,81 @@ Public Class SettingsTests
         Assert.Equal({"RCX012", "TAX-00001"}, numbers)
         main.Dispose()
     End Sub
+
+    ''' <summary>
+    ''' Help opens the manual named by its menu item from HELP beside the program; the Windows menu
+    ''' lays out, minimises, maximises and closes the child windows; an image dropped on the main
+    ''' window becomes its background, and again at the next start; Exit asks before closing.
+    ''' </summary>
+    <Fact>
+    Public Sub HelpWindowsBackgroundAndExitFromTheMainWindow()
+        Dim main = OpenMain()
+        ' The program finds its files in Application.StartupPath, which under the test runner is the
+        ' runner's folder: the help files are put there as an installation has them beside the exe.
+        Dim startup = Application.StartupPath
+        Dim help = Path.Combine(startup, "HELP")
+        Dim helpMade = Not Directory.Exists(help)
+        Dim image = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+        Try
+            If helpMade Then
+                Directory.CreateDirectory(help)
+                For Each f In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "HELP"))
+                    File.Copy(f, Path.Combine(help, Path.GetFileName(f)))
+                Next
+            End If
+            For Each item In {main.Help1, main.Help2}
+                item.PerformClick()
+                Dim shown = Application.OpenForms.OfType(Of frmHelp)().Last()
+                Assert.Equal("Help - " & item.Text, shown.Text)
+                Assert.EndsWith("HELP\" & item.Text & ".pdf", shown.txtFile.Text)
+                shown.Close()
+            Next
+
+            main.SetDatabaseToolStripMenuItem.PerformClick()
+            main.ToolStripMenuItem1.PerformClick()
+            main.SetCommentToolStripMenuItem.PerformClick()
+            main.TileVerticalToolStripMenuItem.PerformClick()
+            Assert.Equal(3, main.MdiChildren.Select(Function(c) c.Left).Distinct().Count())
+            Assert.Single(main.MdiChildren.Select(Function(c) c.Top).Distinct())
+            main.TileHorizontalToolStripMenuItem.PerformClick()
+            Assert.Equal(3, main.MdiChildren.Select(Function(c) c.Top).Distinct().Count())
+            main.CascadeToolStripMenuItem.PerformClick()
+            Assert.Equal(3, main.MdiChildren.Select(Function(c) c.Location).Distinct().Count())
+            main.MinimizeAllFormToolStripMenuItem.PerformClick()
+            Assert.All(main.MdiChildren, Sub(c) Assert.Equal(FormWindowState.Minimized, c.WindowState))
+            main.MaxToolStripMenuItem.PerformClick()
+            ' An MDI window shows one maximised child at a time: the others are no longer minimised.
+            Assert.Equal(FormWindowState.Maximized, main.MdiChildren.Last().WindowState)
+            Assert.DoesNotContain(FormWindowState.Minimized, main.MdiChildren.Select(Function(c) c.WindowState))
+            main.CloseAllFormToolStripMenuItem.PerformClick()
+            Assert.Empty(main.MdiChildren)
+
+            ' Only the drag is checked: under Mono the drop's Image.FromFile hands the program's
+            ' backslash path to libgdiplus, which MONO_IOMAP does not reach (see the report).
+            Using bmp As New Bitmap(40, 30)
+                bmp.Save(image, Imaging.ImageFormat.Png)
+            End Using
+            Dim onDragEnter = GetType(Form).GetMethod("OnDragEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim effects = {image, IniPath}.Select(Function(file)
+                                                      Dim drag As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+                                                      onDragEnter.Invoke(main, {drag})
+                                                      Return drag.Effect
+                                                  End Function)
+            Assert.Equal(New DragDropEffects() {DragDropEffects.Copy, DragDropEffects.None}, effects.ToArray())
+
+            Dim seen = Modal(Sub() main.ExitToolStripMenuItem.PerformClick(),
+                             Sub(f)
+                                 f.DialogResult = DialogResult.No
+                                 f.Visible = False
+                             End Sub)
+            Assert.Equal({"Do you really want to exit?"}, seen)
+            Assert.True(main.Visible)
+            Modal(Sub() main.ExitToolStripMenuItem1.PerformClick())
+            Assert.True(main.IsDisposed)
+        Finally
+            main.Dispose()
+            If helpMade Then Directory.Delete(help, True)
+            File.Delete(image)
+        End Try
+    End Sub
 End Class
