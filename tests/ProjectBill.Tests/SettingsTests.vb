@@ -105,6 +105,9 @@ Public Class SettingsTests
             Assert.Equal(t.Value.Split(" "c).OrderBy(Function(s) s), have)
         Next
         main.Dispose()
+        ' The next test's sample has no DEMO02, and its login window would run the company
+        ' script on the SITDAT left here (NewSample does not reset the program's module values).
+        Module1.SITDAT = ""
     End Sub
 
     ''' <summary>
@@ -126,7 +129,7 @@ Public Class SettingsTests
         Assert.Equal("1", stored.Rows(0)("LOGIN").ToString)
         Assert.NotEqual("s3cret", stored.Rows(0)("PASSWORD").ToString)
 
-        Dim refused = False
+        Dim refused = False, shownLogin As UserLogin = Nothing
         Dim seen = Modal(Sub() main.OpenCompanyToolStripMenuItem.PerformClick(),
                          Sub(f)
                              If TypeOf f Is FrmLogin Then
@@ -134,6 +137,7 @@ Public Class SettingsTests
                                  DirectCast(f, FrmLogin).login1.PerformClick()
                              ElseIf TypeOf f Is UserLogin Then
                                  Dim u = DirectCast(f, UserLogin)
+                                 shownLogin = u
                                  u.txtUser.Text = "SOMCHAI" : u.txtPassword.Text = "wrong"
                                  u.btnOK.PerformClick()
                                  refused = u.Visible AndAlso u.DialogResult = DialogResult.None
@@ -141,6 +145,8 @@ Public Class SettingsTests
                                  u.btnOK.PerformClick()
                              End If
                          End Sub)
+        ' Disposed here: Mono's finalizer fails on a shown dialog left to it.
+        shownLogin.Dispose()
         Assert.True(refused)
         Assert.Contains("ชื่อผู้ใช้หรือรหัสผ่านไม่ถูกต้อง", seen)
         Assert.Contains("User:[somchai]", main.ToolStripStatusLabel1.Text)
