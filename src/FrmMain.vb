@@ -480,11 +480,11 @@ Public Class FrmMain
         Dim Files() As String = Directory.GetFiles(Application.StartupPath)
         Dim fn As String = ""
         For i As Integer = 0 To Files.Length - 1
-            Files(i) = Files(i).Replace(Application.StartupPath & "\", "")
+            Files(i) = Path.GetFileName(Files(i))
             ' Dropping the last four characters removes a dot and a three-letter extension,
             ' matching how DragDrop names the copy.
             If Files(i).Substring(0, Files(i).Length - 4) = "tmpBackgroundImage" Then
-                fn = Application.StartupPath & "\" & Files(i)
+                fn = Path.Combine(Application.StartupPath, Files(i))
                 Exit For
             End If
         Next
@@ -695,7 +695,7 @@ Public Class FrmMain
         ' The extension is taken as the last three characters, so "photo.jpeg" becomes
         ' "tmpBackgroundImage.peg". A copy with a different extension leaves the earlier one in
         ' place, and SetBackGround uses whichever match GetFiles lists first.
-        Dim fname As String = System.Windows.Forms.Application.StartupPath & "\tmpBackgroundImage." & ifilename.Substring(ifilename.Length - 3)
+        Dim fname As String = Path.Combine(System.Windows.Forms.Application.StartupPath, "tmpBackgroundImage." & ifilename.Substring(ifilename.Length - 3))
         ' Overwrites an earlier background with the same extension.
         System.IO.File.Copy(ifilename, fname, True)
 

@@ -278,18 +278,23 @@ Public Class SettingsTests
             main.CloseAllFormToolStripMenuItem.PerformClick()
             Assert.Empty(main.MdiChildren)
 
-            ' Only the drag is checked: under Mono the drop's Image.FromFile hands the program's
-            ' backslash path to libgdiplus, which MONO_IOMAP does not reach (see the report).
             Using bmp As New Bitmap(40, 30)
+                Using g = Graphics.FromImage(bmp) : g.Clear(Color.FromArgb(255, 0, 128, 255)) : End Using
                 bmp.Save(image, Imaging.ImageFormat.Png)
             End Using
-            Dim onDragEnter = GetType(Form).GetMethod("OnDragEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Dim effects = {image, IniPath}.Select(Function(file)
-                                                      Dim drag As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
-                                                      onDragEnter.Invoke(main, {drag})
-                                                      Return drag.Effect
-                                                  End Function)
-            Assert.Equal(New DragDropEffects() {DragDropEffects.Copy, DragDropEffects.None}, effects.ToArray())
+            Dim onDrag = Function(name As String, file As String)
+                             Dim drag As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+                             GetType(Form).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {drag})
+                             Return drag.Effect
+                         End Function
+            Assert.Equal(DragDropEffects.None, onDrag("OnDragEnter", IniPath))
+            Assert.Equal(DragDropEffects.Copy, onDrag("OnDragEnter", image))
+            onDrag("OnDragDrop", image)
+            Assert.Equal(Color.FromArgb(255, 0, 128, 255), DirectCast(main.BackgroundImage, Bitmap).GetPixel(20, 15))
+            Dim nextStart As New FrmMain
+            nextStart.Show()
+            Assert.Equal(Color.FromArgb(255, 0, 128, 255), DirectCast(nextStart.BackgroundImage, Bitmap).GetPixel(20, 15))
+            nextStart.Dispose()
 
             Dim seen = Modal(Sub() main.ExitToolStripMenuItem.PerformClick(),
                              Sub(f)
@@ -303,6 +308,9 @@ Public Class SettingsTests
         Finally
             main.Dispose()
             If helpMade Then Directory.Delete(help, True)
+            For Each f In Directory.GetFiles(startup, "tmpBackgroundImage.*")
+                File.Delete(f)
+            Next
             File.Delete(image)
         End Try
     End Sub
