@@ -14,7 +14,7 @@ Public Module Harness
 
     ''' <summary>
     ''' Makes the sample server in a new temporary folder, points the SQL Server stand-in at it and
-    ''' removes the program's settings, as on a first start.
+    ''' removes the program's settings and company connection, as on a first start.
     ''' </summary>
     Public Function NewSample() As String
         Dim folder = Path.Combine(Path.GetTempPath(), "pbtest" & Guid.NewGuid().ToString("N"))
@@ -22,6 +22,7 @@ Public Module Harness
         Environment.SetEnvironmentVariable("PROJECTBILL_SQLSERVERS", folder)
         Sample.MakeSample.Make(folder)
         File.Delete(IniPath)
+        ProjectBill.Module1.SITDAT = ""
         Return folder
     End Function
 

@@ -105,9 +105,6 @@ Public Class SettingsTests
             Assert.Equal(t.Value.Split(" "c).OrderBy(Function(s) s), have)
         Next
         main.Dispose()
-        ' The next test's sample has no DEMO02, and its login window would run the company
-        ' script on the SITDAT left here (NewSample does not reset the program's module values).
-        Module1.SITDAT = ""
     End Sub
 
     ''' <summary>
