@@ -136,6 +136,8 @@ Partial Public Class FrmPasteBill
 
             Else
                 MessageBox.Show("คุณยังไม่ได้เลือกรายการที่จะทำค่ะ", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                ' Nothing was saved, so a number taken for it goes back for the next save.
+                If loginBypass Then txtbillid.Text = "*** NEW ***"
             End If
 
             chk2.Checked = False
@@ -375,6 +377,8 @@ Partial Public Class FrmPasteBill
 
             Else
                 MessageBox.Show("คุณยังไม่ได้เลือกรายการที่จะทำค่ะ", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                ' Nothing was saved, so a number taken for it goes back for the next save.
+                If loginBypass Then txtbillid.Text = "*** NEW ***"
             End If
 
             ' The grid is reloaded with getdata after every completed save, whether or not the

@@ -1,0 +1,210 @@
+Imports System.IO
+Imports System.Reflection
+Imports ProjectBill
+
+''' <summary>
+''' The paste bill jobs: the list of billing notes, a new bill, print and export, opening an existing
+''' bill, posting, the cheque date and the reverse.
+''' </summary>
+Public Class PasteBillTests
+    ''' <summary>Rows of a query on the company database (or, with pg, on the program database).</summary>
+    Private Function Rows(sql As String, Optional pg As Boolean = False) As DataTable
+        Dim cn As New ADODB.Connection
+        cn.Open(If(pg, Module1.PGCON, Module1.SITDAT))
+        Try
+            Return New BaseClass.BaseODBCIO(sql, cn).options.QueryDT
+        Finally
+            cn.Close()
+        End Try
+    End Function
+
+    ''' <summary>Paste > Paste Bill: the list of billing notes.</summary>
+    Private Function PasteList(main As FrmMain) As FrmBatchPaste
+        main.PasteBillToolStripMenuItem.PerformClick()
+        Return main.MdiChildren.OfType(Of FrmBatchPaste).Last
+    End Function
+
+    ''' <summary>Clicks the button of a message box that reads text.</summary>
+    Private Sub Answer(f As Form, text As String)
+        f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
+    End Sub
+
+    ''' <summary>A double-click on a grid's cell, as the grid raises it.</summary>
+    Private Sub DoubleClick(g As DataGridView, row As Integer, col As Integer)
+        g.CurrentCell = g.Rows(row).Cells(col)
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(col, row)})
+    End Sub
+
+    ''' <summary>Focus leaving a control: its Validated event.</summary>
+    Private Sub Leave(c As Control)
+        GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>On a bill: picks cust through the customer search, lists its October invoices, ticks those named.</summary>
+    Private Sub ListAndTick(p As FrmPasteBill, cust As String, ParamArray invoices As String())
+        p.datefrom.Value = #10/1/2026# : p.dateto.Value = #10/31/2026#
+        Modal(Sub() p.btnfind.PerformClick(),
+              Sub(f)
+                  Dim s = DirectCast(f, FrmCusSearch)
+                  s.TxtSearch.Text = cust
+                  s.btnselect.PerformClick()
+              End Sub)
+        For Each r As DataGridViewRow In p.Ck1.Rows
+            If invoices.Contains(CStr(r.Cells(1).Value).Trim) Then r.Cells(7).Value = True
+        Next
+    End Sub
+
+    ''' <summary>New on the list: a bill of cust's named invoices, saved without printing. Returns its number.</summary>
+    Private Function NewBill(list As FrmBatchPaste, cust As String, ParamArray invoices As String()) As String
+        Dim bill As String = Nothing
+        Modal(Sub() list.BtNew.PerformClick(),
+              Sub(f)
+                  If TypeOf f Is FrmPasteBill Then
+                      Dim p = DirectCast(f, FrmPasteBill)
+                      ListAndTick(p, cust, invoices)
+                      p.btnsave1.PerformClick()
+                      bill = p.txtbillid.Text
+                      p.Close()
+                  ElseIf MessageOf(f).Contains("ต้องการออกรายงาน") Then
+                      Answer(f, "No")
+                  End If
+              End Sub)
+        Return bill
+    End Function
+
+    ''' <summary>The list row of a bill, made current as a click does.</summary>
+    Private Function Pick(list As FrmBatchPaste, bill As String) As Integer
+        Dim i = list.GV_show.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = bill).Index
+        list.GV_show.CurrentCell = list.GV_show.Rows(i).Cells(1)
+        Return i
+    End Function
+
+    ''' <summary>A posted bill from the bill search (which lists posted bills only).</summary>
+    Private Sub SearchPosted(find As Button, bill As String)
+        Modal(Sub() find.PerformClick(),
+              Sub(f)
+                  Dim s = DirectCast(f, FrmBillSearch)
+                  s.TxtSearch1.Text = bill
+                  s.btnselect1.PerformClick()
+              End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The list shows each bill with customer, date, amount, invoice count and Open/Post; posted
+    ''' bills show only with Show Post, and that choice is kept for the company.
+    ''' </summary>
+    <Fact>
+    Public Sub ListShowsTheBillsAndRemembersShowPost()
+        Dim main = OpenMain()
+        Dim list = PasteList(main)
+        Dim one = NewBill(list, "BK0001", "IN000101", "IN000102")
+        Dim two = NewBill(list, "BK0002", "IN000201")
+        Pick(list, one)
+        Modal(Sub() list.btnSave.PerformClick())
+        Assert.Equal({two}, list.GV_show.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+        list.Ch_post.Checked = True
+        Leave(list.Ch_post)
+        Dim shown = list.GV_show.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))).ToList
+        Dim today = Date.Today.ToString("dd/MM/yyyy")
+        Assert.Equal({"PASTE-00001|BK0001|Siam Trading Co., Ltd.", "PASTE-00002|BK0002|Riverside Foods Co., Ltd."}, shown.Select(Function(s) s.Substring(0, s.IndexOf(vbCr))))
+        Assert.EndsWith("|" & today & "|15,700.00|Post|2", shown(0))
+        Assert.EndsWith("|" & today & "|3,200.00|Open|1", shown(1))
+        list.Close()
+        Assert.True(PasteList(main).Ch_post.Checked)
+        Assert.Equal("1", Rows("select PASTEPOST from PJBILLFORMAT where ID=" & Module1.ComID, True).Rows(0)(0).ToString)
+        main.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' A new bill: the customer's invoices between two dates (or all), some ticked, an apply amount
+    ''' cut (never above the amount due), saved under the next number; the counter moves on; a save
+    ''' with nothing ticked is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub NewBillIsSavedUnderTheNextNumber()
+        Dim main = OpenMain()
+        Dim list = PasteList(main)
+        Dim listed As New List(Of String), all As New List(Of String), typed As New List(Of String)
+        Dim seen = Modal(Sub() list.BtNew.PerformClick(),
+                         Sub(f)
+                             If TypeOf f Is FrmPasteBill Then
+                                 Dim p = DirectCast(f, FrmPasteBill)
+                                 ListAndTick(p, "BK0001")
+                                 listed.AddRange(p.Ck1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value).Trim))
+                                 p.Ch_showAll.Checked = True
+                                 all.AddRange(p.Ck1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value).Trim))
+                                 p.Ch_showAll.Checked = False
+                                 p.btnsave1.PerformClick()
+                                 p.Ck1.Rows(0).Cells(7).Value = True
+                                 p.Ck1.Rows(1).Cells(7).Value = True
+                                 p.Ck1.CurrentCell = p.Ck1.Rows(0).Cells("ApplyAmount")
+                                 p.Ck1.BeginEdit(True)
+                                 p.Ck1.EditingControl.Text = "20000"
+                                 typed.Add(p.Ck1.EditingControl.Text)
+                                 p.Ck1.EditingControl.Text = "8000"
+                                 p.Ck1.EndEdit()
+                                 p.btnsave1.PerformClick()
+                                 p.Close()
+                             ElseIf MessageOf(f).Contains("ต้องการออกรายงาน") Then
+                                 Answer(f, "No")
+                             End If
+                         End Sub)
+        Assert.Equal({"IN000101", "IN000102"}, listed)
+        Assert.Equal({"IN000101", "IN000102", "IN000103", "CN000101"}, all)
+        Assert.Equal("10700.00", typed(0))
+        Assert.Contains("คุณยังไม่ได้เลือกรายการที่จะทำค่ะ", seen)
+        Dim head = Rows("select ARID, DATEOPEN, ADDNAME, TERM from TEMP_HEAD_AR").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray))
+        Assert.Equal({"PASTE-00001|" & Date.Today.ToString("yyyyMMdd") & "|BK0001|Net 30 days"}, head)
+        Dim lines = Rows("select ARID, INVID, AMOUNT, AMOUNTDUE, PORTION from TEMP_DETAIL_AR order by INVID").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray))
+        Assert.Equal({"PASTE-00001|IN000101|8000.00|10700.00|1", "PASTE-00001|IN000102|5000.00|5000.00|0"}, lines)
+        Assert.Equal("2700.00", Rows("select AMOUNTDUE from TEMP_DETAIL_AR_PORTION where INVID='IN000101'").Rows(0)(0).ToString)
+        Assert.Equal("2", Rows("select PASTE_NEXT from PJBILLFORMAT where ID=" & Module1.ComID, True).Rows(0)(0).ToString)
+        Assert.Equal("PASTE-00002", NewBill(list, "BK0002", "IN000201"))
+        main.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Print on a new bill saves it and previews statement.rpt for that number and date; with the
+    ''' company's export switched on it also writes the ticked invoices to a file under its path.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintSavesPreviewsAndExportsTheTickedInvoices()
+        Dim main = OpenMain()
+        Dim folder = Path.Combine(Path.GetTempPath(), "pbexport" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        main.SetDatabaseToolStripMenuItem.PerformClick()
+        Dim db = main.MdiChildren.OfType(Of FrmDBconfig).Single
+        db.chkExport.Checked = True : db.txtExportPath.Text = folder & "/"
+        db.btnSave.PerformClick()
+        Modal(Sub() main.OpenCompanyToolStripMenuItem.PerformClick(),
+              Sub(f)
+                  Dim login = DirectCast(f, FrmLogin)
+                  login.cbmbo1.SelectedIndex = 1
+                  login.login1.PerformClick()
+              End Sub)
+        Dim list = PasteList(main)
+        Dim preview As String = Nothing
+        Dim seen = Modal(Sub() list.BtNew.PerformClick(),
+                         Sub(f)
+                             If TypeOf f Is FrmPasteBill Then
+                                 Dim p = DirectCast(f, FrmPasteBill)
+                                 ListAndTick(p, "BK0001", "IN000101", "IN000102")
+                                 p.btnprint.PerformClick()
+                                 p.Close()
+                             ElseIf ViewerText(f) IsNot Nothing Then
+                                 preview = ViewerText(f)
+                                 f.Close()
+                             End If
+                         End Sub)
+        Assert.Contains("statement.rpt", preview)
+        Assert.Contains("BOOK = PASTE-00001", preview)
+        Assert.Contains("DATE = " & Date.Today.ToString("yyyyMMdd"), preview)
+        Assert.Equal(2, Rows("select * from TEMP_DETAIL_AR where ARID='PASTE-00001'").Rows.Count)
+        Assert.True(seen.Any(Function(s) s.StartsWith("Export Completed.")))
+        Dim sheet = File.ReadAllLines(Directory.GetFiles(folder).Single)
+        Assert.Equal(3, sheet.Length)
+        Assert.StartsWith("1" & vbTab & "BK0001" & vbTab & "IN000101", sheet(1))
+        Assert.StartsWith("2" & vbTab & "BK0001" & vbTab & "IN000102", sheet(2))
+        main.Dispose()
+    End Sub
+End Class
