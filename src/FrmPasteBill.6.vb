@@ -225,7 +225,7 @@ Partial Public Class FrmPasteBill
             custid = Trim(dt1.Rows(0).Item("ADDNAME").ToString)
             custname = Trim(dt1.Rows(0).Item("ADDDETAIL").ToString)
             ' VPOST becomes BillStatus. CheckStatusBill treats 1 as posted and read-only.
-            BillStatus = Trim(dt1.Rows(0).Item("VPOST").ToString)
+            BillStatus = Val(dt1.Rows(0).Item("VPOST").ToString)
 
             If billno = "" Then
                 txtbillid.Text = "*** NEW ***"

@@ -235,6 +235,7 @@ Partial Public Class FrmPasteBill
         ' State 1 is adStateOpen, so each connection is opened only if it is not already open.
         If CC.State <> 1 Then CC.Open(SITDAT, , , -1)
         If C0.State <> 1 Then C0.Open(PGCON, , , -1)
+        If CN.State <> 1 Then CN.Open(SITDAT)
         Dim s, s1, s2, s3, s4 As String
         Dim Dt As DataTable
 

@@ -207,4 +207,80 @@ Public Class PasteBillTests
         Assert.StartsWith("2" & vbTab & "BK0001" & vbTab & "IN000102", sheet(2))
         main.Dispose()
     End Sub
+
+    ''' <summary>The invoices a bill's grid shows, with the tick.</summary>
+    Private Function Lines(p As FrmPasteBill) As String()
+        Return p.Ck1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value).Trim & "|" & r.Cells(7).Value.ToString).ToArray
+    End Function
+
+    ''' <summary>
+    ''' An existing bill opens from the list (button and double-click), by its number and through
+    ''' the bill search; it is changed and saved again, loses an invoice line and is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub ExistingBillOpensChangesLosesALineAndIsDeleted()
+        Dim main = OpenMain()
+        Dim list = PasteList(main)
+        Dim bill = NewBill(list, "BK0001", "IN000101")
+        Dim opened As New List(Of String())
+        Dim seen = Modal(Sub()
+                             list.BtOpen.PerformClick()
+                             DoubleClick(list.GV_show, Pick(list, bill), 1)
+                         End Sub,
+                         Sub(f)
+                             If TypeOf f Is FrmPasteBill Then
+                                 Dim p = DirectCast(f, FrmPasteBill)
+                                 opened.Add(Lines(p))
+                                 If opened.Count = 1 Then
+                                     p.datefrom.Value = #10/1/2026# : p.dateto.Value = #10/31/2026#
+                                     p.btngo.PerformClick()
+                                     opened.Add(Lines(p))
+                                     p.Ck1.Rows(1).Cells(7).Value = True
+                                     p.btnsave1.PerformClick()
+                                     opened.Add(Lines(p))
+                                 Else
+                                     DoubleClick(p.Ck1, 0, 6)
+                                 End If
+                                 p.Close()
+                             ElseIf MessageOf(f).Contains("ต้องการออกรายงาน") Then
+                                 Answer(f, "No")
+                             End If
+                         End Sub)
+        Assert.Equal({"IN000101|True"}, opened(0))
+        Assert.Equal({"IN000101|True", "IN000102|False"}, opened(1))
+        Assert.Equal({"IN000101|True", "IN000102|True"}, opened(2))
+        Assert.Equal({"IN000101|True", "IN000102|True"}, opened(3))
+        Assert.Contains("เลขที่ใบวางบิล PASTE-00001  ซ้ำ ต้องการ Update Data หรือไม่", seen)
+        Assert.Equal({"IN000102"}, Rows("select INVID from TEMP_DETAIL_AR").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim))
+        Dim preview As String = Nothing
+        Modal(Sub() list.BtNew.PerformClick(),
+              Sub(f)
+                  If TypeOf f Is FrmPasteBill Then
+                      Dim p = DirectCast(f, FrmPasteBill)
+                      p.txtbillid.Text = bill
+                      Leave(p.txtbillid)
+                      Console.WriteLine("B " & p.Ck1.Rows.Count)
+                      opened.Add(Lines(p))
+                      p.btnprint.PerformClick()
+                      p.BtNew.PerformClick()
+                      p.btnf.PerformClick()
+                      opened.Add(Lines(p))
+                      p.btndel.PerformClick()
+                      p.Close()
+                  ElseIf TypeOf f Is FrmBillSearch Then
+                      Dim s = DirectCast(f, FrmBillSearch)
+                      s.TxtSearch1.Text = bill
+                      s.btnselect1.PerformClick()
+                  ElseIf ViewerText(f) IsNot Nothing Then
+                      preview = ViewerText(f)
+                      f.Close()
+                  End If
+              End Sub)
+        Assert.Equal({"IN000102|True"}, opened(4))
+        Assert.Contains("BOOK = PASTE-00001", preview)
+        Assert.Equal({"IN000102|True"}, opened(5))
+        Assert.Equal(0, Rows("select * from TEMP_HEAD_AR").Rows.Count)
+        Assert.Equal(0, Rows("select * from TEMP_DETAIL_AR").Rows.Count)
+        main.Dispose()
+    End Sub
 End Class
