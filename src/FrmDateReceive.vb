@@ -14,8 +14,8 @@ Public Class FrmDateReceive
         ' Every query on this form goes through CN, so it is opened before any handler can run.
         CN.Open(SITDAT)
         ' Starting the picker at the current time can also fill the three boxes through
-        ' ValueChanged.
-        dtCheque.Text = Now
+        ' ValueChanged. (Value: Mono's picker reads Text only in its own dd/MM/yyyy format.)
+        dtCheque.Value = Now
     End Sub
 
     Private Sub btnf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnf.Click
@@ -57,8 +57,9 @@ Public Class FrmDateReceive
             ' name. A note with no detail rows leaves the list empty, so index 0 throws and the
             ' catch logs it without calling getdata1.
             CbmCus.SelectedIndex = 0
+            ' The picker starts at today before getdata1, which then shows the stored cheque date.
+            dtCheque.Value = Now
             getdata1()
-            dtCheque.Text = Now
         Catch ex As Exception
             ' The log file name is year, month and day without zero padding. Month 1 day 12 and
             ' month 11 day 2 both end in "112" and share one file.

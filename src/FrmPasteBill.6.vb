@@ -224,7 +224,7 @@ Partial Public Class FrmPasteBill
             billno = Trim(dt1.Rows(0).Item("arid").ToString)
             custid = Trim(dt1.Rows(0).Item("ADDNAME").ToString)
             custname = Trim(dt1.Rows(0).Item("ADDDETAIL").ToString)
-            ' VPOST becomes BillStatus. CheckStatusBill treats 1 as posted and read-only.
+            ' VPOST becomes BillStatus ("0" when NULL). CheckStatusBill treats 1 as posted and read-only.
             BillStatus = Val(dt1.Rows(0).Item("VPOST").ToString)
 
             If billno = "" Then

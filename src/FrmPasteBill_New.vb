@@ -242,9 +242,9 @@ Partial Public Class FrmPasteBill
         Dim sql = "Select * from CONFIG_COMMENT"
         Dim IO1 = New BaseClass.BaseODBCIO(sql, CC)
         Dt = IO1.options.QueryDT()
-        ' With no CONFIG_COMMENT row, this exits before the headers, the export widening and
-        ' CheckStatusBill all run.
-        If Dt.Rows.Count = 0 Then Exit Sub
+        ' With no CONFIG_COMMENT row the comment headers keep their designer text; the export
+        ' widening and CheckStatusBill still run.
+        If Dt.Rows.Count > 0 Then
         s = Dt.Rows(0).Item("COM1").ToString
         s1 = Dt.Rows(0).Item("COM2").ToString
         s2 = Dt.Rows(0).Item("COM3").ToString
@@ -269,6 +269,7 @@ Partial Public Class FrmPasteBill
             .Columns("ApplyAmount").DisplayIndex = 5
 
         End With
+        End If
 
         Dim api As Cls_api = New Cls_api(Application.StartupPath + "\\" + "FMSCONN.ini")
         If ISEXPORT Then

@@ -79,7 +79,7 @@ Public Class PasteBillTests
         Return i
     End Function
 
-    ''' <summary>A posted bill from the bill search (which lists posted bills only).</summary>
+    ''' <summary>A bill picked in the bill search that find opens.</summary>
     Private Sub SearchPosted(find As Button, bill As String)
         Modal(Sub() find.PerformClick(),
               Sub(f)
@@ -259,7 +259,6 @@ Public Class PasteBillTests
                       Dim p = DirectCast(f, FrmPasteBill)
                       p.txtbillid.Text = bill
                       Leave(p.txtbillid)
-                      Console.WriteLine("B " & p.Ck1.Rows.Count)
                       opened.Add(Lines(p))
                       p.btnprint.PerformClick()
                       p.BtNew.PerformClick()
@@ -281,6 +280,83 @@ Public Class PasteBillTests
         Assert.Equal({"IN000102|True"}, opened(5))
         Assert.Equal(0, Rows("select * from TEMP_HEAD_AR").Rows.Count)
         Assert.Equal(0, Rows("select * from TEMP_DETAIL_AR").Rows.Count)
+        main.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Post on the list posts the chosen bill and refuses one without invoices; a posted bill
+    ''' then opens read-only.
+    ''' </summary>
+    <Fact>
+    Public Sub PostRefusesABillWithoutInvoicesAndLocksAPostedBill()
+        Dim main = OpenMain()
+        Dim list = PasteList(main)
+        Dim full = NewBill(list, "BK0001", "IN000101")
+        Dim empty = NewBill(list, "BK0002", "IN000201")
+        Pick(list, empty)
+        Modal(Sub() list.BtOpen.PerformClick(),
+              Sub(f)
+                  DirectCast(f, FrmPasteBill).Button1.PerformClick()
+                  f.Close()
+              End Sub)
+        Pick(list, empty)
+        Assert.Equal({"ไม่มี Invoice ในใบวางบิลนี้"}, Modal(Sub() list.btnSave.PerformClick()))
+        Pick(list, full)
+        Assert.Equal({"ยืนยันการ Post ใบวางบิลเลขที่ " & full}, Modal(Sub() list.btnSave.PerformClick()))
+        Dim posted = Rows("select ARID, isnull(VPOST,0) from TEMP_HEAD_AR order by ARID").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray))
+        Assert.Equal({full & "|1", empty & "|0"}, posted)
+        list.Ch_post.Checked = True
+        Leave(list.Ch_post)
+        Pick(list, full)
+        Dim locked As New List(Of Boolean)
+        Modal(Sub() list.BtOpen.PerformClick(),
+              Sub(f)
+                  Dim p = DirectCast(f, FrmPasteBill)
+                  locked.AddRange({p.btnsave1.Enabled, p.btndel.Enabled, p.Ck1.Columns(7).ReadOnly, p.Ck1.Columns("ApplyAmount").ReadOnly})
+                  f.Close()
+              End Sub)
+        Assert.Equal({False, False, True, True}, locked)
+        main.Dispose()
+    End Sub
+
+    ''' <summary>Date Receive Cheque: a posted bill's cheque date and comment are saved and shown when it is found again.</summary>
+    <Fact>
+    Public Sub ChequeDateAndCommentAreSavedAndShownAgain()
+        Dim main = OpenMain()
+        Dim list = PasteList(main)
+        Dim bill = NewBill(list, "BK0001", "IN000101")
+        Pick(list, bill)
+        Modal(Sub() list.btnSave.PerformClick())
+        main.CheckDateToolStripMenuItem.PerformClick()
+        Dim d = main.MdiChildren.OfType(Of FrmDateReceive).Single
+        SearchPosted(d.btnf, bill)
+        d.DTDRC_D.Text = "20" : d.DTDRC_M.Text = "12" : d.DTDRC_Y.Text = "2026" : d.TxComment.Text = "Cheque BBL"
+        Assert.Equal({"ต้องการเเก้ไข เลขที่ใบวางบิล " & bill & " หรือไม่"}, Modal(Sub() d.btnsave1.PerformClick()))
+        Assert.Equal("20261220|Cheque BBL", String.Join("|", Rows("select DATECHQ, COMMENT from TEMP_HEAD_AR").Rows(0).ItemArray))
+        SearchPosted(d.btnf, bill)
+        Assert.Equal("20/12/2026", d.DTDRC_D.Text & "/" & d.DTDRC_M.Text & "/" & d.DTDRC_Y.Text)
+        Assert.Equal("Cheque BBL", d.TxComment.Text)
+        main.Dispose()
+    End Sub
+
+    ''' <summary>Reverse Paste Bill: a ticked line without receipt is logged, leaves the bill, and the bill is unposted.</summary>
+    <Fact>
+    Public Sub ReverseTakesALineOffAndUnpostsTheBill()
+        Dim main = OpenMain()
+        Dim list = PasteList(main)
+        Dim bill = NewBill(list, "BK0001", "IN000101", "IN000102")
+        Pick(list, bill)
+        Modal(Sub() list.btnSave.PerformClick())
+        main.ReversePasteBillToolStripMenuItem.PerformClick()
+        Dim rv = main.MdiChildren.OfType(Of FrmReversePaste).Single
+        SearchPosted(rv.btnf, bill)
+        Dim shown = rv.Ck1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value).Trim).ToList
+        Assert.Equal({"IN000101", "IN000102"}, shown)
+        rv.Ck1.Rows(1).Cells(7).Value = True
+        Assert.Equal({"ต้องการยกเลิกรายการวางบิลนี้หรือไม่"}, Modal(Sub() rv.btnsave1.PerformClick()))
+        Assert.Equal("PASTE-00001|IN000102|BK0001", String.Join("|", Rows("select PASTEID, INVID, CUSID from TEMP_PASTE_REVERSE").Rows.Cast(Of DataRow).Single.ItemArray.Select(Function(v) v.ToString.Trim)))
+        Assert.Equal({"IN000101"}, Rows("select INVID from TEMP_DETAIL_AR").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim))
+        Assert.Equal("0", Rows("select VPOST from TEMP_HEAD_AR").Rows(0)(0).ToString)
         main.Dispose()
     End Sub
 End Class
