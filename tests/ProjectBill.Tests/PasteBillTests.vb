@@ -80,7 +80,7 @@ Public Class PasteBillTests
     End Function
 
     ''' <summary>A bill picked in the bill search that find opens.</summary>
-    Private Sub SearchPosted(find As Button, bill As String)
+    Private Sub SearchBill(find As Button, bill As String)
         Modal(Sub() find.PerformClick(),
               Sub(f)
                   Dim s = DirectCast(f, FrmBillSearch)
@@ -329,11 +329,11 @@ Public Class PasteBillTests
         Modal(Sub() list.btnSave.PerformClick())
         main.CheckDateToolStripMenuItem.PerformClick()
         Dim d = main.MdiChildren.OfType(Of FrmDateReceive).Single
-        SearchPosted(d.btnf, bill)
+        SearchBill(d.btnf, bill)
         d.DTDRC_D.Text = "20" : d.DTDRC_M.Text = "12" : d.DTDRC_Y.Text = "2026" : d.TxComment.Text = "Cheque BBL"
         Assert.Equal({"ต้องการเเก้ไข เลขที่ใบวางบิล " & bill & " หรือไม่"}, Modal(Sub() d.btnsave1.PerformClick()))
         Assert.Equal("20261220|Cheque BBL", String.Join("|", Rows("select DATECHQ, COMMENT from TEMP_HEAD_AR").Rows(0).ItemArray))
-        SearchPosted(d.btnf, bill)
+        SearchBill(d.btnf, bill)
         Assert.Equal("20/12/2026", d.DTDRC_D.Text & "/" & d.DTDRC_M.Text & "/" & d.DTDRC_Y.Text)
         Assert.Equal("Cheque BBL", d.TxComment.Text)
         main.Dispose()
@@ -349,7 +349,7 @@ Public Class PasteBillTests
         Modal(Sub() list.btnSave.PerformClick())
         main.ReversePasteBillToolStripMenuItem.PerformClick()
         Dim rv = main.MdiChildren.OfType(Of FrmReversePaste).Single
-        SearchPosted(rv.btnf, bill)
+        SearchBill(rv.btnf, bill)
         Dim shown = rv.Ck1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value).Trim).ToList
         Assert.Equal({"IN000101", "IN000102"}, shown)
         rv.Ck1.Rows(1).Cells(7).Value = True
