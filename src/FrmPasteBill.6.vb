@@ -224,8 +224,8 @@ Partial Public Class FrmPasteBill
             billno = Trim(dt1.Rows(0).Item("arid").ToString)
             custid = Trim(dt1.Rows(0).Item("ADDNAME").ToString)
             custname = Trim(dt1.Rows(0).Item("ADDDETAIL").ToString)
-            ' VPOST becomes BillStatus. CheckStatusBill treats 1 as posted and read-only.
-            BillStatus = Trim(dt1.Rows(0).Item("VPOST").ToString)
+            ' VPOST becomes BillStatus ("0" when NULL). CheckStatusBill treats 1 as posted and read-only.
+            BillStatus = Val(dt1.Rows(0).Item("VPOST").ToString)
 
             If billno = "" Then
                 txtbillid.Text = "*** NEW ***"

@@ -235,15 +235,16 @@ Partial Public Class FrmPasteBill
         ' State 1 is adStateOpen, so each connection is opened only if it is not already open.
         If CC.State <> 1 Then CC.Open(SITDAT, , , -1)
         If C0.State <> 1 Then C0.Open(PGCON, , , -1)
+        If CN.State <> 1 Then CN.Open(SITDAT)
         Dim s, s1, s2, s3, s4 As String
         Dim Dt As DataTable
 
         Dim sql = "Select * from CONFIG_COMMENT"
         Dim IO1 = New BaseClass.BaseODBCIO(sql, CC)
         Dt = IO1.options.QueryDT()
-        ' With no CONFIG_COMMENT row, this exits before the headers, the export widening and
-        ' CheckStatusBill all run.
-        If Dt.Rows.Count = 0 Then Exit Sub
+        ' With no CONFIG_COMMENT row the comment headers keep their designer text; the export
+        ' widening and CheckStatusBill still run.
+        If Dt.Rows.Count > 0 Then
         s = Dt.Rows(0).Item("COM1").ToString
         s1 = Dt.Rows(0).Item("COM2").ToString
         s2 = Dt.Rows(0).Item("COM3").ToString
@@ -268,6 +269,7 @@ Partial Public Class FrmPasteBill
             .Columns("ApplyAmount").DisplayIndex = 5
 
         End With
+        End If
 
         Dim api As Cls_api = New Cls_api(Application.StartupPath + "\\" + "FMSCONN.ini")
         If ISEXPORT Then
