@@ -245,30 +245,30 @@ Partial Public Class FrmPasteBill
         ' With no CONFIG_COMMENT row the comment headers keep their designer text; the export
         ' widening and CheckStatusBill still run.
         If Dt.Rows.Count > 0 Then
-        s = Dt.Rows(0).Item("COM1").ToString
-        s1 = Dt.Rows(0).Item("COM2").ToString
-        s2 = Dt.Rows(0).Item("COM3").ToString
-        s3 = Dt.Rows(0).Item("COM4").ToString
-        s4 = Dt.Rows(0).Item("COM5").ToString
-        With Ck1
-            ' Each DisplayIndex assignment shifts the other columns, so order matters. ChqIn and
-            ' then Column8 take slot 7 in turn, which pushes Comment1 to Comment5 right.
-            ' ApplyAmount is placed last at slot 5.
-            .Columns("Comment1").DisplayIndex = 7
-            .Columns("Comment1").HeaderText = s.Trim
-            .Columns("Comment2").DisplayIndex = 8
-            .Columns("Comment2").HeaderText = s1.Trim
-            .Columns("Comment3").DisplayIndex = 9
-            .Columns("Comment3").HeaderText = s2.Trim
-            .Columns("Comment4").DisplayIndex = 10
-            .Columns("Comment4").HeaderText = s3.Trim
-            .Columns("Comment5").DisplayIndex = 11
-            .Columns("Comment5").HeaderText = s4.Trim
-            .Columns("ChqIn").DisplayIndex = 7
-            .Columns("Column8").DisplayIndex = 7
-            .Columns("ApplyAmount").DisplayIndex = 5
+            s = Dt.Rows(0).Item("COM1").ToString
+            s1 = Dt.Rows(0).Item("COM2").ToString
+            s2 = Dt.Rows(0).Item("COM3").ToString
+            s3 = Dt.Rows(0).Item("COM4").ToString
+            s4 = Dt.Rows(0).Item("COM5").ToString
+            With Ck1
+                ' Each DisplayIndex assignment shifts the other columns, so order matters. ChqIn and
+                ' then Column8 take slot 7 in turn, which pushes Comment1 to Comment5 right.
+                ' ApplyAmount is placed last at slot 5.
+                .Columns("Comment1").DisplayIndex = 7
+                .Columns("Comment1").HeaderText = s.Trim
+                .Columns("Comment2").DisplayIndex = 8
+                .Columns("Comment2").HeaderText = s1.Trim
+                .Columns("Comment3").DisplayIndex = 9
+                .Columns("Comment3").HeaderText = s2.Trim
+                .Columns("Comment4").DisplayIndex = 10
+                .Columns("Comment4").HeaderText = s3.Trim
+                .Columns("Comment5").DisplayIndex = 11
+                .Columns("Comment5").HeaderText = s4.Trim
+                .Columns("ChqIn").DisplayIndex = 7
+                .Columns("Column8").DisplayIndex = 7
+                .Columns("ApplyAmount").DisplayIndex = 5
 
-        End With
+            End With
         End If
 
         Dim api As Cls_api = New Cls_api(Application.StartupPath + "\\" + "FMSCONN.ini")
