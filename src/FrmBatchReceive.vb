@@ -80,7 +80,8 @@ Public Class FrmBatchReceive
 
 
             End If
-            If GV_show.SelectedRows(0).Cells(7).Value = "Post" Then
+            If GV_show.RowCount = 0 Then
+            ElseIf GV_show.SelectedRows(0).Cells(7).Value = "Post" Then
                 btnSave.Enabled = False
                 btnSave.BackColor = Color.LightGray
                 btndelete.Enabled = False

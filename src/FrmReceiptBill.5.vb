@@ -445,11 +445,8 @@ Partial Public Class FrmReceiptBill
         If Not C0.State = 1 Then C0.Open(PGCON)
         Dim SQL As String = "Select * from CONFIG_COMMENT"
         Dim dt As DataTable = New BaseODBCIO(SQL, CN).options.QueryDT
-        ' With no CONFIG_COMMENT row the method returns here, skipping the Printsplit layout, the
-        ' status check, the labels and the button shuffle below.
-        If dt.Rows.Count = 0 Then
-            Exit Sub
-        End If
+        ' With no CONFIG_COMMENT row only the comment headers are skipped.
+        If dt.Rows.Count > 0 Then
 
         com1 = dt.Rows(0)("COM1").ToString
         com2 = dt.Rows(0)("COM2").ToString
@@ -466,6 +463,7 @@ Partial Public Class FrmReceiptBill
             .Columns(20).HeaderText = com4.Trim
             .Columns(21).HeaderText = com5.Trim
         End With
+        End If
 
         If Printsplit = False Then
             lbl2.Text = "เลขที่ใบเสร็จ"
