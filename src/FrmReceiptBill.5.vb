@@ -447,22 +447,21 @@ Partial Public Class FrmReceiptBill
         Dim dt As DataTable = New BaseODBCIO(SQL, CN).options.QueryDT
         ' With no CONFIG_COMMENT row only the comment headers are skipped.
         If dt.Rows.Count > 0 Then
+            com1 = dt.Rows(0)("COM1").ToString
+            com2 = dt.Rows(0)("COM2").ToString
+            com3 = dt.Rows(0)("COM3").ToString
+            com4 = dt.Rows(0)("COM4").ToString
+            com5 = dt.Rows(0)("COM5").ToString
 
-        com1 = dt.Rows(0)("COM1").ToString
-        com2 = dt.Rows(0)("COM2").ToString
-        com3 = dt.Rows(0)("COM3").ToString
-        com4 = dt.Rows(0)("COM4").ToString
-        com5 = dt.Rows(0)("COM5").ToString
-
-        ' The first CONFIG_COMMENT row supplies the headers of grid columns 17 to 21, one setting
-        ' per column.
-        With datag5
-            .Columns(17).HeaderText = com1.Trim
-            .Columns(18).HeaderText = com2.Trim
-            .Columns(19).HeaderText = com3.Trim
-            .Columns(20).HeaderText = com4.Trim
-            .Columns(21).HeaderText = com5.Trim
-        End With
+            ' The first CONFIG_COMMENT row supplies the headers of grid columns 17 to 21, one setting
+            ' per column.
+            With datag5
+                .Columns(17).HeaderText = com1.Trim
+                .Columns(18).HeaderText = com2.Trim
+                .Columns(19).HeaderText = com3.Trim
+                .Columns(20).HeaderText = com4.Trim
+                .Columns(21).HeaderText = com5.Trim
+            End With
         End If
 
         If Printsplit = False Then

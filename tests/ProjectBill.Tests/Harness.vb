@@ -96,6 +96,59 @@ Public Module Harness
         Return seen
     End Function
 
+    ''' <summary>Rows of a query on the company database, or with program on the program database.</summary>
+    Public Function Rows(sql As String, Optional program As Boolean = False) As DataTable
+        Dim cn As New ADODB.Connection
+        cn.Open(If(program, ProjectBill.Module1.PGCON, ProjectBill.Module1.SITDAT))
+        Try
+            Return New BaseClass.BaseODBCIO(sql, cn).options.QueryDT
+        Finally
+            cn.Close()
+        End Try
+    End Function
+
+    ''' <summary>Clicks the button of a message box that reads text.</summary>
+    Public Sub Answer(f As Form, text As String)
+        f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
+    End Sub
+
+    ''' <summary>Raises a control's event as the user's keys, mouse or focus would (OnValidated, OnCellDoubleClick, …).</summary>
+    Public Sub Raise(c As Control, name As String, e As EventArgs)
+        c.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>
+    ''' A paste bill of every invoice of cust in October and November 2026, made as a user makes it:
+    ''' Paste > Paste Bill, New, the customer from the search, Save (not printed). Returns its number.
+    ''' </summary>
+    Public Function PasteBill(main As ProjectBill.FrmMain, cust As String) As String
+        main.PasteBillToolStripMenuItem.PerformClick()
+        Dim list = main.MdiChildren.OfType(Of ProjectBill.FrmBatchPaste).Last()
+        Modal(Sub() list.BtNew.PerformClick(),
+              Sub(f)
+                  If TypeOf f Is ProjectBill.FrmPasteBill Then
+                      Dim p = DirectCast(f, ProjectBill.FrmPasteBill)
+                      p.datefrom.Value = #10/1/2026# : p.dateto.Value = #11/30/2026#
+                      p.btnfind.PerformClick()
+                      For Each r As DataGridViewRow In p.Ck1.Rows
+                          r.Cells(7).Value = "True"
+                      Next
+                      p.btnsave1.PerformClick()
+                      p.Close()
+                  ElseIf TypeOf f Is ProjectBill.FrmCusSearch Then
+                      Dim s = DirectCast(f, ProjectBill.FrmCusSearch)
+                      For Each r As DataGridViewRow In s.datag2.Rows
+                          r.Selected = CStr(r.Cells(0).Value).Trim = cust
+                      Next
+                      s.btnselect.PerformClick()
+                  ElseIf MessageOf(f).Contains("ต้องการออกรายงาน") Then
+                      Answer(f, "No")
+                  End If
+              End Sub)
+        list.Close()
+        Return CStr(Rows("select ARID from TEMP_HEAD_AR order by ARID desc").Rows(0)(0)).Trim
+    End Function
+
     ''' <summary>The text a report preview shows, found in the window's viewer.</summary>
     Public Function ViewerText(f As Form) As String
         For Each c As Control In f.Controls

@@ -7,37 +7,16 @@ Imports ProjectBill
 ''' bill, posting, the cheque date and the reverse.
 ''' </summary>
 Public Class PasteBillTests
-    ''' <summary>Rows of a query on the company database (or, with pg, on the program database).</summary>
-    Private Function Rows(sql As String, Optional pg As Boolean = False) As DataTable
-        Dim cn As New ADODB.Connection
-        cn.Open(If(pg, Module1.PGCON, Module1.SITDAT))
-        Try
-            Return New BaseClass.BaseODBCIO(sql, cn).options.QueryDT
-        Finally
-            cn.Close()
-        End Try
-    End Function
-
     ''' <summary>Paste > Paste Bill: the list of billing notes.</summary>
     Private Function PasteList(main As FrmMain) As FrmBatchPaste
         main.PasteBillToolStripMenuItem.PerformClick()
         Return main.MdiChildren.OfType(Of FrmBatchPaste).Last
     End Function
 
-    ''' <summary>Clicks the button of a message box that reads text.</summary>
-    Private Sub Answer(f As Form, text As String)
-        f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
-    End Sub
-
     ''' <summary>A double-click on a grid's cell, as the grid raises it.</summary>
     Private Sub DoubleClick(g As DataGridView, row As Integer, col As Integer)
         g.CurrentCell = g.Rows(row).Cells(col)
-        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(col, row)})
-    End Sub
-
-    ''' <summary>Focus leaving a control: its Validated event.</summary>
-    Private Sub Leave(c As Control)
-        GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        Raise(g, "OnCellDoubleClick", New DataGridViewCellEventArgs(col, row))
     End Sub
 
     ''' <summary>On a bill: picks cust through the customer search, lists its October invoices, ticks those named.</summary>
@@ -103,7 +82,7 @@ Public Class PasteBillTests
         Modal(Sub() list.btnSave.PerformClick())
         Assert.Equal({two}, list.GV_show.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
         list.Ch_post.Checked = True
-        Leave(list.Ch_post)
+        Raise(list.Ch_post, "OnValidated", EventArgs.Empty)
         Dim shown = list.GV_show.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))).ToList
         Dim today = Date.Today.ToString("dd/MM/yyyy")
         Assert.Equal({"PASTE-00001|BK0001|Siam Trading Co., Ltd.", "PASTE-00002|BK0002|Riverside Foods Co., Ltd."}, shown.Select(Function(s) s.Substring(0, s.IndexOf(vbCr))))
@@ -258,7 +237,7 @@ Public Class PasteBillTests
                   If TypeOf f Is FrmPasteBill Then
                       Dim p = DirectCast(f, FrmPasteBill)
                       p.txtbillid.Text = bill
-                      Leave(p.txtbillid)
+                      Raise(p.txtbillid, "OnValidated", EventArgs.Empty)
                       opened.Add(Lines(p))
                       p.btnprint.PerformClick()
                       p.BtNew.PerformClick()
@@ -306,7 +285,7 @@ Public Class PasteBillTests
         Dim posted = Rows("select ARID, isnull(VPOST,0) from TEMP_HEAD_AR order by ARID").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray))
         Assert.Equal({full & "|1", empty & "|0"}, posted)
         list.Ch_post.Checked = True
-        Leave(list.Ch_post)
+        Raise(list.Ch_post, "OnValidated", EventArgs.Empty)
         Pick(list, full)
         Dim locked As New List(Of Boolean)
         Modal(Sub() list.BtOpen.PerformClick(),

@@ -2,27 +2,6 @@ Imports ProjectBill
 
 ''' <summary>Receipts: the list, a new receipt, print, open, delete, post and reverse.</summary>
 Public Class ReceiptTests
-    ''' <summary>Rows of a query on the company database, or on the program database.</summary>
-    Private Shared Function Rows(sql As String, Optional program As Boolean = False) As DataTable
-        Dim cn As New ADODB.Connection
-        cn.Open(If(program, Module1.PGCON, Module1.SITDAT))
-        Try
-            Return New BaseClass.BaseODBCIO(sql, cn).options.QueryDT
-        Finally
-            cn.Close()
-        End Try
-    End Function
-
-    ''' <summary>Clicks the button of a message box that bears the given text.</summary>
-    Private Shared Sub Click(f As Form, text As String)
-        f.Controls.OfType(Of Button).First(Function(b) b.Text = text).PerformClick()
-    End Sub
-
-    ''' <summary>Raises a control's event as the user's keys, mouse or focus would (OnValidated, OnKeyDown, …).</summary>
-    Private Shared Sub Raise(c As Control, name As String, e As EventArgs)
-        c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
-    End Sub
-
     ''' <summary>Ticks the grid rows whose invoice (cell 1) is one of those given.</summary>
     Private Shared Sub Tick(rb As FrmReceiptBill, ParamArray invoices() As String)
         For Each r As DataGridViewRow In rb.datag5.Rows
@@ -35,34 +14,12 @@ Public Class ReceiptTests
     End Function
 
     ''' <summary>
-    ''' A posted paste bill for one customer, made as a user makes it: Paste Bill > New, the
-    ''' customer from the search, the invoice dates, every invoice ticked, Save; then Post.
+    ''' A posted paste bill for one customer: Harness.PasteBill, then Post on the paste list.
     ''' </summary>
     Private Shared Function PostedPaste(main As FrmMain, cust As String) As String
+        Dim arid = PasteBill(main, cust)
         main.PasteBillToolStripMenuItem.PerformClick()
         Dim bp = main.MdiChildren.OfType(Of FrmBatchPaste).Last()
-        Modal(Sub() bp.BtNew.PerformClick(),
-              Sub(f)
-                  If TypeOf f Is FrmPasteBill Then
-                      Dim p = DirectCast(f, FrmPasteBill)
-                      p.datefrom.Value = #10/1/2026# : p.dateto.Value = #11/30/2026#
-                      p.btnfind.PerformClick()
-                      For Each r As DataGridViewRow In p.Ck1.Rows
-                          r.Cells(7).Value = "True"
-                      Next
-                      p.btnsave1.PerformClick()
-                      p.Close()
-                  ElseIf TypeOf f Is FrmCusSearch Then
-                      Dim s = DirectCast(f, FrmCusSearch)
-                      For Each r As DataGridViewRow In s.datag2.Rows
-                          r.Selected = CStr(r.Cells(0).Value).Trim = cust
-                      Next
-                      s.btnselect.PerformClick()
-                  ElseIf MessageOf(f).Contains("ต้องการออกรายงาน") Then
-                      Click(f, "No")
-                  End If
-              End Sub)
-        Dim arid = CStr(Rows("select ARID from TEMP_HEAD_AR order by ARID desc").Rows(0)(0)).Trim
         For Each r As DataGridViewRow In bp.GV_show.Rows
             If CStr(r.Cells(0).Value) = arid Then bp.GV_show.CurrentCell = r.Cells(1)
         Next
@@ -102,7 +59,7 @@ Public Class ReceiptTests
                       Tick(rb, invoices)
                       rb.btnSave.PerformClick()
                   End Sub,
-                  Sub(f) Click(f, "No"))
+                  Sub(f) Answer(f, "No"))
     End Sub
 
     Private Shared Sub Post(list As FrmBatchReceive, receipt As String)
@@ -135,7 +92,7 @@ Public Class ReceiptTests
                                      If TypeOf f Is FrmBillSearch Then
                                          DirectCast(f, FrmBillSearch).btnselect1.PerformClick()
                                      Else
-                                         Click(f, "No")
+                                         Answer(f, "No")
                                      End If
                                  End Sub)
             Assert.Equal(arid & " RC-00001 IN000101,IN000102,IN000103,CN000101", shown)
@@ -188,7 +145,7 @@ Public Class ReceiptTests
                               Next
                               s.btnselect.PerformClick()
                           Else
-                              Click(f, "No")
+                              Answer(f, "No")
                           End If
                       End Sub)
             Assert.Equal("รหัสลูกค้า BK0001 " & arid & " IN000101,IN000102,IN000103,CN000101", shown)

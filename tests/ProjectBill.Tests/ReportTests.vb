@@ -19,37 +19,6 @@ Public Class ReportTests
         Return seen
     End Function
 
-    ''' <summary>
-    ''' A paste bill for a customer's invoices of October and November 2026, dated 30/11/2026, made
-    ''' as a user does: Paste Bill list, New, find the customer, tick every invoice, save. (Its print
-    ''' question is answered Yes by Modal, so its own preview is closed too.)
-    ''' </summary>
-    Private Sub MakePasteBill(custId As String)
-        Dim list As New FrmBatchPaste
-        list.Show()
-        Modal(Sub() list.BtNew.PerformClick(),
-              Sub(f)
-                  If TypeOf f Is FrmPasteBill Then
-                      Dim p = DirectCast(f, FrmPasteBill)
-                      p.datefrom.Value = #10/1/2026# : p.dateto.Value = #11/30/2026#
-                      p.btnfind.PerformClick()
-                      p.dte1.Value = #11/30/2026#
-                      For Each r As DataGridViewRow In p.Ck1.Rows
-                          r.Cells(7).Value = True
-                      Next
-                      p.btnsave1.PerformClick()
-                      p.Close()
-                  ElseIf TypeOf f Is FrmCusSearch Then
-                      Dim s = DirectCast(f, FrmCusSearch)
-                      s.datag2.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value).Trim = custId).Selected = True
-                      s.btnselect.PerformClick()
-                  ElseIf ViewerText(f) IsNot Nothing Then
-                      f.Close()
-                  End If
-              End Sub)
-        list.Close()
-    End Sub
-
     ''' <summary>Asserts that the preview's text has each of the lines, whole.</summary>
     Private Sub AssertShows(text As String, ParamArray lines() As String)
         Dim shown = text.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
@@ -84,7 +53,7 @@ Public Class ReportTests
     <Fact>
     Public Sub InvoiceListByPasteBillingSearchesItsInvoicesAndPreviewsTheRanges()
         Dim main = OpenMain()
-        MakePasteBill("BK0002")
+        PasteBill(main, "BK0002")
         Dim scr = OpenScreen(Of FrmInvoiceList_P)(main, main.ReportInvoiceToolStripMenuItem)
         scr.Tx_cusFrom.Text = "BK0002"
         Modal(Sub() scr.Bt_InvFrom.PerformClick(), Sub(f) Pick(f, "IN000202"))

@@ -7,17 +7,6 @@ Imports ProjectBill
 ''' comments, help, child windows, background and exit.
 ''' </summary>
 Public Class SettingsTests
-    ''' <summary>The rows of a query on the database of the connection string.</summary>
-    Private Function Rows(sql As String, conStr As String) As DataTable
-        Dim cn As New ADODB.Connection
-        cn.Open(conStr)
-        Try
-            Return New BaseClass.BaseODBCIO(sql, cn).options.QueryDT
-        Finally
-            cn.Close()
-        End Try
-    End Function
-
     ''' <summary>The main window's child window of type T.</summary>
     Private Function Child(Of T As Form)(main As FrmMain) As T
         Return main.MdiChildren.OfType(Of T)().Last()
@@ -66,7 +55,7 @@ Public Class SettingsTests
 
         EnterCompany(db, "Second Company", "DEMO02")
         Assert.Empty(Modal(Sub() db.btnSave.PerformClick()))
-        Dim companies = Rows("select COMNAME, SERVER, DBNAME, PASTE_PREFIX, LOGIN from PJBILLFORMAT order by ID", Module1.PGCON)
+        Dim companies = Rows("select COMNAME, SERVER, DBNAME, PASTE_PREFIX, LOGIN from PJBILLFORMAT order by ID", True)
         Assert.Equal({"Demo Company", "Second Company"}, companies.Rows.Cast(Of DataRow).Select(Function(r) r("COMNAME").ToString))
         Assert.Equal("DEMO02", BaseClass.Encription.AES_Decrypt(companies.Rows(1)("DBNAME"), "ABCDEFG"))
         Assert.Equal("localhost", BaseClass.Encription.AES_Decrypt(companies.Rows(1)("SERVER"), "ABCDEFG"))
@@ -89,7 +78,7 @@ Public Class SettingsTests
         Assert.Contains("DB Accpac:[DEMO02]", main.ToolStripStatusLabel1.Text)
         Assert.Contains("DEMO02", Module1.SITDAT)
 
-        Dim cols = Rows("select TABLE_NAME, COLUMN_NAME from INFORMATION_SCHEMA.COLUMNS", Module1.SITDAT).Rows.Cast(Of DataRow)
+        Dim cols = Rows("select TABLE_NAME, COLUMN_NAME from INFORMATION_SCHEMA.COLUMNS").Rows.Cast(Of DataRow)
         Dim expected As New Dictionary(Of String, String) From {
             {"TEMP_HEAD_AR", "ARID DATEOPEN ADDNAME ADDDETAIL TERM COMMENT GROUPNAME DATECHQ VPOST COMMENT2 COMMENT3 COMMENT4 COMMENT5"},
             {"TEMP_DETAIL_AR", "ARID INVID TYPE POID DATEINV DUEDATE DESC1 VAT AMOUNTVAT AMOUNT AMOUNTDUE CUSTID CUSNAME PORTION"},
@@ -122,7 +111,7 @@ Public Class SettingsTests
         users.txtPassword.Text = "s3cret" : users.txtConfirm.Text = "s3cret"
         users.btnAdd.PerformClick()
         Assert.Equal("somchai", users.GV_USER.Rows(0).Cells(1).Value)
-        Dim stored = Rows("select PJBILLUSER.PASSWORD, LOGIN from PJBILLUSER, PJBILLFORMAT where PJBILLUSER.COMID = PJBILLFORMAT.ID", Module1.PGCON)
+        Dim stored = Rows("select PJBILLUSER.PASSWORD, LOGIN from PJBILLUSER, PJBILLFORMAT where PJBILLUSER.COMID = PJBILLFORMAT.ID", True)
         Assert.Equal("1", stored.Rows(0)("LOGIN").ToString)
         Assert.NotEqual("s3cret", stored.Rows(0)("PASSWORD").ToString)
 
@@ -185,7 +174,7 @@ Public Class SettingsTests
         com.btnUpdate.PerformClick()
         com.txtCom5.Text = "Note Z"
         Assert.Equal({"แก้ไขข้อมูลเรียบร้อยแล้ว"}, Modal(Sub() com.btnSave.PerformClick()))
-        Dim saved = Rows("select COM1, COM5 from CONFIG_COMMENT", Module1.SITDAT)
+        Dim saved = Rows("select COM1, COM5 from CONFIG_COMMENT")
         Assert.Equal(1, saved.Rows.Count)
         Assert.Equal("Note Z", saved.Rows(0)("COM5").ToString.Trim)
 
@@ -212,8 +201,8 @@ Public Class SettingsTests
               End Sub)
         Assert.Equal({"Note A", "Note B", "Note C", "Note D", "Note Z"}, headers)
         Assert.Equal("PB0007", billId)
-        Assert.Equal(1, Rows("select ARID from TEMP_HEAD_AR where ARID = 'PB0007'", Module1.SITDAT).Rows.Count)
-        Assert.Equal("8", Rows("select PASTE_NEXT from PJBILLFORMAT", Module1.PGCON).Rows(0)(0).ToString)
+        Assert.Equal(1, Rows("select ARID from TEMP_HEAD_AR where ARID = 'PB0007'").Rows.Count)
+        Assert.Equal("8", Rows("select PASTE_NEXT from PJBILLFORMAT", True).Rows(0)(0).ToString)
 
         main.ReceiptBillToolStripMenuItem.PerformClick()
         Dim numbers As String() = Nothing
