@@ -38,10 +38,11 @@ Public Class FrmConfigUser
         lblCompany.Text = "บริษัท : " & cscom
         Dim cn As New ADODB.Connection
         cn.Open(PGCON)
-        Dim dt As DataTable = New BaseODBCIO("select isnull(LOGIN,0) as LOGIN from PJBILLFORMAT where ID='" & ComID & "'", cn).options.QueryDT
+        ' Rows are picked from the tables here, so the SQL carries no value.
+        Dim found() As DataRow = New BaseODBCIO("select ID, isnull(LOGIN,0) as LOGIN from PJBILLFORMAT", cn).options.QueryDT.Select("ID = " & ComID)
         cn.Close()
         Loading = True
-        chkLogin.Checked = (dt.Rows.Count > 0 AndAlso dt.Rows(0)("LOGIN").ToString = "1")
+        chkLogin.Checked = (found.Length > 0 AndAlso found(0)("LOGIN").ToString = "1")
         Loading = False
         LoadUsers("")
     End Sub
@@ -52,12 +53,12 @@ Public Class FrmConfigUser
     Private Sub LoadUsers(ByVal SelectUser As String)
         Dim cn As New ADODB.Connection
         cn.Open(PGCON)
-        Dim dt As DataTable = New BaseODBCIO("select ID, USERNAME, FULLNAME from PJBILLUSER where COMID='" & ComID & "' order by USERNAME", cn).options.QueryDT
+        Dim dt() As DataRow = New BaseODBCIO("select ID, COMID, USERNAME, FULLNAME from PJBILLUSER order by USERNAME", cn).options.QueryDT.Select("COMID = " & ComID)
         cn.Close()
         GV_USER.Rows.Clear()
-        For i As Integer = 0 To dt.Rows.Count - 1
-            GV_USER.Rows.Add(New String() {dt.Rows(i)("ID").ToString, dt.Rows(i)("USERNAME").ToString.Trim, dt.Rows(i)("FULLNAME").ToString.Trim})
-            If String.Equals(dt.Rows(i)("USERNAME").ToString.Trim, SelectUser, StringComparison.OrdinalIgnoreCase) Then GV_USER.CurrentCell = GV_USER.Rows(i).Cells(1)
+        For i As Integer = 0 To dt.Length - 1
+            GV_USER.Rows.Add(New String() {dt(i)("ID").ToString, dt(i)("USERNAME").ToString.Trim, dt(i)("FULLNAME").ToString.Trim})
+            If String.Equals(dt(i)("USERNAME").ToString.Trim, SelectUser, StringComparison.OrdinalIgnoreCase) Then GV_USER.CurrentCell = GV_USER.Rows(i).Cells(1)
         Next
         If GV_USER.Rows.Count = 0 Then
             txtUser.Text = ""

@@ -57,11 +57,12 @@ Public Class FrmDBconfig
     Private Sub LoadRow(ByVal ID As Integer)
         Dim cn As New ADODB.Connection
         cn.Open(PGCON)
-        Dim dt As DataTable = New BaseODBCIO("select * from PJBILLFORMAT where ID='" & ID & "'", cn).options.QueryDT
+        ' The row is picked from the table here, so the SQL carries no value.
+        Dim found() As DataRow = New BaseODBCIO("select * from PJBILLFORMAT", cn).options.QueryDT.Select("ID = " & ID)
         cn.Close()
-        If dt.Rows.Count = 0 Then Exit Sub
+        If found.Length = 0 Then Exit Sub
         EditID = ID
-        With dt.Rows(0)
+        With found(0)
             txtComName.Text = .Item("COMNAME").ToString.Trim
             txtServerName.Text = Encription.AES_Decrypt(.Item("SERVER").ToString, "ABCDEFG")
             txtDBName.Text = Encription.AES_Decrypt(.Item("DBNAME").ToString, "ABCDEFG")

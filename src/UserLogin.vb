@@ -19,23 +19,24 @@ Public Class UserLogin
         FrmConfigUser.LoadScriptUser(ConStr)
         Dim cn As New ADODB.Connection
         cn.Open(ConStr)
-        Dim dt As DataTable = New BaseODBCIO("select COMNAME from PJBILLFORMAT where ID='" & LoginComID & "'", cn).options.QueryDT
+        ' Rows are picked from the tables here, so the SQL carries no value.
+        Dim found() As DataRow = New BaseODBCIO("select ID, COMNAME from PJBILLFORMAT", cn).options.QueryDT.Select("ID = " & LoginComID)
         cn.Close()
-        If dt.Rows.Count > 0 Then lblCompany.Text = "บริษัท : " & dt.Rows(0)("COMNAME").ToString.Trim
+        If found.Length > 0 Then lblCompany.Text = "บริษัท : " & found(0)("COMNAME").ToString.Trim
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim cn As New ADODB.Connection
         cn.Open(ConStr)
-        Dim dt As DataTable = New BaseODBCIO("select USERNAME, PASSWORD, FULLNAME from PJBILLUSER where COMID='" & LoginComID & "'", cn).options.QueryDT
+        Dim dt() As DataRow = New BaseODBCIO("select COMID, USERNAME, PASSWORD, FULLNAME from PJBILLUSER", cn).options.QueryDT.Select("COMID = " & LoginComID)
         cn.Close()
         ' User names are matched without regard to case, as SQL Server compares them; passwords
         ' exactly.
-        For i As Integer = 0 To dt.Rows.Count - 1
-            If String.Equals(dt.Rows(i)("USERNAME").ToString.Trim, txtUser.Text.Trim, StringComparison.OrdinalIgnoreCase) AndAlso _
-                Encription.AES_Decrypt(dt.Rows(i)("PASSWORD").ToString, "ABCDEFG") = txtPassword.Text Then
-                UserLoginname = dt.Rows(i)("USERNAME").ToString.Trim
-                UserName = dt.Rows(i)("FULLNAME").ToString.Trim
+        For i As Integer = 0 To dt.Length - 1
+            If String.Equals(dt(i)("USERNAME").ToString.Trim, txtUser.Text.Trim, StringComparison.OrdinalIgnoreCase) AndAlso _
+                Encription.AES_Decrypt(dt(i)("PASSWORD").ToString, "ABCDEFG") = txtPassword.Text Then
+                UserLoginname = dt(i)("USERNAME").ToString.Trim
+                UserName = dt(i)("FULLNAME").ToString.Trim
                 If UserName = "" Then UserName = UserLoginname
                 Me.DialogResult = Windows.Forms.DialogResult.Yes
                 Exit Sub
