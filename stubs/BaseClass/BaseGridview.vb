@@ -1,7 +1,11 @@
 ' Replacement for the maker's library BaseClass, written from its callers: BaseGridview is the
-' DataGridView of the program's forms, with the settings their designers give it.
+' DataGridView of the program's forms, with the settings their designers give it. Where Mono's grid
+' differs from .NET's, it gives the forms what .NET's does: a check box holding the text "True" or
+' "False" shows and toggles as ticked or unticked, and CellValidated finds the edited value in the
+' cell (Mono raises it before storing that value, then stores it over what the handlers set).
 Imports System.Drawing
 Imports System.Windows.Forms
+Imports System.Windows.Forms.VisualStyles
 
 ''' <summary>
 ''' A DataGridView that can number its rows (UseRowCount), tint every other row (UseRowColor; a
@@ -14,6 +18,8 @@ Public Class BaseGridview
 
     Private ReadOnly EditedCells As New HashSet(Of DataGridViewCell)
     Private BeginValue As String = ""
+    Private ValidatedCell As DataGridViewCell
+    Private ValidatedValue As Object
     Private _useRowColor As Boolean
     Private _useRowCount As Boolean
     Private _visualStyleCell As Boolean = True
@@ -106,12 +112,30 @@ Public Class BaseGridview
         If IsCurrentCellInEditMode AndAlso TypeOf CurrentCell Is DataGridViewCheckBoxCell Then EndEdit()
     End Sub
 
+    ''' <summary>A check box holding "True" or "False" is toggled from that state, as a Boolean.</summary>
     Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
         MyBase.OnCellBeginEdit(e)
-        If Not e.Cancel Then BeginValue = Convert.ToString(Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+        If e.Cancel Then Return
+        Dim cell As DataGridViewCell = Rows(e.RowIndex).Cells(e.ColumnIndex)
+        BeginValue = Convert.ToString(cell.Value)
+        Dim ticked As Boolean
+        If TypeOf cell Is DataGridViewCheckBoxCell AndAlso TypeOf cell.Value Is String AndAlso Boolean.TryParse(CStr(cell.Value), ticked) Then cell.Value = ticked
+    End Sub
+
+    ''' <summary>The edited value is in the cell when CellValidated is raised; what the handlers
+    ''' leave there is the cell's value after the edit.</summary>
+    Protected Overrides Sub OnCellValidated(ByVal e As DataGridViewCellEventArgs)
+        Dim cell As DataGridViewCell = If(IsCurrentCellInEditMode, CurrentCell, Nothing)
+        If cell IsNot Nothing AndAlso (cell.RowIndex <> e.RowIndex OrElse cell.ColumnIndex <> e.ColumnIndex) Then cell = Nothing
+        If cell IsNot Nothing Then cell.Value = cell.ParseFormattedValue(cell.EditedFormattedValue, cell.InheritedStyle, Nothing, Nothing)
+        MyBase.OnCellValidated(e)
+        ValidatedCell = cell
+        If cell IsNot Nothing Then ValidatedValue = cell.Value
     End Sub
 
     Protected Overrides Sub OnCellEndEdit(ByVal e As DataGridViewCellEventArgs)
+        If ValidatedCell IsNot Nothing AndAlso ValidatedCell.RowIndex = e.RowIndex AndAlso ValidatedCell.ColumnIndex = e.ColumnIndex Then ValidatedCell.Value = ValidatedValue
+        ValidatedCell = Nothing
         MyBase.OnCellEndEdit(e)
         If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
         Dim numberColumn As DataGridViewNumber = TryCast(Columns(e.ColumnIndex), DataGridViewNumber)
@@ -122,16 +146,23 @@ Public Class BaseGridview
         InvalidateRow(e.RowIndex)
     End Sub
 
-    ''' <summary>A marked cell is drawn as usual with a small triangle in its top right corner.</summary>
+    ''' <summary>A marked cell is drawn as usual with a small triangle in its top right corner; a
+    ''' check box holding "True" or "False" is drawn ticked or unticked.</summary>
     Protected Overrides Sub OnCellPainting(ByVal e As DataGridViewCellPaintingEventArgs)
         MyBase.OnCellPainting(e)
-        If e.Handled OrElse EditedCells.Count = 0 OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
-        If Not EditedCells.Contains(Rows(e.RowIndex).Cells(e.ColumnIndex)) Then Return
-        e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+        If e.Handled OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+        Dim ticked As Boolean
+        Dim textTick As Boolean = TypeOf Rows(e.RowIndex).Cells(e.ColumnIndex) Is DataGridViewCheckBoxCell AndAlso TypeOf e.Value Is String AndAlso Boolean.TryParse(CStr(e.Value), ticked)
+        Dim marked As Boolean = EditedCells.Count > 0 AndAlso EditedCells.Contains(Rows(e.RowIndex).Cells(e.ColumnIndex))
+        If Not textTick AndAlso Not marked Then Return
+        e.Paint(e.ClipBounds, If(textTick, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground, DataGridViewPaintParts.All))
         Dim r As Rectangle = e.CellBounds
-        Using b As New SolidBrush(Color.OrangeRed)
-            e.Graphics.FillPolygon(b, New Point() {New Point(r.Right - 8, r.Top + 1), New Point(r.Right - 2, r.Top + 1), New Point(r.Right - 2, r.Top + 7)})
-        End Using
+        If textTick Then CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(r.X + (r.Width - 13) \ 2, r.Y + (r.Height - 13) \ 2), If(ticked, CheckBoxState.CheckedNormal, CheckBoxState.UncheckedNormal))
+        If marked Then
+            Using b As New SolidBrush(Color.OrangeRed)
+                e.Graphics.FillPolygon(b, New Point() {New Point(r.Right - 8, r.Top + 1), New Point(r.Right - 2, r.Top + 1), New Point(r.Right - 2, r.Top + 7)})
+            End Using
+        End If
         e.Handled = True
     End Sub
 End Class

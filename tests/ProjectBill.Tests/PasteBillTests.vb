@@ -262,6 +262,44 @@ Public Class PasteBillTests
         main.Dispose()
     End Sub
 
+    ''' <summary>Whether a grid's check box is drawn ticked: dark pixels in the middle of its box.</summary>
+    Private Function DrawnTicked(g As DataGridView, row As Integer, col As Integer) As Boolean
+        Using bmp As New Drawing.Bitmap(g.Width, g.Height)
+            g.DrawToBitmap(bmp, New Drawing.Rectangle(0, 0, g.Width, g.Height))
+            Dim r = g.GetCellDisplayRectangle(col, row, False)
+            Dim near = Enumerable.Range(-3, 7)
+            Return near.Any(Function(dx) near.Any(Function(dy) bmp.GetPixel(r.X + r.Width \ 2 + dx, r.Y + r.Height \ 2 + dy).GetBrightness() < 0.5))
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' A saved bill opened from the list shows each of its lines ticked; a click on a tick unticks
+    ''' the line and clears its colour.
+    ''' </summary>
+    <Fact>
+    Public Sub SavedBillOpensWithItsLinesTickedAndAClickUnticksOne()
+        Dim main = OpenMain()
+        Dim list = PasteList(main)
+        Pick(list, NewBill(list, "BK0001", "IN000101", "IN000102"))
+        Dim ticked As New List(Of Boolean)
+        Dim after As Object = Nothing, colour As Drawing.Color
+        Modal(Sub() list.BtOpen.PerformClick(),
+              Sub(f)
+                  Dim p = DirectCast(f, FrmPasteBill)
+                  ticked.Add(DrawnTicked(p.Ck1, 0, 7)) : ticked.Add(DrawnTicked(p.Ck1, 1, 7))
+                  p.Ck1.CurrentCell = p.Ck1.Rows(0).Cells(7)
+                  Raise(p.Ck1, "OnCellContentClick", New DataGridViewCellEventArgs(7, 0))
+                  ticked.Add(DrawnTicked(p.Ck1, 0, 7))
+                  after = p.Ck1.Rows(0).Cells(7).Value
+                  colour = p.Ck1.Rows(0).DefaultCellStyle.BackColor
+                  p.Close()
+              End Sub)
+        Assert.Equal({True, True, False}, ticked)
+        Assert.Equal(False, after)
+        Assert.Equal(Drawing.Color.White, colour)
+        main.Dispose()
+    End Sub
+
     ''' <summary>
     ''' Post on the list posts the chosen bill and refuses one without invoices; a posted bill
     ''' then opens read-only.

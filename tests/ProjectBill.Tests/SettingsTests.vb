@@ -217,6 +217,30 @@ Public Class SettingsTests
     End Sub
 
     ''' <summary>
+    ''' Set Format ID, edited as a user types into its grid: a Next Number that is not a number gives
+    ''' back the old one, which is what Save stores; a new Length re-pads the Next Number.
+    ''' </summary>
+    <Fact>
+    Public Sub SetFormatIdRefusesANonNumberAndRepadsOnANewLength()
+        Dim main = OpenMain()
+        main.ToolStripMenuItem1.PerformClick()
+        Dim fmt = Child(Of FrmConfig)(main)
+        Dim type = Sub(col As Integer, text As String)
+                       fmt.GV_BASE.CurrentCell = fmt.GV_BASE.Rows(0).Cells(col)
+                       Raise(fmt.GV_BASE, "OnCellClick", New DataGridViewCellEventArgs(col, 0))
+                       fmt.GV_BASE.EditingControl.Text = text
+                       fmt.GV_BASE.CurrentCell = fmt.GV_BASE.Rows(0).Cells(2)
+                   End Sub
+        type(3, "abc")
+        Assert.Equal("00001", fmt.GV_BASE.Rows(0).Cells(3).Value)
+        Assert.Equal({"Save Sucess!"}, Modal(Sub() fmt.btnSave.PerformClick()))
+        Assert.Equal(1, CInt(Rows("select PASTE_NEXT from PJBILLFORMAT", True).Rows(0)(0)))
+        type(1, "4")
+        Assert.Equal("0001", fmt.GV_BASE.Rows(0).Cells(3).Value)
+        main.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' Help opens the manual named by its menu item from HELP beside the program; the Windows menu
     ''' lays out, minimises, maximises and closes the child windows; an image dropped on the main
     ''' window becomes its background, and again at the next start; Exit asks before closing.
