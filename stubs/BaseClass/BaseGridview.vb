@@ -119,8 +119,13 @@ Public Class BaseGridview
         Dim cell As DataGridViewCell = Rows(e.RowIndex).Cells(e.ColumnIndex)
         BeginValue = Convert.ToString(cell.Value)
         Dim ticked As Boolean
-        If TypeOf cell Is DataGridViewCheckBoxCell AndAlso TypeOf cell.Value Is String AndAlso Boolean.TryParse(CStr(cell.Value), ticked) Then cell.Value = ticked
+        If IsTextTick(cell, cell.Value, ticked) Then cell.Value = ticked
     End Sub
+
+    ''' <summary>Whether cell is a check box and value the text "True" or "False"; ticked tells which.</summary>
+    Private Shared Function IsTextTick(ByVal cell As DataGridViewCell, ByVal value As Object, ByRef ticked As Boolean) As Boolean
+        Return TypeOf cell Is DataGridViewCheckBoxCell AndAlso TypeOf value Is String AndAlso Boolean.TryParse(CStr(value), ticked)
+    End Function
 
     ''' <summary>The edited value is in the cell when CellValidated is raised; what the handlers
     ''' leave there is the cell's value after the edit.</summary>
@@ -152,7 +157,7 @@ Public Class BaseGridview
         MyBase.OnCellPainting(e)
         If e.Handled OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
         Dim ticked As Boolean
-        Dim textTick As Boolean = TypeOf Rows(e.RowIndex).Cells(e.ColumnIndex) Is DataGridViewCheckBoxCell AndAlso TypeOf e.Value Is String AndAlso Boolean.TryParse(CStr(e.Value), ticked)
+        Dim textTick As Boolean = IsTextTick(Rows(e.RowIndex).Cells(e.ColumnIndex), e.Value, ticked)
         Dim marked As Boolean = EditedCells.Count > 0 AndAlso EditedCells.Contains(Rows(e.RowIndex).Cells(e.ColumnIndex))
         If Not textTick AndAlso Not marked Then Return
         e.Paint(e.ClipBounds, If(textTick, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground, DataGridViewPaintParts.All))
