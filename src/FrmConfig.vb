@@ -33,8 +33,11 @@ Public Class FrmConfig
 
         strUpdate &= " where ID ='" & ComID & "' " & Environment.NewLine
         strUpdate &= " end " & Environment.NewLine
-        cnn.Execute(strUpdate)
-        cnn.Close()
+        Try
+            cnn.Execute(strUpdate)
+        Finally
+            cnn.Close()
+        End Try
     End Sub
     Public Sub savesus()
         Dim cnn As ADODB.Connection = New ADODB.Connection
@@ -47,8 +50,11 @@ Public Class FrmConfig
         strUpdate &= " VATSUS ='" & Trim(Me.chVATSUS.Text).Replace("'", "''") & "' " & Environment.NewLine
         strUpdate &= " where ID ='" & ComID & "' " & Environment.NewLine
         strUpdate &= " end " & Environment.NewLine
-        cnn.Execute(strUpdate)
-        cnn.Close()
+        Try
+            cnn.Execute(strUpdate)
+        Finally
+            cnn.Close()
+        End Try
     End Sub
     Public Sub savereceipt()
         Dim cnn As ADODB.Connection = New ADODB.Connection
@@ -63,8 +69,11 @@ Public Class FrmConfig
 
         strUpdate &= " where ID ='" & ComID & "' " & Environment.NewLine
         strUpdate &= " end " & Environment.NewLine
-        cnn.Execute(strUpdate)
-        cnn.Close()
+        Try
+            cnn.Execute(strUpdate)
+        Finally
+            cnn.Close()
+        End Try
     End Sub
     Public Sub savereceiptVAT()
         Dim cnn As ADODB.Connection = New ADODB.Connection
@@ -79,8 +88,11 @@ Public Class FrmConfig
 
         strUpdate &= " where ID ='" & ComID & "' " & Environment.NewLine
         strUpdate &= " end " & Environment.NewLine
-        cnn.Execute(strUpdate)
-        cnn.Close()
+        Try
+            cnn.Execute(strUpdate)
+        Finally
+            cnn.Close()
+        End Try
     End Sub
     Private Sub Form11_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim cls As New Cls_api(Application.StartupPath & "\\FMSCONN.ini")
@@ -95,6 +107,7 @@ Public Class FrmConfig
             ' With no format row for this company, the grid stays empty and the authority list is
             ' not filled.
             If dt.Rows.Count = 0 Then
+                cnnexecute.Close()
                 Return
             End If
             Dim VATSUS As String = dt.Rows(0)("VATSUS").ToString
@@ -154,7 +167,7 @@ Public Class FrmConfig
 
     ''' <summary>
     ''' Each save opens its own connection and commits on its own. If a later save throws, earlier
-    ''' ones stay written, the error is only logged, and no message is shown.
+    ''' ones stay written; the error is logged and shown.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim cnn As New ADODB.Connection
@@ -169,6 +182,7 @@ Public Class FrmConfig
             MessageBox.Show("Save Sucess!", "Info", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             wr.writefile(Application.StartupPath.ToString() & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", DateTime.Now.ToString() & "from11(Save) " & ex.Source + ":" + ex.Message)
+            MessageBox.Show("Save Fail!" & Environment.NewLine & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -231,7 +245,7 @@ Public Class FrmConfig
             ' 42 with length 6 becomes "000042".
             GV_BASE.Rows(e.RowIndex).Cells(3).Value = RunningFormat(GV_BASE.Rows(e.RowIndex).Cells(3).Value, GV_BASE.Rows(e.RowIndex).Cells(1).Value)
         ElseIf e.ColumnIndex = 2 Then
-            If CurValue.Trim = "" Then
+            If Trim(CurValue) = "" Then
                 GV_BASE.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = OldValue
             End If
         ElseIf e.ColumnIndex = 3 Then

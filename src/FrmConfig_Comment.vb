@@ -43,12 +43,13 @@ Public Class FrmConfig_Comment
             txtCom4.Text = sCom4.Trim()
             txtCom5.Text = sCom5.Trim()
 
-            ' Boxes stay read-only until btnUpdate unlocks them.
+            ' Boxes stay read-only until btnUpdate unlocks them. The row exists, so Save updates it.
             txtCom1.Enabled = False
             txtCom2.Enabled = False
             txtCom3.Enabled = False
             txtCom4.Enabled = False
             txtCom5.Enabled = False
+            sStatus = "Update"
 
 
         Catch ex As Exception
@@ -62,6 +63,11 @@ Public Class FrmConfig_Comment
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
+    End Sub
+
+    ' Save, or a Load that finds the table empty, leaves CC open; it is closed with the form.
+    Private Sub FrmConfig_Comment_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If CC.State = ADODB.ObjectStateEnum.adStateOpen Then CC.Close()
     End Sub
 
     ''' <summary>
@@ -94,8 +100,8 @@ Public Class FrmConfig_Comment
             If CC.State <> ADODB.ObjectStateEnum.adStateOpen Then CC.Open(SITDAT)
 
 
-            ' sStatus is set only by btnUpdate and never cleared, so after Update is pressed every
-            ' later Save updates.
+            ' sStatus is set by btnUpdate, by Load when it finds the row and by the first insert,
+            ' and never cleared, so once the row exists every later Save updates.
             If sStatus = "Update" Then
                 ' This statement has no WHERE clause, so every row in CONFIG_COMMENT gets the same
                 ' five values.
@@ -110,8 +116,7 @@ Public Class FrmConfig_Comment
 
                 MessageBox.Show("แก้ไขข้อมูลเรียบร้อยแล้ว", "ประมวลผล...", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                ' Reached whenever Update was not pressed, even if Load found a row, so each such
-                ' Save adds another row.
+                ' Reached only while the table has no row, so the first Save adds it.
                 strsql = ("insert into CONFIG_COMMENT (COM1,COM2,COM3,COM4,COM5) values " & _
                            "('" & SqlText(sCom1) & "'," & _
                            "'" & SqlText(sCom2) & "'," & _
@@ -119,6 +124,7 @@ Public Class FrmConfig_Comment
                            "'" & SqlText(sCom4) & "'," & _
                            "'" & SqlText(sCom5) & "')")
                 CC.Execute(strsql)
+                sStatus = "Update"
 
                 txtCom1.Enabled = False
                 txtCom2.Enabled = False
@@ -132,6 +138,7 @@ Public Class FrmConfig_Comment
 
         Catch ex As Exception
             wr.writefile(Application.StartupPath.ToString & "\\", "log" & DateTime.Today.Year & DateTime.Today.Month & DateTime.Today.Day & ".txt", DateTime.Now.ToString & " " & "Save_Config_Comment " & ex.Source & ":" & ex.Message)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

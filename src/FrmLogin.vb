@@ -43,7 +43,14 @@ Public Class FrmLogin
                 DBNAME = BaseClass.Encription.AES_Decrypt(F.GetPrivateProfileString("CONNECTION", "DBNAME", "0"), "ABCDEFG")
                 SERVER = BaseClass.Encription.AES_Decrypt(F.GetPrivateProfileString("CONNECTION", "SERVER", "0"), "ABCDEFG")
                 PGCON = "Provider=SQLOLEDB.1;Password=" & PASWORD & ";Persist Security Info=True;User ID= " & USERID & ";Initial Catalog=" & DBNAME & ";Data Source=" & SERVER & ";Connection Timeout=5;"
-                CN0.Open(PGCON)
+                Try
+                    CN0.Open(PGCON)
+                Catch ex1 As Exception
+                    ' Still no connection, for example the server went down: the config dialog
+                    ' is shown again.
+                    Call ShowComName()
+                    Exit Sub
+                End Try
             Else
                 Application.Exit()
                 Exit Sub
@@ -113,6 +120,7 @@ Public Class FrmLogin
             Dim CN2 As New ADODB.Connection
             CN2.Open(PGCON)
             DT = New BaseODBCIO("select * from PJBILLFORMAT where ID='" & ComDT.Rows(cbmbo1.SelectedIndex - 1)("ID") & "'", CN2).options.QueryDT
+            CN2.Close()
 
             ' A LOGIN value of "1" requires the user login dialog, and cancelling it aborts. Any
             ' other value logs in as admin under the machine name.

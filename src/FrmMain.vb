@@ -369,6 +369,7 @@ Public Class FrmMain
                     Application.Exit()
                 End If
             End Try
+            cn_PG.Close()
 
 
 
@@ -445,7 +446,12 @@ Public Class FrmMain
             fc &= " end " & Environment.NewLine
             ' Runs on the cn opened for the connection check, not on a fresh connection like the
             ' table methods.
-            cn.Execute(fc)
+            Try
+                cn.Execute(fc)
+            Catch ex2 As Exception
+                If cn.State = 1 Then cn.Close()
+                Throw
+            End Try
 
             ' The title shows Major.Minor.Build from the assembly version.
             Me.Text = " Program Paste Bill and Receipt Bill " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build
@@ -498,15 +504,14 @@ Public Class FrmMain
             Dim h As Integer
             w = orgImg.Width
             h = orgImg.Height
-            ' Height is checked first. Width shrinks by the same number of pixels the height lost,
-            ' so the result is not proportional: 1200x1000 in an 800-high area gives 1000x800. The
-            ' width branch runs only when the height already fits.
+            ' Height is checked first, and the other side shrinks in proportion: 1200x1000 in an
+            ' 800-high area gives 960x800. The width branch runs only when the height already fits.
             If orgImg.Height > Screen.PrimaryScreen.WorkingArea.Height Then
                 h = Screen.PrimaryScreen.WorkingArea.Height
-                w = orgImg.Width - (orgImg.Height - h)
+                w = orgImg.Width * h / orgImg.Height
             ElseIf orgImg.Width > Screen.PrimaryScreen.WorkingArea.Width Then
                 w = Screen.PrimaryScreen.WorkingArea.Width
-                h = orgImg.Height - (orgImg.Width - w)
+                h = orgImg.Height * w / orgImg.Width
             Else
             End If
             NewImg = New System.Drawing.Bitmap(w, h)
@@ -514,6 +519,7 @@ Public Class FrmMain
             graph = System.Drawing.Graphics.FromImage(NewImg)
             ' Drawing one pixel past each edge is clipped to the bitmap size.
             graph.DrawImage(orgImg, 0, 0, NewImg.Width + 1, NewImg.Height + 1)
+            graph.Dispose()
             ' A separate copy is assigned so NewImg can be disposed below without clearing the
             ' background.
             Me.BackgroundImage = New Bitmap(NewImg)
@@ -709,16 +715,17 @@ Public Class FrmMain
         h = orgImg.Height
         If orgImg.Height > Screen.PrimaryScreen.WorkingArea.Height Then
             h = Screen.PrimaryScreen.WorkingArea.Height
-            w = orgImg.Width - (orgImg.Height - h)
+            w = orgImg.Width * h / orgImg.Height
         ElseIf orgImg.Width > Screen.PrimaryScreen.WorkingArea.Width Then
             w = Screen.PrimaryScreen.WorkingArea.Width
-            h = orgImg.Height - (orgImg.Width - w)
+            h = orgImg.Height * w / orgImg.Width
         Else
         End If
         NewImg = New System.Drawing.Bitmap(w, h)
         Dim graph As System.Drawing.Graphics
         graph = System.Drawing.Graphics.FromImage(NewImg)
         graph.DrawImage(orgImg, 0, 0, NewImg.Width + 1, NewImg.Height + 1)
+        graph.Dispose()
         Me.BackgroundImage = New Bitmap(NewImg)
         Dim ms As New MemoryStream()
         NewImg.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
@@ -738,6 +745,7 @@ Public Class FrmMain
             Dim ofile As Object = e.Data.GetData(DataFormats.FileDrop)
             Dim ifilename As String = ofile(0)
             Dim img As Image = Image.FromFile(ifilename)
+            img.Dispose()
             e.Effect = DragDropEffects.Copy
         Catch ex As Exception
             e.Effect = DragDropEffects.None

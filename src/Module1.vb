@@ -37,6 +37,8 @@ Module Module1
         Dim _WidthToolTip As Integer
 
         Try
+            ' The hint is released with the control it points at.
+            AddHandler CType(_obj, System.Windows.Forms.Control).Disposed, AddressOf oToolTip.Dispose
             With oToolTip
                 .IsBalloon = True
                 .ShowAlways = True
@@ -210,7 +212,10 @@ Module Module1
         ElseIf System.Globalization.DateTimeFormatInfo.CurrentInfo.NativeCalendarName = "" Then
             SetCulture = Date.Parse(Value, New System.Globalization.CultureInfo("th-TH"))
         End If
-        SetCulture = Date.Parse(Value, New System.Globalization.CultureInfo("th-TH"))
+        ' Value's day, month, year and time as written in culture CFROM are read in culture CTO:
+        ' 15 December 2026 from "th-TH" (15/12/2569) to "en-US" gives 15 December 2569, and the
+        ' same culture on both sides gives Value back.
+        SetCulture = Date.ParseExact(Value.ToString("dd/MM/yyyy HH:mm:ss", New System.Globalization.CultureInfo(CFROM)), "dd/MM/yyyy HH:mm:ss", New System.Globalization.CultureInfo(CTO))
     End Function
     ''' <summary>
     ''' Reads Value in exactly Format1 and rewrites it in Format2, for example from "dd/MM/yyyy" to
