@@ -241,6 +241,57 @@ Public Class SettingsTests
     End Sub
 
     ''' <summary>
+    ''' Set Format ID gives back the prefix of a cell the user cleared (Windows Forms then leaves
+    ''' Nothing in it), and tells the user when a save fails because the program database is down.
+    ''' </summary>
+    <Fact>
+    Public Sub SetFormatIdGivesBackAClearedPrefixAndShowsAFailedSave()
+        Dim main = OpenMain()
+        main.ToolStripMenuItem1.PerformClick()
+        Dim fmt = Child(Of FrmConfig)(main)
+        Raise(fmt.GV_BASE, "OnCellBeginEdit", New DataGridViewCellCancelEventArgs(2, 0))
+        fmt.GV_BASE.Rows(0).Cells(2).Value = Nothing
+        Raise(fmt.GV_BASE, "OnCellValidated", New DataGridViewCellEventArgs(2, 0))
+        Assert.Equal("PASTE-", fmt.GV_BASE.Rows(0).Cells(2).Value)
+
+        Dim db = Path.Combine(Environment.GetEnvironmentVariable("PROJECTBILL_SQLSERVERS"), "localhost", "PJBILL.db")
+        File.Move(db, db & ".down")
+        Dim seen = Modal(Sub() fmt.btnSave.PerformClick())
+        File.Move(db & ".down", db)
+        Assert.Single(seen)
+        Assert.StartsWith("Save Fail!", seen(0))
+        main.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' An image taller than the screen, and narrower than its excess height, dropped on the main
+    ''' window becomes its background, shrunk to the screen's height.
+    ''' </summary>
+    <Fact>
+    Public Sub ATallNarrowImageDroppedBecomesTheBackground()
+        Dim main = OpenMain()
+        Dim image = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+        Try
+            Dim high = Screen.PrimaryScreen.WorkingArea.Height
+            Using bmp As New Bitmap(20, high + 100)
+                Using g = Graphics.FromImage(bmp) : g.Clear(Color.FromArgb(255, 0, 128, 255)) : End Using
+                bmp.Save(image, Imaging.ImageFormat.Png)
+            End Using
+            Dim drag As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {image}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+            GetType(Form).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {drag})
+            Dim shown = DirectCast(main.BackgroundImage, Bitmap)
+            Assert.Equal(high, shown.Height)
+            Assert.Equal(Color.FromArgb(255, 0, 128, 255), shown.GetPixel(5, high \ 2))
+        Finally
+            main.Dispose()
+            For Each f In Directory.GetFiles(Application.StartupPath, "tmpBackgroundImage.*")
+                File.Delete(f)
+            Next
+            File.Delete(image)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Help opens the manual named by its menu item from HELP beside the program; the Windows menu
     ''' lays out, minimises, maximises and closes the child windows; an image dropped on the main
     ''' window becomes its background, and again at the next start; Exit asks before closing.

@@ -40,4 +40,31 @@ Public Class StartTests
         Assert.Contains("DB Accpac:[DEMO01]", status)
         Assert.Contains("User:[" & Environment.MachineName & "]", status)
     End Sub
+
+    ''' <summary>
+    ''' First start while the program database goes down just after its settings are saved: the
+    ''' program config dialog comes back, and the login window lists the companies once it is up.
+    ''' </summary>
+    <Fact>
+    Public Sub TheProgramConfigDialogComesBackWhileTheSavedSettingsFail()
+        Dim db = IO.Path.Combine(NewSample(), "localhost", "PJBILL.db")
+        Dim login As New FrmLogin
+        Dim shown = 0
+        Modal(Sub() login.Show(),
+              Sub(f)
+                  If TypeOf f Is FrmProgramConfig Then
+                      Dim p = DirectCast(f, FrmProgramConfig)
+                      shown += 1
+                      If shown = 2 Then IO.File.Move(db & ".down", db)
+                      p.txtServerName.Text = "localhost" : p.txtDBName.Text = "PJBILL"
+                      p.txtUsername.Text = "sa" : p.txtPassword.Text = "pw"
+                      p.btnSave.PerformClick()
+                      If shown = 1 Then IO.File.Move(db, db & ".down")
+                  End If
+              End Sub)
+        Assert.Equal(2, shown)
+        Assert.True(login.Visible)
+        Assert.Equal(1, login.cbmbo1.Items.Count)
+        login.Dispose()
+    End Sub
 End Class
