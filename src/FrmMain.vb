@@ -55,8 +55,11 @@ Public Class FrmMain
             ' logged.
             Dim cn As New ADODB.Connection
             cn.Open(SITDAT)
-            cn.Execute(sqlcre)
-            cn.Close()
+            Try
+                cn.Execute(sqlcre)
+            Finally
+                cn.Close()
+            End Try
 
         Catch ex As Exception
             ' The log file name is "log" plus the year, month and day, none zero-padded, so month
@@ -100,8 +103,11 @@ Public Class FrmMain
             sqlcre &= "  end ; " & Environment.NewLine
             Dim cn As New ADODB.Connection
             cn.Open(SITDAT)
-            cn.Execute(sqlcre)
-            cn.Close()
+            Try
+                cn.Execute(sqlcre)
+            Finally
+                cn.Close()
+            End Try
 
         Catch ex As Exception
             wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", Date.Now.ToString & "TABLE TEMP_HEAD_AR " & ex.Source & ":" & ex.Message)
@@ -131,8 +137,11 @@ Public Class FrmMain
             sqlcre &= " ) end ; " & Environment.NewLine
             Dim cn As New ADODB.Connection
             cn.Open(SITDAT)
-            cn.Execute(sqlcre)
-            cn.Close()
+            Try
+                cn.Execute(sqlcre)
+            Finally
+                cn.Close()
+            End Try
 
         Catch ex As Exception
             wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", Date.Now.ToString & "TABLE DETAIL_PASTE " & ex.Source & ":" & ex.Message)
@@ -176,8 +185,11 @@ Public Class FrmMain
 
             Dim cn As New ADODB.Connection
             cn.Open(SITDAT)
-            cn.Execute(sqlcre)
-            cn.Close()
+            Try
+                cn.Execute(sqlcre)
+            Finally
+                cn.Close()
+            End Try
 
         Catch ex As Exception
             wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", Date.Now.ToString & "TABLE TEMP_DETAIL_AR " & ex.Source & ":" & ex.Message)
@@ -226,8 +238,11 @@ Public Class FrmMain
 
             Dim cn As New ADODB.Connection
             cn.Open(SITDAT)
-            cn.Execute(sqlcre)
-            cn.Close()
+            Try
+                cn.Execute(sqlcre)
+            Finally
+                cn.Close()
+            End Try
 
         Catch ex As Exception
             wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", Date.Now.ToString & "TABLE HEAD_PASTE " & ex.Source & ":" & ex.Message)
@@ -271,8 +286,11 @@ Public Class FrmMain
 
             Dim cn As New ADODB.Connection
             cn.Open(SITDAT)
-            cn.Execute(sqlcre)
-            cn.Close()
+            Try
+                cn.Execute(sqlcre)
+            Finally
+                cn.Close()
+            End Try
 
         Catch ex As Exception
             wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", Date.Now.ToString & "TABLE DETAIL_PASTE " & ex.Source & ":" & ex.Message)
