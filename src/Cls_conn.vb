@@ -45,10 +45,11 @@ Public Class Cls_conn
     End Function
 
     ''' <summary>
-    ''' D must be a whole eight-digit yyyymmdd, so 20240315 becomes "15/03/2024" before Format.
+    ''' D must be a whole eight-digit yyyymmdd; its year, month and day make the date that Format
+    ''' writes as day/month/year, so 20240315 gives "15/03/2024".
     ''' </summary>
     Public Function ConvertToDate(ByVal D As Double) As String
-        Return Format(Right(D, 2) & "/" & Mid(D, 5, 2) & "/" & Left(D, 4), "dd/mm/yyyy")
+        Return Format(DateSerial(Left(D, 4), Mid(D, 5, 2), Right(D, 2)), "dd/MM/yyyy")
     End Function
     ''' <summary>
     ''' Trims and reorders yyyymmdd as dd/mm/yyyy, so "20240315" gives "15/03/2024".

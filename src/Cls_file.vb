@@ -39,12 +39,13 @@ Public Class Cls_file
         ChangeDuplicateName = path & filename
         Do While File.Exists(ChangeDuplicateName)
             If val = 1 Then
-                ' The first try puts "_1" before every dot in the whole path.
-                ChangeDuplicateName = ChangeDuplicateName.Replace(".", "_" & val & ".")
+                ' The first try puts "_1" before every dot in the file name; the folder path stays
+                ' as it is.
+                ChangeDuplicateName = path & filename.Replace(".", "_" & val & ".")
             Else
-                ' Each later try swaps the previous number before the dot for the next one, for
-                ' example "_1." becomes "_2.".
-                ChangeDuplicateName = ChangeDuplicateName.Replace(val - 1 & ".", val & ".")
+                ' Each later try swaps the previous number before the dot in the file name for the
+                ' next one, for example "_1." becomes "_2.".
+                ChangeDuplicateName = path & Mid(ChangeDuplicateName, Len(path) + 1).Replace(val - 1 & ".", val & ".")
             End If
             val += 1
         Loop

@@ -109,6 +109,7 @@ Public Class Cls_report
 
 
         Dim formshow As New FrmPreviewReport
+        formshow.CrystalReportViewer1.ParameterFieldInfo = prmFields
         formshow.ShowDialog()
 
     End Sub

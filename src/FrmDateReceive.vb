@@ -133,9 +133,8 @@ Public Class FrmDateReceive
             SQL = " select * from arcus"
             SQL = SQL + " where IDCUST='" & SqlText(CbmCus.Text.Trim) & "' "
             dt = New BaseClass.BaseODBCIO(SQL, CN).options.QueryDT
-            ' The id must exist in arcus. With no row, Rows(0) throws, and nothing in this handler
-            ' catches it.
-            CbmCusName.Text = dt.Rows(0)("NAMECUST").ToString.Trim
+            ' An id no longer in arcus shows no name.
+            CbmCusName.Text = If(dt.Rows.Count > 0, dt.Rows(0)("NAMECUST").ToString.Trim, "")
         End If
         
     End Sub
@@ -193,7 +192,7 @@ Public Class FrmDateReceive
                         idnum = 1
                     Else
                         If dt.Rows.Count > 0 Then
-                            idnum = Mid(CStr(dt.Rows(0)("ARID")), InStr(CStr(dt.Rows(0)("ARID")), "0"))
+                            idnum = Mid(CStr(dt.Rows(0)("ARID")), (Len(Trim(id)) + 1))
                             idnum += 1
                         End If
                     End If
@@ -281,7 +280,7 @@ Public Class FrmDateReceive
         sql = sql & Postcode
         dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT
         If dt.Rows.Count > 0 Then
-            strComa = IIf(IsDBNull(dt.Rows(0)("TEXTDESC")), "", Trim(dt.Rows(0)("TEXTDESC")))
+            strComa = If(IsDBNull(dt.Rows(0)("TEXTDESC")), "", Trim(dt.Rows(0)("TEXTDESC")))
         Else
             strComa = ""
         End If

@@ -227,17 +227,17 @@ Public Class FrmINVSearch
                     Case 1
                         Select Case CboCondi.SelectedIndex
                             Case 0
-                                Crownum = Crownum & " IDCUST  Like " & "'" & SearchText & "%'"
+                                Crownum = Crownum & " CUSTID  Like " & "'" & SearchText & "%'"
                             Case 1
-                                Crownum = Crownum & " IDCUST  Like " & "'%" & SearchText & "%'"
+                                Crownum = Crownum & " CUSTID  Like " & "'%" & SearchText & "%'"
                         End Select
                 End Select
 
 
                 If ModuleType = "PASTE" Then
                     sqlstr = "select TEMP_DETAIL_AR.INVID,TEMP_DETAIL_AR.DATEINV ,TEMP_DETAIL_AR.CUSTID ,ADDDETAIL  From TEMP_HEAD_AR left join  TEMP_DETAIL_AR on TEMP_HEAD_AR .ARID = TEMP_DETAIL_AR .ARID where " & Crownum
-                ElseIf ModuleType = "RECEIVE" Then
-                    sqlstr = "select  INVID,DATEINV ,CUSTID ,CUSNAME  From DETAIL_PASTE  where " & Crownum
+                Else
+                    sqlstr = "select  INVID,DATEINV ,CUSTID ,CUSNAME ,isnull(AMOUNT,0)as AMOUNT  From DETAIL_PASTE  where " & Crownum
                 End If
 
 

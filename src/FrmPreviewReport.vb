@@ -101,6 +101,8 @@ Public Class FrmPreviewReport
                     End If
                 Next
             End If
+            ' The holder's parameters are on rpt now, so it is released before the preview opens.
+            report.Dispose()
 
             ' ShowDialog blocks until the user closes the window. After that, the Using blocks
             ' dispose the viewer and the form, but not rpt.
@@ -189,6 +191,7 @@ Public Class FrmPreviewReport
                     End If
                 Next
             End If
+            report.Dispose()
 
             ' Same modal viewer pattern as in pastereport. The window stays open until the user
             ' closes it.
@@ -262,6 +265,7 @@ Public Class FrmPreviewReport
                     End If
                 Next
             End If
+            report.Dispose()
 
             Using frm As New Form
                 frm.StartPosition = FormStartPosition.CenterScreen
@@ -340,6 +344,7 @@ Public Class FrmPreviewReport
                     End If
                 Next
             End If
+            report.Dispose()
 
             Using frm As New Form
                 frm.StartPosition = FormStartPosition.CenterScreen
@@ -420,6 +425,7 @@ Public Class FrmPreviewReport
                     End If
                 Next
             End If
+            report.Dispose()
 
             Using frm As New Form
                 frm.StartPosition = FormStartPosition.CenterScreen
@@ -491,6 +497,7 @@ Public Class FrmPreviewReport
                     End If
                 Next
             End If
+            report.Dispose()
 
             Using frm As New Form
                 frm.StartPosition = FormStartPosition.CenterScreen

@@ -55,14 +55,14 @@ Public Class FrmReportR
         ' Only a Yes result copies the selection, read from the first cell of DTSet; any other
         ' result leaves the box unchanged.
         If Search.ShowDialog = Windows.Forms.DialogResult.Yes Then
-            txtCusF.Text = IIf(DTSet.Rows.Count > 0, DTSet.Rows(0)(0), "")
+            txtCusF.Text = If(DTSet.Rows.Count > 0, DTSet.Rows(0)(0), "")
         End If
     End Sub
 
     Private Sub btnCusT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCusT.Click
         Dim Search As New FrmCusSearch
         If Search.ShowDialog = Windows.Forms.DialogResult.Yes Then
-            txtCusT.Text = IIf(DTSet.Rows.Count > 0, DTSet.Rows(0)(0), "")
+            txtCusT.Text = If(DTSet.Rows.Count > 0, DTSet.Rows(0)(0), "")
         End If
     End Sub
 End Class
