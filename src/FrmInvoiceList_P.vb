@@ -21,14 +21,14 @@ Public Class FrmInvoiceList_P
         If f.ShowDialog = Windows.Forms.DialogResult.Yes Then
             ' Only a Yes result is taken; the code is the first column of DTSet's first row, or
             ' empty if none.
-            Tx_cusFrom.Text = IIf(DTSet.Rows.Count > 0, DTSet.Rows(0)(0), "")
+            Tx_cusFrom.Text = If(DTSet.Rows.Count > 0, DTSet.Rows(0)(0), "")
         End If
     End Sub
 
     Private Sub Bt_cusTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bt_cusTo.Click
         Dim f As New FrmCusSearch
         If f.ShowDialog = Windows.Forms.DialogResult.Yes Then
-            Tx_cusTo.Text = IIf(DTSet.Rows.Count > 0, DTSet.Rows(0)(0), "")
+            Tx_cusTo.Text = If(DTSet.Rows.Count > 0, DTSet.Rows(0)(0), "")
         End If
     End Sub
 

@@ -21,14 +21,14 @@ Public Class FrmInvoiceList_R
         If F1.ShowDialog = System.Windows.Forms.DialogResult.Yes Then
             ' Only a Yes result changes the box, and it takes the first column of the first row of
             ' DTSet.
-            Tx_cusFrom.Text = IIf(DTSet.Rows.Count > 0, DTSet.Rows(0)(0), "")
+            Tx_cusFrom.Text = If(DTSet.Rows.Count > 0, DTSet.Rows(0)(0), "")
         End If
     End Sub
 
     Private Sub Bt_cusTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bt_cusTo.Click
         Dim F1 As New FrmCusSearch
         If F1.ShowDialog = System.Windows.Forms.DialogResult.Yes Then
-            Tx_cusTo.Text = IIf(DTSet.Rows.Count > 0, DTSet.Rows(0)(0), "")
+            Tx_cusTo.Text = If(DTSet.Rows.Count > 0, DTSet.Rows(0)(0), "")
         End If
     End Sub
 

@@ -54,7 +54,7 @@ Public Class FrmReportP
 
         If Fm.ShowDialog() = Windows.Forms.DialogResult.Yes Then
             ' Takes the first column of DTSet's first row. An empty DTSet clears the box.
-            txtCusF.Text = CStr(IIf(DTSet.Rows.Count > 0, DTSet.Rows(0).Item(0), ""))
+            txtCusF.Text = CStr(If(DTSet.Rows.Count > 0, DTSet.Rows(0).Item(0), ""))
         End If
     End Sub
 
@@ -62,7 +62,7 @@ Public Class FrmReportP
         Dim Fm As New FrmCusSearch
 
         If Fm.ShowDialog() = Windows.Forms.DialogResult.Yes Then
-            txtCusT.Text = CStr(IIf(DTSet.Rows.Count > 0, DTSet.Rows(0).Item(0), ""))
+            txtCusT.Text = CStr(If(DTSet.Rows.Count > 0, DTSet.Rows(0).Item(0), ""))
         End If
     End Sub
 
