@@ -33,16 +33,16 @@ Partial Public Class FrmPasteBill
         '***********Update cac ban ghi cu ve table Portion******************
         SQL = "if exists(select * from TEMP_DETAIL_AR where ARID = '" & SqlStr(Trim(txtbillid.Text)) & "' and PORTION=1) " & Environment.NewLine
         SQL = SQL & " begin " & Environment.NewLine
-        SQL = SQL & " 	if exists(select * from TEMP_DETAIL_AR_PORTION where INVID  in((select INVID  from TEMP_DETAIL_AR where ARID = '" & SqlStr(Trim(txtbillid.Text)) & "' and PORTION=1))) " & Environment.NewLine
+        SQL = SQL & " 	if exists(select * from TEMP_DETAIL_AR_PORTION where INVID  in(select INVID  from TEMP_DETAIL_AR where ARID = '" & SqlStr(Trim(txtbillid.Text)) & "' and PORTION=1)) " & Environment.NewLine
         SQL = SQL & " 	begin " & Environment.NewLine
         SQL = SQL & " 		Update PR set PR.AMOUNT = PR.AMOUNT + ar.AMOUNT,PR.AMOUNTDUE = PR.AMOUNTDUE + ar.AMOUNT " & Environment.NewLine
         SQL = SQL & " 		from TEMP_DETAIL_AR AR inner join TEMP_DETAIL_AR_PORTION PR on ar.INVID =pr.INVID and ar.portion=1 and ar.ARID ='" & SqlStr(Trim(txtbillid.Text)) & "' " & Environment.NewLine
         SQL = SQL & " 	end " & Environment.NewLine
-        SQL = SQL & " 	else begin " & Environment.NewLine
+        SQL = SQL & " 	begin " & Environment.NewLine
         SQL = SQL & " 		insert into TEMP_DETAIL_AR_PORTION(INVID,[TYPE],POID,DATEINV ,DUEDATE ,DESC1 ,AMOUNT ,AMOUNTDUE ,CUSTID ,CUSNAME ) " & Environment.NewLine
         SQL = SQL & " 		select INVID ,[TYPE],POID,DATEINV ,DUEDATE,DESC1,AMOUNT,AMOUNT,CUSTID ,CUSNAME " & Environment.NewLine
         SQL = SQL & " 		from TEMP_DETAIL_AR " & Environment.NewLine
-        SQL = SQL & " 		where INVID  in((select INVID  from TEMP_DETAIL_AR where ARID = '" & SqlStr(Trim(txtbillid.Text)) & "' and PORTION=1)) and ARID = '" & SqlStr(Trim(txtbillid.Text)) & "'" & Environment.NewLine
+        SQL = SQL & " 		where INVID  in(select INVID  from TEMP_DETAIL_AR where ARID = '" & SqlStr(Trim(txtbillid.Text)) & "' and PORTION=1) and ARID = '" & SqlStr(Trim(txtbillid.Text)) & "' and INVID not in(select INVID from TEMP_DETAIL_AR_PORTION)" & Environment.NewLine
         SQL = SQL & " 	end " & Environment.NewLine
         SQL = SQL & " end " & Environment.NewLine
         SQL = SQL & "delete from TEMP_HEAD_AR where ARID = '" & SqlStr(Trim(txtbillid.Text)) & "';" & Environment.NewLine
@@ -103,7 +103,7 @@ Partial Public Class FrmPasteBill
             ' Chr(13) splits the address into lines: the name, streets 1 and 2, then streets 3
             ' and 4 with city and state, then the phones. Apostrophes are stored as "-", not
             ' escaped.
-            DetailAddress = ComName & Chr(13) & ComADD1 & " " & ComADD2 & " " & Chr(13) & ComADD3 & " " & ComADD4 & ComADD5 & " " & a & Chr(13) & ComPhone1 & " " & ComPhone2
+            DetailAddress = ComName & Chr(13) & ComADD1 & " " & ComADD2 & " " & Chr(13) & ComADD3 & " " & ComADD4 & " " & ComADD5 & " " & a & Chr(13) & ComPhone1 & " " & ComPhone2
             If DetailAddress.IndexOf("'") > -1 Then
                 Dim Iaddress As String = DetailAddress
                 DetailAddress = Iaddress.Replace("'", "-")

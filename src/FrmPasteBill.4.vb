@@ -143,10 +143,11 @@ Partial Public Class FrmPasteBill
             chk2.Checked = False
 
         Catch ex As Exception
-            ' Errors are only written to a daily log and nothing is shown to the user. Month and
+            ' Errors are written to a daily log and shown to the user. Month and
             ' day are not zero-padded, so month 1 day 12 and month 11 day 2 both give "...112". In
             ' VB "\\" is two backslash characters, not an escape.
             wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", Date.Now.ToString & "BtnPrint " & ex.Source & ":" & ex.Message)
+            MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
 
         End Try
@@ -229,21 +230,20 @@ Partial Public Class FrmPasteBill
 
                         ' For detail rows with PORTION=1, the bill's amounts are handed back to
                         ' TEMP_DETAIL_AR_PORTION before deletion, so the rows being read still
-                        ' exist. If any one of those invoices already has a portion row, only the
-                        ' update branch runs and nothing is inserted. Otherwise the rows are
-                        ' copied with AMOUNTDUE set to AMOUNT.
+                        ' exist. Invoices that already have a portion row get the amounts added
+                        ' back; the others are copied with AMOUNTDUE set to AMOUNT.
                         Str = "if exists(select * from TEMP_DETAIL_AR where ARID = '" & Replace(Trim(txtbillid.Text), "'", "''") & "' and PORTION=1) " & Environment.NewLine
                         Str = Str & " begin " & Environment.NewLine
-                        Str = Str & " 	if exists(select * from TEMP_DETAIL_AR_PORTION where INVID  in((select INVID  from TEMP_DETAIL_AR where ARID = '" & Replace(Trim(txtbillid.Text), "'", "''") & "' and PORTION=1))) " & Environment.NewLine
+                        Str = Str & " 	if exists(select * from TEMP_DETAIL_AR_PORTION where INVID  in(select INVID  from TEMP_DETAIL_AR where ARID = '" & Replace(Trim(txtbillid.Text), "'", "''") & "' and PORTION=1)) " & Environment.NewLine
                         Str = Str & " 	begin " & Environment.NewLine
                         Str = Str & " 		Update PR set PR.AMOUNT =PR.AMOUNT + ar.AMOUNT,PR.AMOUNTDUE =PR.AMOUNTDUE + ar.AMOUNT " & Environment.NewLine
                         Str = Str & " 		from TEMP_DETAIL_AR AR inner join TEMP_DETAIL_AR_PORTION PR on ar.INVID =pr.INVID and ar.portion=1 and ar.ARID ='" & Replace(Trim(txtbillid.Text), "'", "''") & "' " & Environment.NewLine
                         Str = Str & " 	end " & Environment.NewLine
-                        Str = Str & " 	else begin " & Environment.NewLine
+                        Str = Str & " 	begin " & Environment.NewLine
                         Str = Str & " 		insert into TEMP_DETAIL_AR_PORTION(INVID,[TYPE],POID,DATEINV ,DUEDATE ,DESC1 ,AMOUNT ,AMOUNTDUE ,CUSTID ,CUSNAME ) " & Environment.NewLine
                         Str = Str & " 		select INVID ,[TYPE],POID,DATEINV ,DUEDATE,DESC1,AMOUNT,AMOUNT,CUSTID ,CUSNAME " & Environment.NewLine
                         Str = Str & " 		from TEMP_DETAIL_AR " & Environment.NewLine
-                        Str = Str & " 		where INVID  in((select INVID  from TEMP_DETAIL_AR where ARID = '" & Replace(Trim(txtbillid.Text), "'", "''") & "' and PORTION=1))and ARID = '" & Replace(Trim(txtbillid.Text), "'", "''") & "'" & Environment.NewLine
+                        Str = Str & " 		where INVID  in(select INVID  from TEMP_DETAIL_AR where ARID = '" & Replace(Trim(txtbillid.Text), "'", "''") & "' and PORTION=1)and ARID = '" & Replace(Trim(txtbillid.Text), "'", "''") & "' and INVID not in(select INVID from TEMP_DETAIL_AR_PORTION)" & Environment.NewLine
                         Str = Str & " 	end " & Environment.NewLine
                         Str = Str & " end " & Environment.NewLine
                         ' The header and detail deletes come after the portion restore in the same
@@ -273,6 +273,7 @@ Partial Public Class FrmPasteBill
 
         Catch ex As Exception
             wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", Date.Now.ToString & " From3(Del) " & ex.Source & ":" & ex.Message)
+            MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -392,6 +393,7 @@ Partial Public Class FrmPasteBill
         Catch ex As Exception
 
             wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", Date.Now.ToString & "btnsave1 " & ex.Source & ":" & ex.Message)
+            MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub

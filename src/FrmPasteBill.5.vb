@@ -27,7 +27,7 @@ Partial Public Class FrmPasteBill
         'Start Excel and get Application object.
         xlApp = New Excel.ApplicationClass
 
-        xlApp = CreateObject("Excel.Application")
+        If xlApp Is Nothing Then xlApp = CreateObject("Excel.Application")
         xlWorkBook = xlApp.Workbooks.Add
         ' Saving right away gives the workbook its path, so the later Save() writes to ExelPath.
         xlWorkBook.SaveAs(ExelPath)
@@ -120,7 +120,8 @@ Partial Public Class FrmPasteBill
                     ' throws and jumps to ErrHand.
                     Dim d1 As System.DateTime = System.DateTime.ParseExact(sdat, "dd/MM/yyyy", cult)
 
-                    .Value = d1.ToString("dd/MM/yyyy")
+                    .Value = d1
+                    .NumberFormat = "dd/mm/yyyy"
 
                     .Font.Size = 8
                     .HorizontalAlignment = Excel.XlVAlign.xlVAlignCenter
@@ -196,9 +197,15 @@ Partial Public Class FrmPasteBill
         Exit Function
 ErrHand:
         MsgBox(Err.Description & "Export data", MsgBoxStyle.Critical, "ReportGenerator")
-        xlWorkBook.Save()
-        xlWorkBook.Close()
-        Kill(ExelPath)
+        If xlWorkBook IsNot Nothing AndAlso System.IO.File.Exists(ExelPath) Then
+            xlWorkBook.Save()
+            xlWorkBook.Close()
+            Kill(ExelPath)
+        End If
+        If xlApp IsNot Nothing Then xlApp.Quit()
+        releaseObject(xlWorkBook)
+        releaseObject(xlApp)
+        ff.Close()
     End Function
 
 End Class

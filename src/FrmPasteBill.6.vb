@@ -298,7 +298,7 @@ Partial Public Class FrmPasteBill
         If Ck1.Columns(e.ColumnIndex).Name = "ApplyAmount" And fdGLNo IsNot Nothing Then
             ' fdGLNo is the last editor shown and stays Nothing until one appears. Cancelling
             ' keeps focus in the cell until the amount is within Max.
-            If Ck1.CurrentCell.Value > fdGLNo.Max Then
+            If e.FormattedValue > fdGLNo.Max Then
                 e.Cancel = True
                 SetFocusControls(fdGLNo, ToolTipIcon.Warning, "Apply Amount < Amount Due." & Environment.NewLine & "Please try again", "", "")
             End If

@@ -187,6 +187,71 @@ Public Class PasteBillTests
         main.Dispose()
     End Sub
 
+    ''' <summary>The company exports to folder (made or not), and the company is opened again.</summary>
+    Private Sub ExportTo(main As FrmMain, folder As String)
+        main.SetDatabaseToolStripMenuItem.PerformClick()
+        Dim db = main.MdiChildren.OfType(Of FrmDBconfig).Single
+        db.chkExport.Checked = True : db.txtExportPath.Text = folder & "/"
+        db.btnSave.PerformClick()
+        Modal(Sub() main.OpenCompanyToolStripMenuItem.PerformClick(),
+              Sub(f)
+                  Dim login = DirectCast(f, FrmLogin)
+                  login.cbmbo1.SelectedIndex = 1
+                  login.login1.PerformClick()
+              End Sub)
+    End Sub
+
+    ''' <summary>Print on a new bill of IN000101, with the export switched on; returns the preview's text.</summary>
+    Private Function PrintNew(main As FrmMain, seen As List(Of String)) As String
+        Dim preview As String = Nothing
+        seen.AddRange(Modal(Sub() PasteList(main).BtNew.PerformClick(),
+                            Sub(f)
+                                If TypeOf f Is FrmPasteBill Then
+                                    Dim p = DirectCast(f, FrmPasteBill)
+                                    ListAndTick(p, "BK0001", "IN000101")
+                                    p.btnprint.PerformClick()
+                                    p.Close()
+                                ElseIf ViewerText(f) IsNot Nothing Then
+                                    preview = ViewerText(f)
+                                    f.Close()
+                                End If
+                            End Sub))
+        Return preview
+    End Function
+
+    ''' <summary>
+    ''' An export that fails (the company's export folder is missing) is told, its progress window
+    ''' closes and the bill is still previewed.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintStillPreviewsWhenTheExportFails()
+        Dim main = OpenMain()
+        ExportTo(main, Path.Combine(Path.GetTempPath(), "pbexport" & Guid.NewGuid().ToString("N")))
+        Dim seen As New List(Of String)
+        Dim preview = PrintNew(main, seen)
+        Assert.Contains(seen, Function(s) s.EndsWith("Export data"))
+        Assert.Contains("BOOK = PASTE-00001", preview)
+        Assert.Empty(Application.OpenForms.OfType(Of VerifyData))
+        main.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' The export's date column holds the invoice date itself, so it reads as 5 October 2026 in
+    ''' US English too, not as 10 May.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportWritesTheInvoiceDateAsADate()
+        Dim main = OpenMain()
+        Dim folder = Path.Combine(Path.GetTempPath(), "pbexport" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        ExportTo(main, folder)
+        PrintNew(main, New List(Of String))
+        Dim row = File.ReadAllLines(Directory.GetFiles(folder).Single)(1).Split(CChar(vbTab))
+        Assert.Equal("IN000101", row(2))
+        Assert.Equal(#10/5/2026#, Date.Parse(row(4), New Globalization.CultureInfo("en-US")))
+        main.Dispose()
+    End Sub
+
     ''' <summary>The invoices a bill's grid shows, with the tick.</summary>
     Private Function Lines(p As FrmPasteBill) As String()
         Return p.Ck1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value).Trim & "|" & r.Cells(7).Value.ToString).ToArray
@@ -259,6 +324,46 @@ Public Class PasteBillTests
         Assert.Equal({"IN000102|True"}, opened(5))
         Assert.Equal(0, Rows("select * from TEMP_HEAD_AR").Rows.Count)
         Assert.Equal(0, Rows("select * from TEMP_DETAIL_AR").Rows.Count)
+        main.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' A bill of two part-paid invoices is deleted after another bill took the rest of one of
+    ''' them: each invoice's amount goes back to its open portion.
+    ''' </summary>
+    <Fact>
+    Public Sub DeletedBillGivesBackEveryPartPaidInvoice()
+        Dim main = OpenMain()
+        Dim list = PasteList(main)
+        Modal(Sub() list.BtNew.PerformClick(),
+              Sub(f)
+                  If TypeOf f Is FrmPasteBill Then
+                      Dim p = DirectCast(f, FrmPasteBill)
+                      ListAndTick(p, "BK0001", "IN000101", "IN000102")
+                      For Each a In {"8000", "3000"}
+                          p.Ck1.CurrentCell = p.Ck1.Rows(If(a = "8000", 0, 1)).Cells("ApplyAmount")
+                          p.Ck1.BeginEdit(True)
+                          p.Ck1.EditingControl.Text = a
+                          p.Ck1.EndEdit()
+                      Next
+                      p.btnsave1.PerformClick()
+                      p.Close()
+                  ElseIf MessageOf(f).Contains("ต้องการออกรายงาน") Then
+                      Answer(f, "No")
+                  End If
+              End Sub)
+        Assert.Equal("PASTE-00002", NewBill(list, "BK0001", "IN000101"))
+        Pick(list, "PASTE-00001")
+        Modal(Sub() list.BtOpen.PerformClick(),
+              Sub(f)
+                  If TypeOf f Is FrmPasteBill Then
+                      DirectCast(f, FrmPasteBill).btndel.PerformClick()
+                      f.Close()
+                  End If
+              End Sub)
+        Assert.Equal({"PASTE-00002"}, Rows("select ARID from TEMP_HEAD_AR").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim))
+        Dim portions = Rows("select INVID, AMOUNT, AMOUNTDUE from TEMP_DETAIL_AR_PORTION order by INVID").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray))
+        Assert.Equal({"IN000101|8000.00|8000.00", "IN000102|5000.00|5000.00"}, portions)
         main.Dispose()
     End Sub
 
