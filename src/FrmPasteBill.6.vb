@@ -42,7 +42,7 @@ Partial Public Class FrmPasteBill
         If Ck1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "Yes" And BillStatus = 0 Then
             ' Single quotes are doubled because the invoice and customer ids are placed straight
             ' into the SQL text.
-            sql = "delete temp_detail_ar where invid='" & Replace(Convert.ToString(Ck1.Rows(e.RowIndex).Cells(1).Value), "'", "''") & "' and custid='" & Replace(Convert.ToString(Ck1.Rows(e.RowIndex).Cells(0).Value), "'", "''") & "';"
+            sql = "delete temp_detail_ar where invid='" & Replace(Convert.ToString(Ck1.Rows(e.RowIndex).Cells(1).Value), "'", "''") & "' and custid='" & Replace(Convert.ToString(Ck1.Rows(e.RowIndex).Cells(0).Value), "'", "''") & "' and arid='" & Replace(Trim(txtbillid.Text), "'", "''") & "';"
             CN.Execute(sql)
             Ck1.EndEdit()
             Ck1.Rows.Clear()
@@ -63,7 +63,7 @@ Partial Public Class FrmPasteBill
                 ' Deletes the detail line for every row flagged "Yes" and resets the flag. Then
                 ' every row, flagged or not, gets column 7 set to "True" and is highlighted.
                 If .Rows(i).Cells(6).Value = "Yes" And BillStatus = 0 Then
-                    sql = "delete temp_detail_ar where invid='" & Replace(Convert.ToString(Ck1.Rows(i).Cells(1).Value), "'", "''") & "' and custid='" & Replace(Convert.ToString(Ck1.Rows(i).Cells(0).Value), "'", "''") & "';"
+                    sql = "delete temp_detail_ar where invid='" & Replace(Convert.ToString(Ck1.Rows(i).Cells(1).Value), "'", "''") & "' and custid='" & Replace(Convert.ToString(Ck1.Rows(i).Cells(0).Value), "'", "''") & "' and arid='" & Replace(Trim(txtbillid.Text), "'", "''") & "';"
                     CN.Execute(sql)
                     .Rows(i).Cells(6).Value = "No"
                 End If

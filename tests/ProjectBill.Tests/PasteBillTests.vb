@@ -328,13 +328,10 @@ Public Class PasteBillTests
     End Sub
 
     ''' <summary>
-    ''' A bill of two part-paid invoices is deleted after another bill took the rest of one of
-    ''' them: each invoice's amount goes back to its open portion.
+    ''' PASTE-00001 takes 8,000 of IN000101 and 3,000 of IN000102 (BK0001); PASTE-00002 then takes
+    ''' the rest of IN000101.
     ''' </summary>
-    <Fact>
-    Public Sub DeletedBillGivesBackEveryPartPaidInvoice()
-        Dim main = OpenMain()
-        Dim list = PasteList(main)
+    Private Sub PartPaidBills(list As FrmBatchPaste)
         Modal(Sub() list.BtNew.PerformClick(),
               Sub(f)
                   If TypeOf f Is FrmPasteBill Then
@@ -353,6 +350,17 @@ Public Class PasteBillTests
                   End If
               End Sub)
         Assert.Equal("PASTE-00002", NewBill(list, "BK0001", "IN000101"))
+    End Sub
+
+    ''' <summary>
+    ''' A bill of two part-paid invoices is deleted after another bill took the rest of one of
+    ''' them: each invoice's amount goes back to its open portion.
+    ''' </summary>
+    <Fact>
+    Public Sub DeletedBillGivesBackEveryPartPaidInvoice()
+        Dim main = OpenMain()
+        Dim list = PasteList(main)
+        PartPaidBills(list)
         Pick(list, "PASTE-00001")
         Modal(Sub() list.BtOpen.PerformClick(),
               Sub(f)
@@ -364,6 +372,25 @@ Public Class PasteBillTests
         Assert.Equal({"PASTE-00002"}, Rows("select ARID from TEMP_HEAD_AR").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim))
         Dim portions = Rows("select INVID, AMOUNT, AMOUNTDUE from TEMP_DETAIL_AR_PORTION order by INVID").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray))
         Assert.Equal({"IN000101|8000.00|8000.00", "IN000102|5000.00|5000.00"}, portions)
+        main.Dispose()
+    End Sub
+
+    ''' <summary>An invoice taken off one bill (a double-click on its Yes) stays on the other bill that holds part of it.</summary>
+    <Fact>
+    Public Sub LineTakenOffABillStaysOnTheOtherBill()
+        Dim main = OpenMain()
+        Dim list = PasteList(main)
+        PartPaidBills(list)
+        Pick(list, "PASTE-00002")
+        Modal(Sub() list.BtOpen.PerformClick(),
+              Sub(f)
+                  If TypeOf f Is FrmPasteBill Then
+                      DoubleClick(DirectCast(f, FrmPasteBill).Ck1, 0, 6)
+                      f.Close()
+                  End If
+              End Sub)
+        Dim lines = Rows("select ARID, INVID from TEMP_DETAIL_AR order by ARID, INVID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim & "|" & CStr(r(1)).Trim)
+        Assert.Equal({"PASTE-00001|IN000101", "PASTE-00001|IN000102"}, lines)
         main.Dispose()
     End Sub
 
