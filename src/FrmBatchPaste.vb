@@ -308,7 +308,7 @@ Public Class FrmBatchPaste
                 GetData(billno)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -196,7 +196,7 @@ Public Class FrmReversePaste
             Q &= "   TEMP_DETAIL_AR.AMOUNTDUE,TEMP_DETAIL_AR.DESC1,TEMP_DETAIL_AR.POID,TEMP_HEAD_AR.GROUPNAME,TEMP_HEAD_AR.Comment,TEMP_HEAD_AR.DATECHQ  "
             ' YesNo is "Yes" when the invoice appears in DETAIL_PASTE. Those rows cannot be ticked
             ' for reversal.
-            Q &= ",(CASE WHEN (select COUNT(*) from DETAIL_PASTE   where INVID = TEMP_DETAIL_AR.INVID)>0 then 'Yes' else 'No' end) as YesNo,isnull((select DISTINCT (case when ISNULL(BILLID,'')='' then isnull(TAXID,'') else ISNULL(BILLID,'') end)  from DETAIL_PASTE   where INVID = TEMP_DETAIL_AR.INVID),'') as BillID"
+            Q &= ",(CASE WHEN (select COUNT(*) from DETAIL_PASTE   where INVID = TEMP_DETAIL_AR.INVID)>0 then 'Yes' else 'No' end) as YesNo,isnull((select TOP 1 (case when ISNULL(BILLID,'')='' then isnull(TAXID,'') else ISNULL(BILLID,'') end)  from DETAIL_PASTE   where INVID = TEMP_DETAIL_AR.INVID),'') as BillID"
             ' B is "TRUE" when TEMP_PASTE_REVERSE already holds this bill, invoice and customer,
             ' meaning the line was reversed earlier.
             Q &= ",(CASE WHEN (select COUNT(*) from TEMP_PASTE_REVERSE where PASTEID =TEMP_HEAD_AR.ARID and INVID =TEMP_DETAIL_AR.INVID and CUSID =TEMP_DETAIL_AR.CUSTID)>0 then 'TRUE'else'FALSE' end) as B"
@@ -494,7 +494,7 @@ Public Class FrmReversePaste
                         ' Cells(3) holds the invoice date as day/month/year text from
                         ' c.FormatDate. The three slash parts are joined in reverse, so
                         ' "05/03/2020" becomes "20200305". A blank date has no third part, so the
-                        ' index throws and the empty Catch skips the row.
+                        ' index throws and the Catch reports the row and skips it.
                         Dim VS As String = Ck1.Rows(I).Cells(3).Value.ToString.Split("/")(2) & Ck1.Rows(I).Cells(3).Value.ToString.Split("/")(1) & Ck1.Rows(I).Cells(3).Value.ToString.Split("/")(0)
                         Dim vs1 As String = Ck1.Rows(I).Cells(4).Value.ToString.Split("/")(2) & Ck1.Rows(I).Cells(4).Value.ToString.Split("/")(1) & Ck1.Rows(I).Cells(4).Value.ToString.Split("/")(0)
                         strsql = "INSERT INTO TEMP_PASTE_REVERSE VALUES('"
@@ -530,12 +530,13 @@ Public Class FrmReversePaste
                         strsql &= " UPDATE TEMP_HEAD_AR SET VPOST = 0 WHERE ARID  = '" & SqlText(Ck1.Rows(I).Cells(0).Value) & "'" & Environment.NewLine
                         strsql &= "delete from TEMP_DETAIL_AR where ARID ='" & SqlText(Ck1.Rows(I).Cells(0).Value) & "' and INVID ='" & SqlText(Ck1.Rows(I).Cells(1).Value) & "' and CUSTID ='" & SqlText(CbmCus.Text.Trim) & "'"
 
-                        ' Each ticked row is sent as its own batch. The Catch is empty, so a
-                        ' failed row is neither logged nor shown, and the loop goes on to the next
-                        ' row.
+                        ' Each ticked row is sent as its own batch. A failed row is logged and
+                        ' shown, and the loop goes on to the next row.
                         CN.Execute(strsql)
                     End If
-                Catch
+                Catch ex As Exception
+                    wr.writefile(System.Windows.Forms.Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", Date.Now.ToString & "btnsave1_Click " & ex.Source & ":" & ex.Message)
+                    MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Next

@@ -94,6 +94,40 @@ Public Class PasteBillTests
         main.Dispose()
     End Sub
 
+    ''' <summary>Another user's open transaction on the bill tables: a write waits for it, then fails.</summary>
+    Private Function HoldTables() As ADODB.Connection
+        Dim other As New ADODB.Connection
+        other.Open(Module1.SITDAT)
+        other.BeginTrans()
+        other.Execute("update TEMP_HEAD_AR set COMMENT = COMMENT")
+        Return other
+    End Function
+
+    ''' <summary>
+    ''' Delete on the list removes the chosen bill; when the database refuses the delete, the user
+    ''' is told and the bill stays.
+    ''' </summary>
+    <Fact>
+    Public Sub DeleteOnTheListRemovesTheBillOrTellsWhyNot()
+        Dim main = OpenMain()
+        Dim list = PasteList(main)
+        Dim bill = NewBill(list, "BK0001", "IN000101")
+        Pick(list, bill)
+        Dim other = HoldTables()
+        Dim seen = Modal(Sub() list.btndel.PerformClick())
+        other.RollbackTrans()
+        other.Close()
+        Assert.Equal(2, seen.Count)
+        Assert.Contains("locked", seen(1))
+        Assert.Equal(1, Rows("select * from TEMP_HEAD_AR").Rows.Count)
+        Pick(list, bill)
+        Assert.Equal({"เลขที่ใบวางบิล " & bill & "  ต้องการลบข้อมูลนี้ออกหรือไม่"}, Modal(Sub() list.btndel.PerformClick()))
+        Assert.Equal(0, Rows("select * from TEMP_HEAD_AR").Rows.Count)
+        Assert.Equal(0, Rows("select * from TEMP_DETAIL_AR").Rows.Count)
+        Assert.Equal(0, list.GV_show.Rows.Count)
+        main.Dispose()
+    End Sub
+
     ''' <summary>
     ''' A new bill: the customer's invoices between two dates (or all), some ticked, an apply amount
     ''' cut (never above the amount due), saved under the next number; the counter moves on; a save
@@ -374,6 +408,27 @@ Public Class PasteBillTests
         Assert.Equal("PASTE-00001|IN000102|BK0001", String.Join("|", Rows("select PASTEID, INVID, CUSID from TEMP_PASTE_REVERSE").Rows.Cast(Of DataRow).Single.ItemArray.Select(Function(v) v.ToString.Trim)))
         Assert.Equal({"IN000101"}, Rows("select INVID from TEMP_DETAIL_AR").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim))
         Assert.Equal("0", Rows("select VPOST from TEMP_HEAD_AR").Rows(0)(0).ToString)
+        main.Dispose()
+    End Sub
+
+    ''' <summary>Reverse Paste Bill: a ticked line that the database refuses is reported and stays on the bill.</summary>
+    <Fact>
+    Public Sub ReverseTellsWhenTheDatabaseRefusesALine()
+        Dim main = OpenMain()
+        Dim list = PasteList(main)
+        Dim bill = NewBill(list, "BK0001", "IN000101", "IN000102")
+        main.ReversePasteBillToolStripMenuItem.PerformClick()
+        Dim rv = main.MdiChildren.OfType(Of FrmReversePaste).Single
+        SearchBill(rv.btnf, bill)
+        rv.Ck1.Rows(1).Cells(7).Value = True
+        Dim other = HoldTables()
+        Dim seen = Modal(Sub() rv.btnsave1.PerformClick())
+        other.RollbackTrans()
+        other.Close()
+        Assert.Equal(2, seen.Count)
+        Assert.Contains("locked", seen(1))
+        Assert.Equal(0, Rows("select * from TEMP_PASTE_REVERSE").Rows.Count)
+        Assert.Equal({"IN000101", "IN000102"}, Rows("select INVID from TEMP_DETAIL_AR order by INVID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim))
         main.Dispose()
     End Sub
 End Class
