@@ -281,10 +281,11 @@ Public Class FrmBatchPaste
                 End If
 
                 ' Partial invoices (PORTION=1) get their billed amount back before the note is
-                ' deleted. If a portion row exists, the amount is added to both AMOUNT and
-                ' AMOUNTDUE, so a portion holding 600 after 400 was billed returns to 1000. If no
-                ' portion row exists, one is recreated with AMOUNTDUE equal to AMOUNT. This step
-                ' reads TEMP_DETAIL_AR, so it must stay ahead of the deletes in the same batch.
+                ' deleted. Where a portion row exists, the amount is added to both AMOUNT and
+                ' AMOUNTDUE, so a portion holding 600 after 400 was billed returns to 1000. Each
+                ' invoice without a portion row gets one recreated with AMOUNTDUE equal to AMOUNT.
+                ' This step reads TEMP_DETAIL_AR, so it must stay ahead of the deletes in the same
+                ' batch.
                 sql = "if exists(select * from TEMP_DETAIL_AR where ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' and PORTION=1) " & Environment.NewLine
                 sql += " begin " & Environment.NewLine
                 sql += " 	if exists(select * from TEMP_DETAIL_AR_PORTION where INVID  in((select INVID  from TEMP_DETAIL_AR where ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' and PORTION=1))) " & Environment.NewLine
@@ -292,11 +293,11 @@ Public Class FrmBatchPaste
                 sql += " 		Update PR set PR.AMOUNT = PR.AMOUNT + ar.AMOUNT,PR.AMOUNTDUE = PR.AMOUNTDUE + ar.AMOUNT " & Environment.NewLine
                 sql += " 		from TEMP_DETAIL_AR AR inner join TEMP_DETAIL_AR_PORTION PR on ar.INVID =pr.INVID and ar.portion=1 and ar.ARID ='" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' " & Environment.NewLine
                 sql += " 	end " & Environment.NewLine
-                sql += " 	else begin " & Environment.NewLine
+                sql += " 	begin " & Environment.NewLine
                 sql += " 		insert into TEMP_DETAIL_AR_PORTION(INVID,[TYPE],POID,DATEINV ,DUEDATE ,DESC1 ,AMOUNT ,AMOUNTDUE ,CUSTID ,CUSNAME ) " & Environment.NewLine
                 sql += " 		select INVID ,[TYPE],POID,DATEINV ,DUEDATE,DESC1,AMOUNT,AMOUNT,CUSTID ,CUSNAME " & Environment.NewLine
                 sql += " 		from TEMP_DETAIL_AR " & Environment.NewLine
-                sql += " 		where INVID  in((select INVID  from TEMP_DETAIL_AR where ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' and PORTION=1)) and ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "'" & Environment.NewLine
+                sql += " 		where INVID  in((select INVID  from TEMP_DETAIL_AR where ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' and PORTION=1)) and ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' and INVID not in (select INVID from TEMP_DETAIL_AR_PORTION)" & Environment.NewLine
                 sql += " 	end " & Environment.NewLine
                 sql += " end " & Environment.NewLine
 
