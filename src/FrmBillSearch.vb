@@ -109,10 +109,16 @@ Public Class FrmBillSearch
 
             End If
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & DateTime.Today.Year & DateTime.Today.Month & DateTime.Today.Day & ".txt", Date.Now.ToString & "FROM7 " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath.ToString & "\\", "log" & DateTime.Today.Year & DateTime.Today.Month.ToString("00") & DateTime.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "FROM7 " & ex.Source & ":" & ex.Message)
+            MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        ' This sits outside the Try, so the cursor resets after a logged failure too.
+        ' This sits outside the Try, so the cursor resets after a failure too.
         Cursor.Current = Cursors.Default
+    End Sub
+
+    Private Sub FrmBillSearch_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' The connection opened on load is closed with the form.
+        If CN.State = 1 Then CN.Close()
     End Sub
 
     Private Sub btnsearch1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsearch1.Click

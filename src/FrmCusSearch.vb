@@ -96,13 +96,18 @@ Public Class FrmCusSearch
                 datag2.Rows.Clear()
             End If
         Catch ex As Exception
-            ' Errors are not shown to the user. They are written to a daily log in the startup
-            ' folder, and the grid keeps any rows added before the failure.
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", Date.Now.ToString() & "FROM4 " & ex.Source & ":" & ex.Message)
+            ' Errors are written to a daily log in the startup folder and shown to the user, and
+            ' the grid keeps any rows added before the failure.
+            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString() & "FROM4 " & ex.Source & ":" & ex.Message)
+            MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' This runs after the Try block, so the cursor is reset on both success and error.
         System.Windows.Forms.Cursor.Current = Cursors.Default
 
+    End Sub
+    Private Sub FrmCusSearch_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' The connection opened on load is closed with the form.
+        If CN.State = 1 Then CN.Close()
     End Sub
     Private Sub btnclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose.Click
         Me.Close()
@@ -163,9 +168,9 @@ Public Class FrmCusSearch
 
             If chks = True Then
                 With datag2
-                    ' custname takes the territory of the selected row, and DialogResult Yes tells
-                    ' the caller to read DTSet.
-                    custname = .SelectedRows(0).Cells(2).Value
+                    ' custname takes the territory of the checked rows, or with Chk off of the
+                    ' selected row, and DialogResult Yes tells the caller to read DTSet.
+                    custname = If(Chk = True, strcodeterr, .SelectedRows(0).Cells(2).Value)
                     DialogResult = DialogResult.Yes
                     Me.Close()
                 End With
@@ -243,7 +248,7 @@ Public Class FrmCusSearch
 
         If chks = True Then
             With datag2
-                custname = .SelectedRows(0).Cells(2).Value
+                custname = If(Chk = True, strcodeterr, .SelectedRows(0).Cells(2).Value)
                 DialogResult = DialogResult.Yes
                 Me.Close()
             End With
@@ -298,6 +303,8 @@ Public Class FrmCusSearch
         If (datag2.Rows.Count = 0) Then
             Exit Sub
         End If
+        ' A double-click on a cell is handled by datag2_CellDoubleClick, so it is not run twice.
+        If datag2.HitTest(datag2.PointToClient(MousePosition).X, datag2.PointToClient(MousePosition).Y).Type = DataGridViewHitTestType.Cell Then Exit Sub
      
             DTSet = New DataTable
             j = 0
@@ -334,7 +341,7 @@ Public Class FrmCusSearch
 
             If chks = True Then
                 With datag2
-                    custname = .SelectedRows(0).Cells(2).Value
+                    custname = If(Chk = True, strcodeterr, .SelectedRows(0).Cells(2).Value)
                     DialogResult = DialogResult.Yes
                     Me.Close()
                 End With
