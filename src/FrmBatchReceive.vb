@@ -39,11 +39,12 @@ Public Class FrmBatchReceive
             Dim args As New System.Collections.Generic.List(Of String)
 
             ' The ? placeholders are positional, so each args entry must be added in the same
-            ' order as its placeholder.
-            str = "Update HEAD_PASTE set vpost=1 where"
+            ' order as its placeholder. Every condition starts with "and", so 1=1 keeps the where
+            ' valid when the PasteBill cell is empty.
+            str = "Update HEAD_PASTE set vpost=1 where 1=1"
 
             If GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(2).Value <> "" Then
-                str = str & " HEAD_PASTE.ARID =? "
+                str = str & " and HEAD_PASTE.ARID =? "
                 args.Add(CStr(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(2).Value))
             End If
             ' The document number in cell 1 is matched against BILLID for receipt rows and against
@@ -99,6 +100,11 @@ Public Class FrmBatchReceive
 
     Private Sub close1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles close1.Click
         Me.Close()
+    End Sub
+
+    Private Sub FrmBatchReceive_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If CN.State = 1 Then CN.Close()
+        If CC.State = 1 Then CC.Close()
     End Sub
 
 
@@ -381,7 +387,7 @@ Public Class FrmBatchReceive
                 GetData(book, IIf(billno.Trim = "", booktax, billno))
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
     End Sub

@@ -106,9 +106,9 @@ Partial Public Class FrmReceiptBill
                         End If
                         s &= " and INVID ='" & Replace(CStr(datag5.Rows(i).Cells(1).Value), "'", "''") & "'"
                         DT = New BaseODBCIO(s, CN).options.QueryDT
-                        ' A row with no TEMP_DETAIL_AR match ends the loop. Later ticked rows are
-                        ' skipped, but the counters below are still raised.
-                        If DT.Rows.Count = 0 Then Exit For
+                        ' A row with no TEMP_DETAIL_AR match is skipped; later ticked rows are
+                        ' still saved.
+                        If DT.Rows.Count = 0 Then Continue For
                         ' Turns grid text laid out as dd/MM/yyyy into yyyyMMdd by character
                         ' position. For example "AB/CD/EFGH" becomes "EFGHCDAB". Any other layout
                         ' gives a wrong date string.
@@ -119,24 +119,24 @@ Partial Public Class FrmReceiptBill
                         ' number in BILLID.
                         If Printsplit Then
 
-                            s &= "values('" & Trim(txtpaste.Text).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
+                            s &= "values('" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
                             ' AMOUNT and AMOUNTDUE both get cell 5, and TYPE is always 1.
                             s &= " ," & CDbl(datag5.Rows(i).Cells(10).Value) & "," & CDbl(datag5.Rows(i).Cells(11).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(6).Value) & ",1,'" & Replace(CStr(datag5.Rows(i).Cells(0).Value), "'", "''") & "','" & Replace(CStr(datag5.Rows(i).Cells(15).Value), "'", "''") & "','','" & ReceiptIndex & "')"
 
                         ElseIf BillType = "RECEIPT" Then
 
-                            s &= "values('" & Trim(txtpaste.Text).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
+                            s &= "values('" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
                             s &= " ," & CDbl(datag5.Rows(i).Cells(10).Value) & "," & CDbl(datag5.Rows(i).Cells(11).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(6).Value) & ",1,'" & Replace(CStr(datag5.Rows(i).Cells(0).Value), "'", "''") & "','" & Replace(CStr(datag5.Rows(i).Cells(15).Value), "'", "''") & "','','" & ReceiptIndex & "')"
                         ElseIf BillType = "TAX" Then
 
                             s &= "values('','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
-                            s &= " ," & CDbl(datag5.Rows(i).Cells(10).Value) & "," & CDbl(datag5.Rows(i).Cells(11).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(6).Value) & ",1,'" & Replace(CStr(datag5.Rows(i).Cells(0).Value), "'", "''") & "','" & Replace(CStr(datag5.Rows(i).Cells(15).Value), "'", "''") & "','" & Trim(txtpaste.Text).Replace("'", "''") & "','" & ReceiptIndex & "')"
+                            s &= " ," & CDbl(datag5.Rows(i).Cells(10).Value) & "," & CDbl(datag5.Rows(i).Cells(11).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(6).Value) & ",1,'" & Replace(CStr(datag5.Rows(i).Cells(0).Value), "'", "''") & "','" & Replace(CStr(datag5.Rows(i).Cells(15).Value), "'", "''") & "','" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & ReceiptIndex & "')"
                         ElseIf Ra_Receipt.Checked Then
-                            s &= "values('" & Trim(txtpaste.Text).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
+                            s &= "values('" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
                             s &= " ," & CDbl(datag5.Rows(i).Cells(10).Value) & "," & CDbl(datag5.Rows(i).Cells(11).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(6).Value) & ",1,'" & Replace(CStr(datag5.Rows(i).Cells(0).Value), "'", "''") & "','" & Replace(CStr(datag5.Rows(i).Cells(15).Value), "'", "''") & "','','" & ReceiptIndex & "')"
                         ElseIf Ra_Tax.Checked Then
                             s &= "values('','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
-                            s &= " ," & CDbl(datag5.Rows(i).Cells(10).Value) & "," & CDbl(datag5.Rows(i).Cells(11).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(6).Value) & ",1,'" & Replace(CStr(datag5.Rows(i).Cells(0).Value), "'", "''") & "','" & Replace(CStr(datag5.Rows(i).Cells(15).Value), "'", "''") & "','" & Trim(txtpaste.Text).Replace("'", "''") & "','" & ReceiptIndex & "')"
+                            s &= " ," & CDbl(datag5.Rows(i).Cells(10).Value) & "," & CDbl(datag5.Rows(i).Cells(11).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(6).Value) & ",1,'" & Replace(CStr(datag5.Rows(i).Cells(0).Value), "'", "''") & "','" & Replace(CStr(datag5.Rows(i).Cells(15).Value), "'", "''") & "','" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & ReceiptIndex & "')"
 
                         End If
                         CN.Execute(s)
@@ -150,9 +150,11 @@ Partial Public Class FrmReceiptBill
             Next
 
         Catch ex As Exception
+            ' Leaves as the amount check above does: the counters are not raised, and the user
+            ' is told.
+            MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
-        ' An exception in the detail loop is caught and ignored, so execution always reaches the
-        ' counter updates.
         s = ""
         ' The counters are updated through C0, not CN, so they live apart from the bill records.
         ' Module1.ComID selects the PJBILLFORMAT row.

@@ -123,6 +123,8 @@ Partial Public Class FrmReceiptBill
         Dim booktax2 As String = booktax
         Dim BillStatus2 As String = BillStatus
         Dim custname2 As String = custname
+        Dim custid2 As String = custid
+        Dim BillType2 As String = BillType
 
         custid = ""
         custname = ""
@@ -176,7 +178,10 @@ Partial Public Class FrmReceiptBill
             booktax = booktax2
             BillStatus = BillStatus2
             custname = custname2
+            custid = custid2
+            BillType = BillType2
         End If
+        FRm.Dispose()
 
     End Sub
     Public Sub CheckStatusBill()
@@ -496,13 +501,19 @@ Partial Public Class FrmReceiptBill
 
     End Sub
 
+    Private Sub FrmReceiptBill_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If CN.State = 1 Then CN.Close()
+        If CC.State = 1 Then CC.Close()
+        If C0.State = 1 Then C0.Close()
+    End Sub
+
     Private Sub SplitContainer1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SplitContainer1.MouseDoubleClick
 
         ' The panel slides in steps of 10, and DoEvents repaints between steps; the final
         ' assignment lands on exactly 37 even when a step passes over it.
         If SplitContainer1.SplitterDistance > 37 Then
             For i = 0 To 99999
-                If Not SplitContainer1.SplitterDistance = 37 Then
+                If SplitContainer1.SplitterDistance > Math.Max(37, SplitContainer1.Panel1MinSize) Then
                     SplitContainer1.SplitterDistance -= 10
                 Else
                     Exit For

@@ -156,7 +156,7 @@ Partial Public Class FrmReceiptBill
         ' tmpPaste holds the last text that was looked up, so validating the same text again does
         ' not query or reload the grid. Clearing tmpPaste forces the next validation to look it up
         ' again.
-        If txtbill.Text <> tmpPaste Then
+        If txtbill.Text.Trim <> tmpPaste Then
             tmpPaste = txtbill.Text.Trim
         Else
             Exit Sub

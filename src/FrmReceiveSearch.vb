@@ -40,6 +40,10 @@ Public Class FrmReceiveSearch
     Private Sub btnclose11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose11.Click
         Me.Close()
     End Sub
+
+    Private Sub FrmReceiveSearch_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If CN.State = 1 Then CN.Close()
+    End Sub
     Sub ShowCust11(ByVal receiptmode As String)
         Dim rid As Integer = 1
         Dim dt1 As DataTable

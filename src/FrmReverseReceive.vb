@@ -237,7 +237,7 @@ Public Class FrmReverseReceive
 
             End If
             If txtReceive.Text.Trim <> "" And CbmCus.Text.Trim <> "" Then
-                SQL = SQL & "   WHERE ( h.BILLID  = '" & SqlText(Trim(txtReceive.Text)) & "' or  d.TAXID = '" & SqlText(Trim(txtReceive.Text)) & "') and (h.ADDNAME   = '" & SqlText(CbmCus.Text.Trim) & "')"
+                SQL = SQL & "   WHERE ( d.BILLID  = '" & SqlText(Trim(txtReceive.Text)) & "' or  d.TAXID = '" & SqlText(Trim(txtReceive.Text)) & "') and (h.ADDNAME   = '" & SqlText(CbmCus.Text.Trim) & "')"
 
             End If
         Else
@@ -285,6 +285,12 @@ Public Class FrmReverseReceive
                     Datag5.Rows(i).Cells("INVID").Value = dt.Rows(i)("INVID")
                 Else
                     .Rows(i).Cells("INVID").Value = ""
+                End If
+
+                If Not IsDBNull(dt.Rows(i)("POID")) Then
+                    .Rows(i).Cells("POID").Value = Trim(dt.Rows(i)("POID"))
+                Else
+                    .Rows(i).Cells("POID").Value = ""
                 End If
 
                 If Not IsDBNull(dt.Rows(i)("DATEINV")) Then
@@ -548,7 +554,7 @@ Public Class FrmReverseReceive
                         ' The date cell holds c.FormatDate text. Its three slash-separated parts
                         ' are joined in reverse order with no separator, so "dd/mm/yyyy" becomes
                         ' "yyyymmdd". A cell without two slashes throws here, which ends this row
-                        ' only; the loop goes on to the next row.
+                        ' only, with a message; the loop goes on to the next row.
                         DateInv1 = Datag5.Rows(i).Cells("DATEINV").Value.ToString.Split("/")(2) & Datag5.Rows(i).Cells("DATEINV").Value.ToString.Split("/")(1) & Datag5.Rows(i).Cells("DATEINV").Value.ToString.Split("/")(0)
                         DateDu1 = Datag5.Rows(i).Cells("DUEDATE").Value.ToString.Split("/")(2) & Datag5.Rows(i).Cells("DUEDATE").Value.ToString.Split("/")(1) & Datag5.Rows(i).Cells("DUEDATE").Value.ToString.Split("/")(0)
                         ' VALUES is positional, so the TEMP_RECEIVE_REVERSE columns must stay in
@@ -580,7 +586,7 @@ Public Class FrmReverseReceive
                     End If
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Next
             ' Reload so the deleted detail lines drop out of the grid, then re-enable saving and
@@ -592,5 +598,10 @@ Public Class FrmReverseReceive
 
     Private Sub btnclose1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose1.Click
         Me.Close()
+    End Sub
+
+    Private Sub FrmReverseReceive_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If CN.State = ConnectionState.Open Then CN.Close()
+        If CC.State = ConnectionState.Open Then CC.Close()
     End Sub
 End Class
