@@ -67,6 +67,28 @@ Public Class ReceiptTests
         Modal(Sub() list.btnSave.PerformClick())
     End Sub
 
+    ''' <summary>Runs a statement on the company database, as another station does.</summary>
+    Private Shared Sub Exec(sql As String)
+        Dim cn As New ADODB.Connection
+        cn.Open(Module1.SITDAT)
+        cn.Execute(sql)
+        cn.Close()
+    End Sub
+
+    ''' <summary>Runs act (as Modal does) while another station holds an unfinished write on the company database.</summary>
+    Private Shared Function WhileBusy(act As Action) As List(Of String)
+        Dim cn As New ADODB.Connection
+        cn.Open(Module1.SITDAT)
+        cn.BeginTrans()
+        cn.Execute("update HEAD_PASTE set VPOST=VPOST")
+        Try
+            Return Modal(act)
+        Finally
+            cn.RollbackTrans()
+            cn.Close()
+        End Try
+    End Function
+
     ''' <summary>
     ''' A new receipt: F5 finds the posted paste bill, two invoices are ticked and saved under
     ''' RC-00001 of Set Format ID, Save offers to print, the counter moves on; a second receipt
@@ -326,6 +348,131 @@ Public Class ReceiptTests
             Assert.Equal("IN000101", CStr(Rows("select INVID from DETAIL_PASTE").Rows.Cast(Of DataRow).Single()(0)).Trim)
             Assert.Equal("0", CStr(Rows("select VPOST from HEAD_PASTE").Rows(0)(0)).Trim)
             Assert.Equal(1, rv.Datag5.Rows.Count)
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A receipt whose head has no paste bill number (an empty PasteBill cell) is posted by its
+    ''' receipt number; a delete that the database refuses is reported and the receipt stays.
+    ''' </summary>
+    <Fact>
+    Public Sub ListPostsAReceiptWithoutAPasteBillAndReportsAFailedDelete()
+        Dim main = OpenMain()
+        Try
+            Dim arid = PostedPaste(main, "BK0001")
+            Dim list = ReceiptList(main)
+            NewReceipt(list, arid, "IN000101")
+            NewReceipt(list, arid, "IN000102")
+            list.GV_show.CurrentCell = list.GV_show.Rows(1).Cells(1)
+            Dim seen = WhileBusy(Sub() list.btndelete.PerformClick())
+            Assert.Equal(2, seen.Count)
+            Assert.Contains("locked", seen(1))
+            Assert.Equal(2, Rows("select * from HEAD_PASTE").Rows.Count)
+
+            Exec("update HEAD_PASTE set ARID='' where BILLID='RC-00001'")
+            list.BtRefresh.PerformClick()
+            seen = Modal(Sub() Post(list, "RC-00001"))
+            Assert.Equal({"ยืนยันการ Post ใบเสร็จรับเงินเลขที่ RC-00001"}, seen)
+            Assert.Equal({"RC-00001 1", "RC-00002 0"}, Rows("select BILLID, VPOST from HEAD_PASTE order by BILLID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim & " " & CStr(r(1)).Trim))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A receipt kept under its tax number, opened from the list: cancelling the receipt search
+    ''' leaves it a tax receipt, so Print saves and previews it by its tax number.
+    ''' </summary>
+    <Fact>
+    Public Sub CancelledReceiptSearchKeepsATaxReceiptByItsTaxNumber()
+        Dim main = OpenMain()
+        Try
+            Dim arid = PostedPaste(main, "BK0001")
+            Dim list = ReceiptList(main)
+            NewReceipt(list, arid, "IN000101")
+            Exec("update HEAD_PASTE set TAXID=BILLID, BILLID=''")
+            Exec("update DETAIL_PASTE set TAXID=BILLID, BILLID=''")
+            list.BtRefresh.PerformClick()
+            Assert.Equal("TAX", CStr(list.GV_show.Rows(0).Cells(8).Value))
+            Dim preview As String = Nothing
+            OnReceipt(Sub() list.BtOpen.PerformClick(),
+                      Sub(rb)
+                          rb.btnfind2.PerformClick()
+                          rb.print.PerformClick()
+                      End Sub,
+                      Sub(f)
+                          If TypeOf f Is FrmReceiveSearch Then
+                              DirectCast(f, FrmReceiveSearch).btnclose11.PerformClick()
+                          Else
+                              preview = ViewerText(f)
+                              f.Close()
+                          End If
+                      End Sub)
+            Assert.NotNull(preview)
+            Assert.Contains("BOOK = " & vbLf, preview)
+            Assert.Contains("BOOK2 = RC-00001" & vbLf, preview)
+            Assert.Equal({"", "RC-00001"}, Rows("select BILLID, TAXID from HEAD_PASTE").Rows(0).ItemArray.Select(Function(v) CStr(v).Trim))
+            Assert.Equal({"", "RC-00001"}, Rows("select BILLID, TAXID from DETAIL_PASTE").Rows(0).ItemArray.Select(Function(v) CStr(v).Trim))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' An invoice that leaves the paste bill (reversed at another station) while the receipt is
+    ''' open is not saved; the invoices ticked after it still are.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveKeepsTheLinesAfterOneThatLeftThePasteBill()
+        Dim main = OpenMain()
+        Try
+            Dim arid = PostedPaste(main, "BK0001")
+            Dim list = ReceiptList(main)
+            OnReceipt(Sub() list.BtNew.PerformClick(),
+                      Sub(rb)
+                          rb.txtbill.Text = arid
+                          Raise(rb.txtbill, "OnValidated", EventArgs.Empty)
+                          Tick(rb, "IN000101", "IN000102")
+                          Exec("delete from TEMP_DETAIL_AR where INVID='IN000101'")
+                          rb.btnSave.PerformClick()
+                      End Sub,
+                      Sub(f) Answer(f, "No"))
+            Assert.Equal({"RC-00001 IN000102"}, Rows("select BILLID, INVID from DETAIL_PASTE").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim & " " & CStr(r(1)).Trim))
+        Finally
+            main.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reverse Receive shows and logs a line's purchase order; a line that the database refuses
+    ''' is reported and stays on the receipt.
+    ''' </summary>
+    <Fact>
+    Public Sub ReverseReceiveLogsThePurchaseOrderAndReportsARefusedLine()
+        Dim main = OpenMain()
+        Try
+            Dim arid = PostedPaste(main, "BK0001")
+            Dim list = ReceiptList(main)
+            NewReceipt(list, arid, "IN000101", "IN000102")
+            Modal(Sub() Post(list, "RC-00001"))
+            main.ReverseReceiveBillToolStripMenuItem.PerformClick()
+            Dim rv = main.MdiChildren.OfType(Of FrmReverseReceive).Single()
+            rv.txtReceive.Text = "RC-00001"
+            Raise(rv.txtReceive, "OnValidated", EventArgs.Empty)
+            Dim line = Function(inv As String) rv.Datag5.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("INVID").Value).Trim = inv)
+            Assert.Equal("PO-2026-015", CStr(line("IN000101").Cells("POID").Value))
+            line("IN000101").Cells(7).Value = True
+            Modal(Sub() rv.btnsave1.PerformClick())
+            Assert.Equal({"IN000101", "PO-2026-015"}, Rows("select INVID, POID from TEMP_RECEIVE_REVERSE").Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) CStr(v).Trim))
+
+            line("IN000102").Cells(7).Value = True
+            Dim seen = WhileBusy(Sub() rv.btnsave1.PerformClick())
+            Assert.Equal(2, seen.Count)
+            Assert.Contains("locked", seen(1))
+            Assert.Equal(1, Rows("select * from TEMP_RECEIVE_REVERSE").Rows.Count)
+            Assert.Equal("IN000102", CStr(Rows("select INVID from DETAIL_PASTE").Rows.Cast(Of DataRow).Single()(0)).Trim)
         Finally
             main.Dispose()
         End Try
