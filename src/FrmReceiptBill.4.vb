@@ -237,14 +237,14 @@ Partial Public Class FrmReceiptBill
     End Sub
    
     Private Sub btnfind1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnfind1.Click
-        ' The shared selection values are saved so a cancelled search can put them back. BillType
-        ' is cleared but never restored.
+        ' The shared selection values are saved so a cancelled search can put them back.
         Dim tmpbook As String = booK
         Dim tmpbooktax As String = booktax
         Dim tmpBill As String = billno
         Dim tmpCustID As String = custid
         Dim tmpCustname As String = custname
         Dim tmpstatus As String = BillStatus
+        Dim tmpBillType As String = BillType
 
         custname = ""
         booK = ""
@@ -263,6 +263,7 @@ Partial Public Class FrmReceiptBill
                 BillStatus = tmpstatus
                 booktax = tmpbooktax
                 billno = tmpBill
+                BillType = tmpBillType
                 Exit Sub
             Else
                 ' An empty DTSet after a confirmed search leaves the grid and text boxes as they
@@ -297,6 +298,7 @@ Partial Public Class FrmReceiptBill
                     custid = tmpCustID
                     custname = tmpCustname
                     BillStatus = tmpstatus
+                    BillType = tmpBillType
                 End If
             End If
         Else
@@ -332,6 +334,7 @@ Partial Public Class FrmReceiptBill
                 custid = tmpCustID
                 custname = tmpCustname
                 BillStatus = tmpstatus
+                BillType = tmpBillType
             End If
         End If
 

@@ -382,8 +382,8 @@ Public Class ReceiptTests
     End Sub
 
     ''' <summary>
-    ''' A receipt kept under its tax number, opened from the list: cancelling the receipt search
-    ''' leaves it a tax receipt, so Print saves and previews it by its tax number.
+    ''' A receipt kept under its tax number, opened from the list: cancelling the bill search and
+    ''' the receipt search leaves it a tax receipt, so Print saves and previews it by its tax number.
     ''' </summary>
     <Fact>
     Public Sub CancelledReceiptSearchKeepsATaxReceiptByItsTaxNumber()
@@ -399,11 +399,14 @@ Public Class ReceiptTests
             Dim preview As String = Nothing
             OnReceipt(Sub() list.BtOpen.PerformClick(),
                       Sub(rb)
+                          rb.btnfind1.PerformClick()
                           rb.btnfind2.PerformClick()
                           rb.print.PerformClick()
                       End Sub,
                       Sub(f)
-                          If TypeOf f Is FrmReceiveSearch Then
+                          If TypeOf f Is FrmBillSearch Then
+                              DirectCast(f, FrmBillSearch).btnclose1.PerformClick()
+                          ElseIf TypeOf f Is FrmReceiveSearch Then
                               DirectCast(f, FrmReceiveSearch).btnclose11.PerformClick()
                           Else
                               preview = ViewerText(f)
