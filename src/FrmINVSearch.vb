@@ -324,9 +324,9 @@ Public Class FrmINVSearch
                 datag2.Rows.Clear()
             End If
         Catch ex As Exception
-            ' The log file is named by today's year, month and day, without zero-padding. For
-            ' example, month 3 day 5 gives "log" plus the year plus "35.txt".
-            wr.writefile(Application.StartupPath.ToString() & "\\", "log" & System.DateTime.Today.Year & System.DateTime.Today.Month & System.DateTime.Today.Day & ".txt", Now.ToString & "FROM4 " & ex.Source & ":" & ex.Message)
+            ' The log file is named by today's year, month and day, two digits each for month and
+            ' day. For example, month 3 day 5 gives "log" plus the year plus "0305.txt".
+            wr.writefile(Application.StartupPath.ToString() & "\\", "log" & System.DateTime.Today.Year & System.DateTime.Today.Month.ToString("00") & System.DateTime.Today.Day.ToString("00") & ".txt", Now.ToString & "FROM4 " & ex.Source & ":" & ex.Message)
         End Try
         ' This sits outside the Try, so the wait cursor is reset even when the search fails.
         Cursor.Current = Cursors.Default

@@ -199,8 +199,8 @@ Public Class FrmReverseReceive
                 CheckStatusBill()
             End If
         Catch ex As Exception
-            ' The log file name uses unpadded year, month and day numbers.
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", DateTime.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
+            ' The log file name uses the year, then month and day two digits each.
+            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
         End Try
 
 
@@ -408,7 +408,7 @@ Public Class FrmReverseReceive
             End If
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month & Date.Today.Day & ".txt", DateTime.Now.ToString & "BtnFind " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & "BtnFind " & ex.Source & ":" & ex.Message)
         End Try
     End Sub
     ''' <summary>
