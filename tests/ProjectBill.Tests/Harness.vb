@@ -107,6 +107,20 @@ Public Module Harness
         End Try
     End Function
 
+    ''' <summary>Runs act (as Modal does) while another station holds an unfinished write on the company database.</summary>
+    Public Function WhileBusy(act As Action) As List(Of String)
+        Dim cn As New ADODB.Connection
+        cn.Open(ProjectBill.Module1.SITDAT)
+        cn.BeginTrans()
+        cn.Execute("update HEAD_PASTE set VPOST=VPOST")
+        Try
+            Return Modal(act)
+        Finally
+            cn.RollbackTrans()
+            cn.Close()
+        End Try
+    End Function
+
     ''' <summary>Clicks the button of a message box that reads text.</summary>
     Public Sub Answer(f As Form, text As String)
         f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()

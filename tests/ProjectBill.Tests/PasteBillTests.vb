@@ -59,6 +59,18 @@ Public Class PasteBillTests
     End Function
 
     ''' <summary>A bill picked in the bill search that find opens.</summary>
+    ''' <summary>Open on the list for bill: work runs on the bill's window, which is then closed.</summary>
+    Private Sub OpenBill(list As FrmBatchPaste, bill As String, work As Action(Of FrmPasteBill))
+        Pick(list, bill)
+        Modal(Sub() list.BtOpen.PerformClick(),
+              Sub(f)
+                  If TypeOf f Is FrmPasteBill Then
+                      work(DirectCast(f, FrmPasteBill))
+                      f.Close()
+                  End If
+              End Sub)
+    End Sub
+
     Private Sub SearchBill(find As Button, bill As String)
         Modal(Sub() find.PerformClick(),
               Sub(f)
@@ -94,15 +106,6 @@ Public Class PasteBillTests
         main.Dispose()
     End Sub
 
-    ''' <summary>Another user's open transaction on the bill tables: a write waits for it, then fails.</summary>
-    Private Function HoldTables() As ADODB.Connection
-        Dim other As New ADODB.Connection
-        other.Open(Module1.SITDAT)
-        other.BeginTrans()
-        other.Execute("update TEMP_HEAD_AR set COMMENT = COMMENT")
-        Return other
-    End Function
-
     ''' <summary>
     ''' Delete on the list removes the chosen bill; when the database refuses the delete, the user
     ''' is told and the bill stays.
@@ -113,10 +116,7 @@ Public Class PasteBillTests
         Dim list = PasteList(main)
         Dim bill = NewBill(list, "BK0001", "IN000101")
         Pick(list, bill)
-        Dim other = HoldTables()
-        Dim seen = Modal(Sub() list.btndel.PerformClick())
-        other.RollbackTrans()
-        other.Close()
+        Dim seen = WhileBusy(Sub() list.btndel.PerformClick())
         Assert.Equal(2, seen.Count)
         Assert.Contains("locked", seen(1))
         Assert.Equal(1, Rows("select * from TEMP_HEAD_AR").Rows.Count)
@@ -395,14 +395,7 @@ Public Class PasteBillTests
         Dim main = OpenMain()
         Dim list = PasteList(main)
         PartPaidBills(list)
-        Pick(list, "PASTE-00001")
-        Modal(Sub() list.BtOpen.PerformClick(),
-              Sub(f)
-                  If TypeOf f Is FrmPasteBill Then
-                      DirectCast(f, FrmPasteBill).btndel.PerformClick()
-                      f.Close()
-                  End If
-              End Sub)
+        OpenBill(list, "PASTE-00001", Sub(p) p.btndel.PerformClick())
         Assert.Equal({"PASTE-00002"}, Rows("select ARID from TEMP_HEAD_AR").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim))
         Dim portions = Rows("select INVID, AMOUNT, AMOUNTDUE from TEMP_DETAIL_AR_PORTION order by INVID").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray))
         Assert.Equal({"IN000101|8000.00|8000.00", "IN000102|5000.00|5000.00"}, portions)
@@ -415,14 +408,7 @@ Public Class PasteBillTests
         Dim main = OpenMain()
         Dim list = PasteList(main)
         PartPaidBills(list)
-        Pick(list, "PASTE-00002")
-        Modal(Sub() list.BtOpen.PerformClick(),
-              Sub(f)
-                  If TypeOf f Is FrmPasteBill Then
-                      DoubleClick(DirectCast(f, FrmPasteBill).Ck1, 0, 6)
-                      f.Close()
-                  End If
-              End Sub)
+        OpenBill(list, "PASTE-00002", Sub(p) DoubleClick(p.Ck1, 0, 6))
         Dim lines = Rows("select ARID, INVID from TEMP_DETAIL_AR order by ARID, INVID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim & "|" & CStr(r(1)).Trim)
         Assert.Equal({"PASTE-00001|IN000101", "PASTE-00001|IN000102"}, lines)
         main.Dispose()
@@ -446,20 +432,17 @@ Public Class PasteBillTests
     Public Sub SavedBillOpensWithItsLinesTickedAndAClickUnticksOne()
         Dim main = OpenMain()
         Dim list = PasteList(main)
-        Pick(list, NewBill(list, "BK0001", "IN000101", "IN000102"))
         Dim ticked As New List(Of Boolean)
         Dim after As Object = Nothing, colour As Drawing.Color
-        Modal(Sub() list.BtOpen.PerformClick(),
-              Sub(f)
-                  Dim p = DirectCast(f, FrmPasteBill)
-                  ticked.Add(DrawnTicked(p.Ck1, 0, 7)) : ticked.Add(DrawnTicked(p.Ck1, 1, 7))
-                  p.Ck1.CurrentCell = p.Ck1.Rows(0).Cells(7)
-                  Raise(p.Ck1, "OnCellContentClick", New DataGridViewCellEventArgs(7, 0))
-                  ticked.Add(DrawnTicked(p.Ck1, 0, 7))
-                  after = p.Ck1.Rows(0).Cells(7).Value
-                  colour = p.Ck1.Rows(0).DefaultCellStyle.BackColor
-                  p.Close()
-              End Sub)
+        OpenBill(list, NewBill(list, "BK0001", "IN000101", "IN000102"),
+                 Sub(p)
+                     ticked.Add(DrawnTicked(p.Ck1, 0, 7)) : ticked.Add(DrawnTicked(p.Ck1, 1, 7))
+                     p.Ck1.CurrentCell = p.Ck1.Rows(0).Cells(7)
+                     Raise(p.Ck1, "OnCellContentClick", New DataGridViewCellEventArgs(7, 0))
+                     ticked.Add(DrawnTicked(p.Ck1, 0, 7))
+                     after = p.Ck1.Rows(0).Cells(7).Value
+                     colour = p.Ck1.Rows(0).DefaultCellStyle.BackColor
+                 End Sub)
         Assert.Equal({True, True, False}, ticked)
         Assert.Equal(False, after)
         Assert.Equal(Drawing.Color.White, colour)
@@ -476,12 +459,7 @@ Public Class PasteBillTests
         Dim list = PasteList(main)
         Dim full = NewBill(list, "BK0001", "IN000101")
         Dim empty = NewBill(list, "BK0002", "IN000201")
-        Pick(list, empty)
-        Modal(Sub() list.BtOpen.PerformClick(),
-              Sub(f)
-                  DirectCast(f, FrmPasteBill).Button1.PerformClick()
-                  f.Close()
-              End Sub)
+        OpenBill(list, empty, Sub(p) p.Button1.PerformClick())
         Pick(list, empty)
         Assert.Equal({"ไม่มี Invoice ในใบวางบิลนี้"}, Modal(Sub() list.btnSave.PerformClick()))
         Pick(list, full)
@@ -490,14 +468,8 @@ Public Class PasteBillTests
         Assert.Equal({full & "|1", empty & "|0"}, posted)
         list.Ch_post.Checked = True
         Raise(list.Ch_post, "OnValidated", EventArgs.Empty)
-        Pick(list, full)
         Dim locked As New List(Of Boolean)
-        Modal(Sub() list.BtOpen.PerformClick(),
-              Sub(f)
-                  Dim p = DirectCast(f, FrmPasteBill)
-                  locked.AddRange({p.btnsave1.Enabled, p.btndel.Enabled, p.Ck1.Columns(7).ReadOnly, p.Ck1.Columns("ApplyAmount").ReadOnly})
-                  f.Close()
-              End Sub)
+        OpenBill(list, full, Sub(p) locked.AddRange({p.btnsave1.Enabled, p.btndel.Enabled, p.Ck1.Columns(7).ReadOnly, p.Ck1.Columns("ApplyAmount").ReadOnly}))
         Assert.Equal({False, False, True, True}, locked)
         main.Dispose()
     End Sub
@@ -553,10 +525,7 @@ Public Class PasteBillTests
         Dim rv = main.MdiChildren.OfType(Of FrmReversePaste).Single
         SearchBill(rv.btnf, bill)
         rv.Ck1.Rows(1).Cells(7).Value = True
-        Dim other = HoldTables()
-        Dim seen = Modal(Sub() rv.btnsave1.PerformClick())
-        other.RollbackTrans()
-        other.Close()
+        Dim seen = WhileBusy(Sub() rv.btnsave1.PerformClick())
         Assert.Equal(2, seen.Count)
         Assert.Contains("locked", seen(1))
         Assert.Equal(0, Rows("select * from TEMP_PASTE_REVERSE").Rows.Count)

@@ -75,18 +75,16 @@ Public Class ReceiptTests
         cn.Close()
     End Sub
 
-    ''' <summary>Runs act (as Modal does) while another station holds an unfinished write on the company database.</summary>
-    Private Shared Function WhileBusy(act As Action) As List(Of String)
-        Dim cn As New ADODB.Connection
-        cn.Open(Module1.SITDAT)
-        cn.BeginTrans()
-        cn.Execute("update HEAD_PASTE set VPOST=VPOST")
-        Try
-            Return Modal(act)
-        Finally
-            cn.RollbackTrans()
-            cn.Close()
-        End Try
+    ''' <summary>A receipt of two invoices of arid, posted, then typed into Reverse Receive Bill.</summary>
+    Private Shared Function ReverseOfPostedReceipt(main As FrmMain, arid As String) As FrmReverseReceive
+        Dim list = ReceiptList(main)
+        NewReceipt(list, arid, "IN000101", "IN000102")
+        Modal(Sub() Post(list, "RC-00001"))
+        main.ReverseReceiveBillToolStripMenuItem.PerformClick()
+        Dim rv = main.MdiChildren.OfType(Of FrmReverseReceive).Single()
+        rv.txtReceive.Text = "RC-00001"
+        Raise(rv.txtReceive, "OnValidated", EventArgs.Empty)
+        Return rv
     End Function
 
     ''' <summary>
@@ -331,13 +329,7 @@ Public Class ReceiptTests
         Dim main = OpenMain()
         Try
             Dim arid = PostedPaste(main, "BK0001")
-            Dim list = ReceiptList(main)
-            NewReceipt(list, arid, "IN000101", "IN000102")
-            Modal(Sub() Post(list, "RC-00001"))
-            main.ReverseReceiveBillToolStripMenuItem.PerformClick()
-            Dim rv = main.MdiChildren.OfType(Of FrmReverseReceive).Single()
-            rv.txtReceive.Text = "RC-00001"
-            Raise(rv.txtReceive, "OnValidated", EventArgs.Empty)
+            Dim rv = ReverseOfPostedReceipt(main, arid)
             Assert.Equal(arid, rv.CbmCus.Text)
             Assert.Equal(2, rv.Datag5.Rows.Count)
             rv.Datag5.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("INVID").Value) = "IN000102").Cells(7).Value = True
@@ -456,14 +448,7 @@ Public Class ReceiptTests
     Public Sub ReverseReceiveLogsThePurchaseOrderAndReportsARefusedLine()
         Dim main = OpenMain()
         Try
-            Dim arid = PostedPaste(main, "BK0001")
-            Dim list = ReceiptList(main)
-            NewReceipt(list, arid, "IN000101", "IN000102")
-            Modal(Sub() Post(list, "RC-00001"))
-            main.ReverseReceiveBillToolStripMenuItem.PerformClick()
-            Dim rv = main.MdiChildren.OfType(Of FrmReverseReceive).Single()
-            rv.txtReceive.Text = "RC-00001"
-            Raise(rv.txtReceive, "OnValidated", EventArgs.Empty)
+            Dim rv = ReverseOfPostedReceipt(main, PostedPaste(main, "BK0001"))
             Dim line = Function(inv As String) rv.Datag5.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("INVID").Value).Trim = inv)
             Assert.Equal("PO-2026-015", CStr(line("IN000101").Cells("POID").Value))
             line("IN000101").Cells(7).Value = True

@@ -264,37 +264,10 @@ Public Class SettingsTests
     End Sub
 
     ''' <summary>
-    ''' An image taller than the screen, and narrower than its excess height, dropped on the main
-    ''' window becomes its background, shrunk to the screen's height.
-    ''' </summary>
-    <Fact>
-    Public Sub ATallNarrowImageDroppedBecomesTheBackground()
-        Dim main = OpenMain()
-        Dim image = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
-        Try
-            Dim high = Screen.PrimaryScreen.WorkingArea.Height
-            Using bmp As New Bitmap(20, high + 100)
-                Using g = Graphics.FromImage(bmp) : g.Clear(Color.FromArgb(255, 0, 128, 255)) : End Using
-                bmp.Save(image, Imaging.ImageFormat.Png)
-            End Using
-            Dim drag As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {image}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
-            GetType(Form).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {drag})
-            Dim shown = DirectCast(main.BackgroundImage, Bitmap)
-            Assert.Equal(high, shown.Height)
-            Assert.Equal(Color.FromArgb(255, 0, 128, 255), shown.GetPixel(5, high \ 2))
-        Finally
-            main.Dispose()
-            For Each f In Directory.GetFiles(Application.StartupPath, "tmpBackgroundImage.*")
-                File.Delete(f)
-            Next
-            File.Delete(image)
-        End Try
-    End Sub
-
-    ''' <summary>
     ''' Help opens the manual named by its menu item from HELP beside the program; the Windows menu
     ''' lays out, minimises, maximises and closes the child windows; an image dropped on the main
-    ''' window becomes its background, and again at the next start; Exit asks before closing.
+    ''' window becomes its background, and again at the next start, and one taller than the screen
+    ''' is shrunk to fit; Exit asks before closing.
     ''' </summary>
     <Fact>
     Public Sub HelpWindowsBackgroundAndExitFromTheMainWindow()
@@ -339,10 +312,13 @@ Public Class SettingsTests
             main.CloseAllFormToolStripMenuItem.PerformClick()
             Assert.Empty(main.MdiChildren)
 
-            Using bmp As New Bitmap(40, 30)
-                Using g = Graphics.FromImage(bmp) : g.Clear(Color.FromArgb(255, 0, 128, 255)) : End Using
-                bmp.Save(image, Imaging.ImageFormat.Png)
-            End Using
+            Dim saveImage = Sub(width As Integer, height As Integer)
+                                Using bmp As New Bitmap(width, height)
+                                    Using g = Graphics.FromImage(bmp) : g.Clear(Color.FromArgb(255, 0, 128, 255)) : End Using
+                                    bmp.Save(image, Imaging.ImageFormat.Png)
+                                End Using
+                            End Sub
+            saveImage(40, 30)
             Dim onDrag = Function(name As String, file As String)
                              Dim drag As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
                              GetType(Form).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {drag})
@@ -356,6 +332,13 @@ Public Class SettingsTests
             nextStart.Show()
             Assert.Equal(Color.FromArgb(255, 0, 128, 255), DirectCast(nextStart.BackgroundImage, Bitmap).GetPixel(20, 15))
             nextStart.Dispose()
+            ' An image taller than the screen, and narrower than its excess height, is shrunk to the
+            ' screen's height.
+            Dim high = Screen.PrimaryScreen.WorkingArea.Height
+            saveImage(20, high + 100)
+            onDrag("OnDragDrop", image)
+            Assert.Equal(high, main.BackgroundImage.Height)
+            Assert.Equal(Color.FromArgb(255, 0, 128, 255), DirectCast(main.BackgroundImage, Bitmap).GetPixel(5, high \ 2))
 
             Dim seen = Modal(Sub() main.ExitToolStripMenuItem.PerformClick(),
                              Sub(f)
