@@ -288,7 +288,7 @@ Public Class FrmBatchPaste
                 ' batch.
                 sql = "if exists(select * from TEMP_DETAIL_AR where ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' and PORTION=1) " & Environment.NewLine
                 sql += " begin " & Environment.NewLine
-                sql += " 	if exists(select * from TEMP_DETAIL_AR_PORTION where INVID  in((select INVID  from TEMP_DETAIL_AR where ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' and PORTION=1))) " & Environment.NewLine
+                sql += " 	if exists(select * from TEMP_DETAIL_AR_PORTION where INVID  in(select INVID  from TEMP_DETAIL_AR where ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' and PORTION=1)) " & Environment.NewLine
                 sql += " 	begin " & Environment.NewLine
                 sql += " 		Update PR set PR.AMOUNT = PR.AMOUNT + ar.AMOUNT,PR.AMOUNTDUE = PR.AMOUNTDUE + ar.AMOUNT " & Environment.NewLine
                 sql += " 		from TEMP_DETAIL_AR AR inner join TEMP_DETAIL_AR_PORTION PR on ar.INVID =pr.INVID and ar.portion=1 and ar.ARID ='" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' " & Environment.NewLine
@@ -297,7 +297,7 @@ Public Class FrmBatchPaste
                 sql += " 		insert into TEMP_DETAIL_AR_PORTION(INVID,[TYPE],POID,DATEINV ,DUEDATE ,DESC1 ,AMOUNT ,AMOUNTDUE ,CUSTID ,CUSNAME ) " & Environment.NewLine
                 sql += " 		select INVID ,[TYPE],POID,DATEINV ,DUEDATE,DESC1,AMOUNT,AMOUNT,CUSTID ,CUSNAME " & Environment.NewLine
                 sql += " 		from TEMP_DETAIL_AR " & Environment.NewLine
-                sql += " 		where INVID  in((select INVID  from TEMP_DETAIL_AR where ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' and PORTION=1)) and ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' and INVID not in (select INVID from TEMP_DETAIL_AR_PORTION)" & Environment.NewLine
+                sql += " 		where INVID  in(select INVID  from TEMP_DETAIL_AR where ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' and PORTION=1) and ARID = '" & SqlEscape(Trim(GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value)) & "' and INVID not in (select INVID from TEMP_DETAIL_AR_PORTION)" & Environment.NewLine
                 sql += " 	end " & Environment.NewLine
                 sql += " end " & Environment.NewLine
 

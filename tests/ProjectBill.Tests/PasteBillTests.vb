@@ -387,15 +387,21 @@ Public Class PasteBillTests
     End Sub
 
     ''' <summary>
-    ''' A bill of two part-paid invoices is deleted after another bill took the rest of one of
-    ''' them: each invoice's amount goes back to its open portion.
+    ''' A bill of two part-paid invoices is deleted (from the opened bill, or with Delete on the
+    ''' list) after another bill took the rest of one of them: each invoice's amount goes back to
+    ''' its open portion.
     ''' </summary>
-    <Fact>
-    Public Sub DeletedBillGivesBackEveryPartPaidInvoice()
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub DeletedBillGivesBackEveryPartPaidInvoice(fromList As Boolean)
         Dim main = OpenMain()
         Dim list = PasteList(main)
         PartPaidBills(list)
-        OpenBill(list, "PASTE-00001", Sub(p) p.btndel.PerformClick())
+        If fromList Then
+            Pick(list, "PASTE-00001")
+            Modal(Sub() list.btndel.PerformClick())
+        Else
+            OpenBill(list, "PASTE-00001", Sub(p) p.btndel.PerformClick())
+        End If
         Assert.Equal({"PASTE-00002"}, Rows("select ARID from TEMP_HEAD_AR").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim))
         Dim portions = Rows("select INVID, AMOUNT, AMOUNTDUE from TEMP_DETAIL_AR_PORTION order by INVID").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray))
         Assert.Equal({"IN000101|8000.00|8000.00", "IN000102|5000.00|5000.00"}, portions)
