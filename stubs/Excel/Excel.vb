@@ -147,6 +147,8 @@ Namespace Microsoft.Office.Interop.Excel
                 Dim fields(cols - 1) As String
                 For c As Integer = 1 To cols
                     Dim v As Object = Cells(r, c).Value
+                    ' A date shows as its number format: in Excel's date codes, m is the month.
+                    If TypeOf v Is Date AndAlso CStr(Cells(r, c).NumberFormat) <> "General" Then v = CDate(v).ToString(CStr(Cells(r, c).NumberFormat).Replace("m", "M"), CultureInfo.InvariantCulture)
                     fields(c - 1) = Convert.ToString(v, CultureInfo.InvariantCulture).Replace(ControlChars.Tab, " "c).Replace(ControlChars.Cr, " "c).Replace(ControlChars.Lf, " "c)
                 Next
                 sb.Append(String.Join(ControlChars.Tab, fields)).Append(ControlChars.CrLf)

@@ -270,8 +270,8 @@ Public Class PasteBillTests
     End Sub
 
     ''' <summary>
-    ''' The export's date column holds the invoice date itself, so it reads as 5 October 2026 in
-    ''' US English too, not as 10 May.
+    ''' The export's date column shows the invoice date as its dd/mm/yyyy format does: 5 October
+    ''' 2026 reads 05/10/2026, not as 10 May.
     ''' </summary>
     <Fact>
     Public Sub ExportWritesTheInvoiceDateAsADate()
@@ -282,7 +282,7 @@ Public Class PasteBillTests
         PrintNew(main, New List(Of String))
         Dim row = File.ReadAllLines(Directory.GetFiles(folder).Single)(1).Split(CChar(vbTab))
         Assert.Equal("IN000101", row(2))
-        Assert.Equal(#10/5/2026#, Date.Parse(row(4), New Globalization.CultureInfo("en-US")))
+        Assert.Equal("05/10/2026", row(4))
         main.Dispose()
     End Sub
 
