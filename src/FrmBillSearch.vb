@@ -10,7 +10,7 @@ Public Class FrmBillSearch
         Me.Close()
     End Sub
 
-    Private Sub Form7_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmBillSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CboCondField1.Items.Clear()
         CboCondField1.Items.Add("Bill ID")
         CboCondField1.Items.Add("Customer ID")

@@ -11,7 +11,7 @@ Public Class FrmCusSearch
     ''' The combo items are added in the order that showcust matches by SelectedIndex, so reordering
     ''' them changes which column is searched.
     ''' </summary>
-    Private Sub Form4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmCusSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         DTSet = New DataTable
         CboCondField.Items.Clear()
         CboCondField.Items.Add("Customer ID")

@@ -16,7 +16,7 @@ Public Class FrmINVSearch
     Public Value As String = "" 'ส่งค่าระหว่างฟอร์ม 
     Dim ModuleType As String = ""
     Private CN As New ADODB.Connection
-    Private Sub Form4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmINVSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CboCondField.Items.Clear()
         ' Only Bill and Receipt rename the first two column headers. Other types keep the
         ' designer's Invoice labels.

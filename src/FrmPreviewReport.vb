@@ -42,7 +42,7 @@ Public Class FrmPreviewReport
     End Structure
 #End Region
 
-    Private Sub Form5_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmPreviewReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         If TMPFILE = "statement.rpt" Then
         End If
     End Sub
