@@ -62,7 +62,7 @@ Public Class FrmINVSearch
             Dim sqlstr As String = ""
             Dim tb As New DataTable
             Cursor.Current = Cursors.WaitCursor
-            Dim Crownum As String = ""
+            Dim Condition As String = ""
             datag2.Rows.Clear()
             ' Every value is concatenated into a quoted SQL literal. Doubling each single quote
             ' keeps a quote in the input from ending the literal early.
@@ -75,16 +75,16 @@ Public Class FrmINVSearch
                     Case 0
                         Select Case CboCondi.SelectedIndex
                             Case 0
-                                Crownum = Crownum & " TEMP_HEAD_AR.ARID  Like " & "'" & SearchText & "%'"
+                                Condition = Condition & " TEMP_HEAD_AR.ARID  Like " & "'" & SearchText & "%'"
                             Case 1
-                                Crownum = Crownum & " TEMP_HEAD_AR.ARID Like " & "'%" & SearchText & "%'"
+                                Condition = Condition & " TEMP_HEAD_AR.ARID Like " & "'%" & SearchText & "%'"
                         End Select
                     Case 1
                         Select Case CboCondi.SelectedIndex
                             Case 0
-                                Crownum = Crownum & " ADDNAME  Like " & "'" & SearchText & "%'"
+                                Condition = Condition & " ADDNAME  Like " & "'" & SearchText & "%'"
                             Case 1
-                                Crownum = Crownum & " ADDNAME  Like " & "'%" & SearchText & "%'"
+                                Condition = Condition & " ADDNAME  Like " & "'%" & SearchText & "%'"
                         End Select
                 End Select
 
@@ -99,9 +99,9 @@ Public Class FrmINVSearch
                 Dim D2 As DateTime = Date2
                 Dim sDate2 As String = Format(CDate(D2), "yyyyMMdd")
 
-                ' The WHERE relies on Crownum being non-empty, because every clause added after it
+                ' The WHERE relies on Condition being non-empty, because every clause added after it
                 ' starts with " and". Load preselects both combos so that it is filled.
-                sqlstr = "select  TEMP_HEAD_AR.ARID,DATEOPEN ,ADDNAME ,ADDDETAIL,isnull(SUM(AMOUNT),0)as AMOUNT  From TEMP_HEAD_AR left join TEMP_DETAIL_AR on TEMP_HEAD_AR.ARID = TEMP_DETAIL_AR.ARID  where " & Crownum
+                sqlstr = "select  TEMP_HEAD_AR.ARID,DATEOPEN ,ADDNAME ,ADDDETAIL,isnull(SUM(AMOUNT),0)as AMOUNT  From TEMP_HEAD_AR left join TEMP_DETAIL_AR on TEMP_HEAD_AR.ARID = TEMP_DETAIL_AR.ARID  where " & Condition
 
                 ' With both bounds set, the range is inclusive. With one bound set, the range is
                 ' open on the other side. With neither set, there is no customer filter. Values
@@ -123,16 +123,16 @@ Public Class FrmINVSearch
                     Case 0
                         Select Case CboCondi.SelectedIndex
                             Case 0
-                                Crownum = Crownum & "( HEAD_PASTE.TAXID  Like " & "'" & SearchText & "%'" & " OR HEAD_PASTE.BILLID   Like " & "'" & SearchText & "%')"
+                                Condition = Condition & "( HEAD_PASTE.TAXID  Like " & "'" & SearchText & "%'" & " OR HEAD_PASTE.BILLID   Like " & "'" & SearchText & "%')"
                             Case 1
-                                Crownum = Crownum & " (HEAD_PASTE.TAXID Like " & "'%" & SearchText & "%'" & " OR HEAD_PASTE.BILLID   Like " & "'%" & SearchText & "%')"
+                                Condition = Condition & " (HEAD_PASTE.TAXID Like " & "'%" & SearchText & "%'" & " OR HEAD_PASTE.BILLID   Like " & "'%" & SearchText & "%')"
                         End Select
                     Case 1
                         Select Case CboCondi.SelectedIndex
                             Case 0
-                                Crownum = Crownum & " ADDNAME  Like " & "'" & SearchText & "%'"
+                                Condition = Condition & " ADDNAME  Like " & "'" & SearchText & "%'"
                             Case 1
-                                Crownum = Crownum & " ADDNAME  Like " & "'%" & SearchText & "%'"
+                                Condition = Condition & " ADDNAME  Like " & "'%" & SearchText & "%'"
                         End Select
                 End Select
 
@@ -143,7 +143,7 @@ Public Class FrmINVSearch
 
                 ' A receipt is shown by TAXID, or by BILLID when TAXID is blank. The ID search
                 ' above matches either column for the same reason.
-                sqlstr = "select  case when HEAD_PASTE.TAXID = '' then HEAD_PASTE.BILLID else HEAD_PASTE.TAXID end  as TAXID,DATEOPEN ,ADDNAME ,ADDDETAIL,isnull(SUM(AMOUNT),0)as AMOUNT  From  HEAD_PASTE Left join DETAIL_PASTE on HEAD_PASTE.TAXID = DETAIL_PASTE.TAXID and HEAD_PASTE.BILLID = DETAIL_PASTE.BILLID where" & Crownum
+                sqlstr = "select  case when HEAD_PASTE.TAXID = '' then HEAD_PASTE.BILLID else HEAD_PASTE.TAXID end  as TAXID,DATEOPEN ,ADDNAME ,ADDDETAIL,isnull(SUM(AMOUNT),0)as AMOUNT  From  HEAD_PASTE Left join DETAIL_PASTE on HEAD_PASTE.TAXID = DETAIL_PASTE.TAXID and HEAD_PASTE.BILLID = DETAIL_PASTE.BILLID where" & Condition
 
                 If CusFrom <> "" And CusTo <> "" Then
                     sqlstr = sqlstr & " and ADDNAME between '" & FromText & "' and '" & ToText & "'"
@@ -161,19 +161,19 @@ Public Class FrmINVSearch
                     Case 0
                         Select Case CboCondi.SelectedIndex
                             Case 0
-                                Crownum = Crownum & " INVID  Like " & "'" & SearchText & "%'"
+                                Condition = Condition & " INVID  Like " & "'" & SearchText & "%'"
                             Case 1
-                                Crownum = Crownum & " INVID  Like " & "'%" & SearchText & "%'"
+                                Condition = Condition & " INVID  Like " & "'%" & SearchText & "%'"
                         End Select
                     Case 1
                         Select Case CboCondi.SelectedIndex
                             Case 0
-                                Crownum = Crownum & " CUSTID  Like " & "'" & SearchText & "%'"
+                                Condition = Condition & " CUSTID  Like " & "'" & SearchText & "%'"
                             Case 1
-                                Crownum = Crownum & " CUSTID  Like " & "'%" & SearchText & "%'"
+                                Condition = Condition & " CUSTID  Like " & "'%" & SearchText & "%'"
                         End Select
                 End Select
-                sqlstr = "select TEMP_DETAIL_AR.INVID,TEMP_DETAIL_AR.DATEINV ,TEMP_DETAIL_AR.CUSTID ,ADDDETAIL ,isnull(SUM(AMOUNT),0)as AMOUNT From TEMP_HEAD_AR left join  TEMP_DETAIL_AR on TEMP_HEAD_AR .ARID = TEMP_DETAIL_AR .ARID where " & Crownum
+                sqlstr = "select TEMP_DETAIL_AR.INVID,TEMP_DETAIL_AR.DATEINV ,TEMP_DETAIL_AR.CUSTID ,ADDDETAIL ,isnull(SUM(AMOUNT),0)as AMOUNT From TEMP_HEAD_AR left join  TEMP_DETAIL_AR on TEMP_HEAD_AR .ARID = TEMP_DETAIL_AR .ARID where " & Condition
                 If CusFrom <> "" And CusTo <> "" Then
                     sqlstr = sqlstr & " and CUSTID between '" & FromText & "' and '" & ToText & "'"
                 ElseIf CusFrom <> "" And CusTo = "" Then
@@ -188,19 +188,19 @@ Public Class FrmINVSearch
                     Case 0
                         Select Case CboCondi.SelectedIndex
                             Case 0
-                                Crownum = Crownum & " INVID  Like " & "'" & SearchText & "%'"
+                                Condition = Condition & " INVID  Like " & "'" & SearchText & "%'"
                             Case 1
-                                Crownum = Crownum & " INVID  Like " & "'%" & SearchText & "%'"
+                                Condition = Condition & " INVID  Like " & "'%" & SearchText & "%'"
                         End Select
                     Case 1
                         Select Case CboCondi.SelectedIndex
                             Case 0
-                                Crownum = Crownum & " HEAD_PASTE.ADDNAME   Like " & "'" & SearchText & "%'"
+                                Condition = Condition & " HEAD_PASTE.ADDNAME   Like " & "'" & SearchText & "%'"
                             Case 1
-                                Crownum = Crownum & " HEAD_PASTE.ADDNAME   Like " & "'%" & SearchText & "%'"
+                                Condition = Condition & " HEAD_PASTE.ADDNAME   Like " & "'%" & SearchText & "%'"
                         End Select
                 End Select
-                sqlstr = "select   INVID,DATEINV ,HEAD_PASTE.ADDNAME  ,ADDDETAIL,isnull(SUM(AMOUNT),0)as AMOUNT  From HEAD_PASTE left join  DETAIL_PASTE on HEAD_PASTE .BILLID = DETAIL_PASTE .BILLID and HEAD_PASTE.TAXID = DETAIL_PASTE .TAXID    where " & Crownum
+                sqlstr = "select   INVID,DATEINV ,HEAD_PASTE.ADDNAME  ,ADDDETAIL,isnull(SUM(AMOUNT),0)as AMOUNT  From HEAD_PASTE left join  DETAIL_PASTE on HEAD_PASTE .BILLID = DETAIL_PASTE .BILLID and HEAD_PASTE.TAXID = DETAIL_PASTE .TAXID    where " & Condition
                 If CusFrom <> "" And CusTo <> "" Then
                     sqlstr = sqlstr & " and (CUSTID between '" & FromText & "' and '" & ToText & "'"
                     sqlstr = sqlstr & "or HEAD_PASTE .ARID between '" & FromText & "' and '" & ToText & "')"
@@ -220,24 +220,24 @@ Public Class FrmINVSearch
                     Case 0
                         Select Case CboCondi.SelectedIndex
                             Case 0
-                                Crownum = Crownum & " INVID  Like " & "'" & SearchText & "%'"
+                                Condition = Condition & " INVID  Like " & "'" & SearchText & "%'"
                             Case 1
-                                Crownum = Crownum & " INVID  Like " & "'%" & SearchText & "%'"
+                                Condition = Condition & " INVID  Like " & "'%" & SearchText & "%'"
                         End Select
                     Case 1
                         Select Case CboCondi.SelectedIndex
                             Case 0
-                                Crownum = Crownum & " CUSTID  Like " & "'" & SearchText & "%'"
+                                Condition = Condition & " CUSTID  Like " & "'" & SearchText & "%'"
                             Case 1
-                                Crownum = Crownum & " CUSTID  Like " & "'%" & SearchText & "%'"
+                                Condition = Condition & " CUSTID  Like " & "'%" & SearchText & "%'"
                         End Select
                 End Select
 
 
                 If ModuleType = "PASTE" Then
-                    sqlstr = "select TEMP_DETAIL_AR.INVID,TEMP_DETAIL_AR.DATEINV ,TEMP_DETAIL_AR.CUSTID ,ADDDETAIL  From TEMP_HEAD_AR left join  TEMP_DETAIL_AR on TEMP_HEAD_AR .ARID = TEMP_DETAIL_AR .ARID where " & Crownum
+                    sqlstr = "select TEMP_DETAIL_AR.INVID,TEMP_DETAIL_AR.DATEINV ,TEMP_DETAIL_AR.CUSTID ,ADDDETAIL  From TEMP_HEAD_AR left join  TEMP_DETAIL_AR on TEMP_HEAD_AR .ARID = TEMP_DETAIL_AR .ARID where " & Condition
                 Else
-                    sqlstr = "select  INVID,DATEINV ,CUSTID ,CUSNAME ,isnull(AMOUNT,0)as AMOUNT  From DETAIL_PASTE  where " & Crownum
+                    sqlstr = "select  INVID,DATEINV ,CUSTID ,CUSNAME ,isnull(AMOUNT,0)as AMOUNT  From DETAIL_PASTE  where " & Condition
                 End If
 
 
@@ -349,21 +349,21 @@ Public Class FrmINVSearch
                 ' The fallback builds a pattern from the length of each slash-separated part. For
                 ' example, "5/3/24" gives "d/M/yy" and "05/03/24" gives "dd/MM/yy". Parts beyond
                 ' the third are ignored.
-                Dim strDay As String() = Value.Split("/"c)
-                If strDay.Length > 0 Then
-                    For i As Integer = 0 To strDay(0).Length - 1
+                Dim dateParts As String() = Value.Split("/"c)
+                If dateParts.Length > 0 Then
+                    For i As Integer = 0 To dateParts(0).Length - 1
                         FormatDate += "d"
                     Next
                 End If
-                If strDay.Length > 1 Then
+                If dateParts.Length > 1 Then
                     FormatDate += "/"
-                    For i As Integer = 0 To strDay(1).Length - 1
+                    For i As Integer = 0 To dateParts(1).Length - 1
                         FormatDate += "M"
                     Next
                 End If
-                If strDay.Length > 2 Then
+                If dateParts.Length > 2 Then
                     FormatDate += "/"
-                    For i As Integer = 0 To strDay(2).Length - 1
+                    For i As Integer = 0 To dateParts(2).Length - 1
                         FormatDate += "y"
                     Next
                 End If

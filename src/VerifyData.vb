@@ -39,16 +39,16 @@ Public Class VerifyData
             ElseIf Me.PBhead.Value + value >= Me.PBhead.Maximum Then
                 Me.PBhead.Value = Me.PBhead.Maximum
             End If
-            Dim cifferHead As Double
+            Dim percentDone As Double
             ' For example, Value 50 and Maximum 200 gives 25, shown as "25 %".
-            cifferHead = Math.Round((Me.PBhead.Value * 100) / Me.PBhead.Maximum, 2)
+            percentDone = Math.Round((Me.PBhead.Value * 100) / Me.PBhead.Maximum, 2)
             ' The "#" format renders zero as an empty string, so zero is shown as "0 %"
             ' explicitly.
-            If cifferHead.ToString("#") = "" Then
+            If percentDone.ToString("#") = "" Then
                 Me.LBPhead.Text = "0 %"
             Else
-                cifferHead = Math.Round((Me.PBhead.Value * 100) / Me.PBhead.Maximum, 2)
-                Me.LBPhead.Text = cifferHead.ToString("#") & " %"
+                percentDone = Math.Round((Me.PBhead.Value * 100) / Me.PBhead.Maximum, 2)
+                Me.LBPhead.Text = percentDone.ToString("#") & " %"
             End If
 
 
