@@ -109,7 +109,7 @@ Public Class FrmBillSearch
 
             End If
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & DateTime.Today.Year & DateTime.Today.Month.ToString("00") & DateTime.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "FROM7 " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & DateTime.Today.Year & DateTime.Today.Month.ToString("00") & DateTime.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "FROM7 " & ex.Source & ":" & ex.Message)
             MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' This sits outside the Try, so the cursor resets after a failure too.

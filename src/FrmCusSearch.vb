@@ -98,7 +98,7 @@ Public Class FrmCusSearch
         Catch ex As Exception
             ' Errors are written to a daily log in the startup folder and shown to the user, and
             ' the grid keeps any rows added before the failure.
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString() & "FROM4 " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString() & "FROM4 " & ex.Source & ":" & ex.Message)
             MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' This runs after the Try block, so the cursor is reset on both success and error.

@@ -95,9 +95,9 @@ Public Class FrmINVSearch
                 Dim D1 As DateTime = Date1
                 ' Dates are compared as yyyyMMdd text, so the third day of the eleventh month is
                 ' written with the pattern's "1103" in the middle. BETWEEN includes both end days.
-                Dim sDate1 As String = Format(CDate(D1), "yyyyMMdd")
+                Dim sDate1 As String = Format(D1, "yyyyMMdd")
                 Dim D2 As DateTime = Date2
-                Dim sDate2 As String = Format(CDate(D2), "yyyyMMdd")
+                Dim sDate2 As String = Format(D2, "yyyyMMdd")
 
                 ' The WHERE relies on Condition being non-empty, because every clause added after it
                 ' starts with " and". Load preselects both combos so that it is filled.
@@ -137,9 +137,9 @@ Public Class FrmINVSearch
                 End Select
 
                 Dim D1 As DateTime = Date1
-                Dim sDate1 As String = Format(CDate(D1), "yyyyMMdd")
+                Dim sDate1 As String = Format(D1, "yyyyMMdd")
                 Dim D2 As DateTime = Date2
-                Dim sDate2 As String = Format(CDate(D2), "yyyyMMdd")
+                Dim sDate2 As String = Format(D2, "yyyyMMdd")
 
                 ' A receipt is shown by TAXID, or by BILLID when TAXID is blank. The ID search
                 ' above matches either column for the same reason.
@@ -326,7 +326,7 @@ Public Class FrmINVSearch
         Catch ex As Exception
             ' The log file is named by today's year, month and day, two digits each for month and
             ' day. For example, month 3 day 5 gives "log" plus the year plus "0305.txt".
-            wr.writefile(Application.StartupPath.ToString() & "\\", "log" & System.DateTime.Today.Year & System.DateTime.Today.Month.ToString("00") & System.DateTime.Today.Day.ToString("00") & ".txt", Now.ToString & "FROM4 " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & System.DateTime.Today.Year & System.DateTime.Today.Month.ToString("00") & System.DateTime.Today.Day.ToString("00") & ".txt", Now.ToString & "FROM4 " & ex.Source & ":" & ex.Message)
         End Try
         ' This sits outside the Try, so the wait cursor is reset even when the search fails.
         Cursor.Current = Cursors.Default
