@@ -118,7 +118,7 @@ Public Class FrmBillSearch
 
     Private Sub FrmBillSearch_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The connection opened on load is closed with the form.
-        If CN.State = 1 Then CN.Close()
+        If CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Close()
     End Sub
 
     Private Sub btnsearch1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsearch1.Click

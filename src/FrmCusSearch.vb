@@ -107,7 +107,7 @@ Public Class FrmCusSearch
     End Sub
     Private Sub FrmCusSearch_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The connection opened on load is closed with the form.
-        If CN.State = 1 Then CN.Close()
+        If CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Close()
     End Sub
     Private Sub btnclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose.Click
         Me.Close()
