@@ -49,8 +49,6 @@ Public Class FrmPreviewReport
 
     '///////////////////////////////////////////////////////////////////////////////////////////Paste Report
     Sub pastereport(ByVal billno As String, ByVal date1 As String)
-        Dim Parameter As CrystalDecisions.Shared.ParameterField
-        Parameter = New CrystalDecisions.Shared.ParameterField
         Me.WindowState = FormWindowState.Maximized
         Me.Cursor = Cursors.WaitCursor
         ' Set before the Try so the error message names this layout even when Load itself throws.
@@ -61,11 +59,8 @@ Public Class FrmPreviewReport
             ' visible window is the Form built further down.
             Dim report As New FrmPreviewReport
             Dim p_estimatenumber As String = ""
-            Dim p_name As String = ""
             Dim reportname As String = TMPFILE
-            Dim startupPath As String
 
-            startupPath = Application.StartupPath
             Me.WindowState = FormWindowState.Maximized
             Me.Cursor = Cursors.WaitCursor
             ' Only the file name is joined to the application base directory, so the .rpt must sit
@@ -139,8 +134,6 @@ Public Class FrmPreviewReport
 
     '//////////////////////////////////////////////////////////Paste Report By Date
     Sub ReportPasteBill(ByVal dte1 As String, ByVal dte2 As String, ByVal CusF As String, ByVal CusT As String, ByVal BillF As String, ByVal BillT As String)
-        Dim Parameter As CrystalDecisions.Shared.ParameterField
-        Parameter = New CrystalDecisions.Shared.ParameterField
         Me.WindowState = FormWindowState.Maximized
         Me.Cursor = Cursors.WaitCursor
         ' Set before the Try so the catch message names this layout.
@@ -149,11 +142,8 @@ Public Class FrmPreviewReport
             Dim reportPath As String
             Dim report As New FrmPreviewReport
             Dim p_estimatenumber As String = ""
-            Dim p_name As String = ""
             Dim reportname As String = Module1.TMPFILE
-            Dim startupPath As String
 
-            startupPath = Application.StartupPath
             Me.WindowState = FormWindowState.Maximized
             Me.Cursor = Cursors.WaitCursor
             reportPath = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, reportname)
@@ -221,8 +211,6 @@ Public Class FrmPreviewReport
 
     '-------------------------------------------------------
     Sub InvoiceList_P(ByVal cusFrom As String, ByVal cusTo As String, ByVal InvFrom As String, ByVal InvTo As String)
-        Dim Parameter As CrystalDecisions.Shared.ParameterField
-        Parameter = New CrystalDecisions.Shared.ParameterField
         Me.WindowState = FormWindowState.Maximized
         Me.Cursor = Cursors.WaitCursor
         ' Set before the Try so the catch message names this layout.
@@ -231,11 +219,8 @@ Public Class FrmPreviewReport
             Dim reportPath As String
             Dim report As New FrmPreviewReport
             Dim p_estimatenumber As String = ""
-            Dim p_name As String = ""
             Dim reportname As String = Module1.TMPFILE
-            Dim startupPath As String
 
-            startupPath = Application.StartupPath
             Me.WindowState = FormWindowState.Maximized
             Me.Cursor = Cursors.WaitCursor
             reportPath = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, reportname)
@@ -298,8 +283,6 @@ Public Class FrmPreviewReport
     '------------------------------By per day
 
     Sub ReceiptReport(ByVal book As String, ByVal booktax As String, ByVal date1 As String)
-        Dim Parameter As CrystalDecisions.Shared.ParameterField
-        Parameter = New CrystalDecisions.Shared.ParameterField
         Me.WindowState = FormWindowState.Maximized
         Me.Cursor = Cursors.WaitCursor
         ' Set before the Try so the catch message names this layout.
@@ -308,11 +291,8 @@ Public Class FrmPreviewReport
             Dim reportPath As String
             Dim report As New FrmPreviewReport
             Dim p_estimatenumber As String = ""
-            Dim p_name As String = ""
             Dim reportname As String = Module1.TMPFILE
-            Dim startupPath As String
 
-            startupPath = Application.StartupPath
             Me.WindowState = FormWindowState.Maximized
             Me.Cursor = Cursors.WaitCursor
             reportPath = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, reportname)
@@ -373,8 +353,6 @@ Public Class FrmPreviewReport
 
     '-------------------------------------------------By Date
     Sub Reportmonth_R(ByVal dte1, ByVal dte2, ByVal CusF, ByVal CusT, ByVal BillF, ByVal BillT)
-        Dim Parameter As CrystalDecisions.Shared.ParameterField
-        Parameter = New CrystalDecisions.Shared.ParameterField
         Me.WindowState = FormWindowState.Maximized
         Me.Cursor = Cursors.WaitCursor
         ' Set before the Try so the catch message names this layout.
@@ -383,11 +361,8 @@ Public Class FrmPreviewReport
             Dim reportPath As String
             Dim report As New FrmPreviewReport
             Dim p_estimatenumber As String = ""
-            Dim p_name As String = ""
             Dim reportname As String = Module1.TMPFILE
-            Dim startupPath As String
 
-            startupPath = Application.StartupPath
             Me.WindowState = FormWindowState.Maximized
             Me.Cursor = Cursors.WaitCursor
             reportPath = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, reportname)
@@ -453,8 +428,6 @@ Public Class FrmPreviewReport
 
     '-------------------------------------------------------
     Sub InvoiceList_R(ByVal cusFrom As String, ByVal cusTo As String, ByVal InvFrom As String, ByVal InvTo As String)
-        Dim Parameter As CrystalDecisions.Shared.ParameterField
-        Parameter = New CrystalDecisions.Shared.ParameterField
         Me.WindowState = FormWindowState.Maximized
         Me.Cursor = Cursors.WaitCursor
         ' Set before the Try so the catch message names this layout.
@@ -463,11 +436,8 @@ Public Class FrmPreviewReport
             Dim reportPath As String
             Dim report As New FrmPreviewReport
             Dim p_estimatenumber As String = ""
-            Dim p_name As String = ""
             Dim reportname As String = Module1.TMPFILE
-            Dim startupPath As String
 
-            startupPath = Application.StartupPath
             Me.WindowState = FormWindowState.Maximized
             Me.Cursor = Cursors.WaitCursor
             reportPath = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, reportname)
