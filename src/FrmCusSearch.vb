@@ -11,7 +11,7 @@ Public Class FrmCusSearch
     ''' The combo items are added in the order that showcust matches by SelectedIndex, so reordering
     ''' them changes which column is searched.
     ''' </summary>
-    Private Sub Form4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmCusSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         DTSet = New DataTable
         CboCondField.Items.Clear()
         CboCondField.Items.Add("Customer ID")
@@ -98,7 +98,7 @@ Public Class FrmCusSearch
         Catch ex As Exception
             ' Errors are written to a daily log in the startup folder and shown to the user, and
             ' the grid keeps any rows added before the failure.
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString() & "FROM4 " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString() & "FROM4 " & ex.Source & ":" & ex.Message)
             MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' This runs after the Try block, so the cursor is reset on both success and error.
@@ -107,7 +107,7 @@ Public Class FrmCusSearch
     End Sub
     Private Sub FrmCusSearch_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The connection opened on load is closed with the form.
-        If CN.State = 1 Then CN.Close()
+        If CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Close()
     End Sub
     Private Sub btnclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose.Click
         Me.Close()
