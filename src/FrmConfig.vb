@@ -94,7 +94,7 @@ Public Class FrmConfig
             cnn.Close()
         End Try
     End Sub
-    Private Sub Form11_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmConfig_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim cls As New Cls_api(Application.StartupPath & "\\FMSCONN.ini")
         Try
             Dim cnnexecute As New ADODB.Connection

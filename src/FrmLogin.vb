@@ -83,7 +83,7 @@ Public Class FrmLogin
 
         CN0.Close()
     End Sub
-    Private Sub Form10_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmLogin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The splash is shown only at startup, when no owner form opened this window.
         If Me.Owner Is Nothing Then
             Dim frmplash As New frmSplash

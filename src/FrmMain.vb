@@ -50,7 +50,7 @@ Public Class FrmMain
             sqlcre &= " ALTER TABLE TEMP_HEAD_AR " & Environment.NewLine
             sqlcre &= " ADD  [COMMENT2] [char] (250)  NULL ,[COMMENT3] [char] (250)  NULL ,[COMMENT4] [char] (250)  NULL ,[COMMENT5] [char] (250)  NULL  ;" & Environment.NewLine
 
-            ' Each table method opens its own connection from the module-level SITDAT. Form1_Load
+            ' Each table method opens its own connection from the module-level SITDAT. FrmMain_Load
             ' must have stored Module1.SITDAT before calling it, or the open fails and is only
             ' logged.
             Dim cn As New ADODB.Connection
@@ -64,7 +64,7 @@ Public Class FrmMain
         Catch ex As Exception
             ' The log file name is "log" plus the year, month and day, month and day two digits
             ' each, so month 3 and day 5 add "0305" after the year. Any failure ends here and is not rethrown, so
-            ' Form1_Load carries on with the next table step.
+            ' FrmMain_Load carries on with the next table step.
             wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE TEMP_HEAD_AR " & ex.Source & ":" & ex.Message)
         End Try
 
@@ -251,7 +251,7 @@ Public Class FrmMain
     End Sub
     ''' <summary>
     ''' Creates DETAIL_PASTE only when it is missing. TAXID and ID on an existing table are added
-    ''' later by the batch in Form1_Load.
+    ''' later by the batch in FrmMain_Load.
     ''' </summary>
     Public Sub tabledetail_paste()
 
@@ -306,7 +306,7 @@ Public Class FrmMain
     ''' the application.
     ''' </summary>
     Dim fixClose As Boolean = False
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If fixClose = False Then
             If MessageBox.Show("Do you really want to exit?", "ProjectBill", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -315,7 +315,7 @@ Public Class FrmMain
             End If
         End If
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
 
             version = "VERSION 2.0"
@@ -573,14 +573,14 @@ Public Class FrmMain
     ''' <summary>
     ''' Bound to the Exit item under Master File, and goes through the same closing prompt.
     ''' </summary>
-    Private Sub ExitToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem1.Click
+    Private Sub ExitToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem1.Click
         Me.Close()
     End Sub
 
     ''' <summary>
-    ''' The Handles clause binds this to the Report Paste Bill item, whatever the method name says.
+    ''' Opens the Report Paste Bill window as a child of this one.
     ''' </summary>
-    Private Sub ExitToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportToolStripMenuItem.Click
+    Private Sub ReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportToolStripMenuItem.Click
         Dim pst As New FrmReportP
         pst.MdiParent = Me
         pst.Show()
@@ -602,7 +602,7 @@ Public Class FrmMain
     ''' Opens HELP\&lt;menu text&gt;.pdf, so "Book Setting" opens HELP\Book Setting.pdf. Renaming a
     ''' help menu item also changes which file it looks for.
     ''' </summary>
-    Private Sub Help2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Help1.Click, Help2.Click
+    Private Sub Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Help1.Click, Help2.Click
 
         Try
             Dim hlp As New frmHelp(Application.StartupPath & "\HELP\" & CType(sender, ToolStripMenuItem).Text & ".pdf", "PDF")
@@ -633,8 +633,8 @@ Public Class FrmMain
             For Each child As Form In Me.MdiChildren
                 child.Close()
             Next
-            ' Form1_Load does not use sender or e, so passing Nothing is accepted.
-            Form1_Load(Nothing, Nothing)
+            ' FrmMain_Load does not use sender or e, so passing Nothing is accepted.
+            FrmMain_Load(Nothing, Nothing)
         End If
     End Sub
 
