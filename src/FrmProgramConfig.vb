@@ -3,9 +3,9 @@ Public Class FrmProgramConfig
     Private F As New BaseClass.FILEIO(My.Application.Info.DirectoryPath & "\FMSCONN.ini")
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        ' SaveConfig only tests the connection. The settings file is written here, and only after
+        ' TestConnection only opens and closes a connection. The settings file is written here, and only after
         ' that test succeeds.
-        If Not SaveConfig(txtServerName, txtDBName, txtUsername, txtPassword) Then
+        If Not TestConnection(txtServerName, txtDBName, txtUsername, txtPassword) Then
             SetFocusControls(Me.btnSave, ToolTipIcon.Error, "Setup configuration Incomplete." & System.Environment.NewLine & "Please try again", "", "")
         Else
             F.WritePrivateProfileString("CONNECTION", "SERVER", BaseClass.Encription.AES_Encrypt(txtServerName.Text.Trim(), "ABCDEFG"))
@@ -23,35 +23,35 @@ Public Class FrmProgramConfig
     End Sub
 
     Private Sub BtnTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTest.Click
-        If Not SaveConfig(txtServerName, txtDBName, txtUsername, txtPassword) Then
+        If Not TestConnection(txtServerName, txtDBName, txtUsername, txtPassword) Then
             SetFocusControls(Me.btnSave, ToolTipIcon.Error, "Setup configuration Incomplete." & System.Environment.NewLine & "Please try again", "", "")
         Else
             SetFocusControls(Me.btnSave, ToolTipIcon.Info, "Setup configuration complete." & System.Environment.NewLine & "Connection Sucess", "", "")
         End If
     End Sub
-    Private Function SaveConfig(ByRef txtServerName As System.Windows.Forms.TextBox, ByRef txtDBName As System.Windows.Forms.TextBox, ByRef txtUsername As System.Windows.Forms.TextBox, ByRef txtPassword As System.Windows.Forms.TextBox) As Boolean
+    Private Function TestConnection(ByRef txtServerName As System.Windows.Forms.TextBox, ByRef txtDBName As System.Windows.Forms.TextBox, ByRef txtUsername As System.Windows.Forms.TextBox, ByRef txtPassword As System.Windows.Forms.TextBox) As Boolean
         Try
             Dim strConn As String = ""
             Dim cn As New ADODB.Connection
             Dim rs As New ADODB.Recordset
-            Dim exStr As Object
+            Dim fields As Object
             Dim i As Integer
             ' Every field is joined with ";" and split again, so a semicolon inside a field moves
             ' the later values to the wrong key. The trailing ";" gives five parts, and index 4
             ' matches no case.
             ComSetting = txtServerName.Text & ";" & txtDBName.Text & ";" & txtUsername.Text & ";" & txtPassword.Text & ";"
-            exStr = Split(ComSetting, ";")
+            fields = Split(ComSetting, ";")
             strConn = ""
-            For i = LBound(exStr) To UBound(exStr)
+            For i = LBound(fields) To UBound(fields)
                 Select Case i
                     Case 0
-                        strConn = "Provider=SQLOLEDB.1;server=" & exStr(i)
+                        strConn = "Provider=SQLOLEDB.1;server=" & fields(i)
                     Case 1
-                        strConn = strConn + ";database=" & exStr(i)
+                        strConn = strConn + ";database=" & fields(i)
                     Case 2
-                        strConn = strConn + ";uid=" & exStr(i)
+                        strConn = strConn + ";uid=" & fields(i)
                     Case 3
-                        strConn = strConn + ";pwd=" & exStr(i)
+                        strConn = strConn + ";pwd=" & fields(i)
                 End Select
             Next
             Try
