@@ -268,11 +268,11 @@ Public Class FrmConfig
     ''' values are not cut, so (12345, "3") gives "12345". A non-numeric Running makes CInt throw.
     ''' </summary>
     Public Function RunningFormat(ByVal Value As Integer, ByVal Running As String) As Object
-        Dim StrFromat As String = ""
+        Dim StrFormat As String = ""
         For i = 1 To CInt(Running)
-            StrFromat = StrFromat & "0"
+            StrFormat = StrFormat & "0"
         Next
-        Return CDec(Value).ToString(StrFromat)
+        Return CDec(Value).ToString(StrFormat)
     End Function
 
 End Class

@@ -86,8 +86,8 @@ Public Class FrmLogin
     Private Sub FrmLogin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The splash is shown only at startup, when no owner form opened this window.
         If Me.Owner Is Nothing Then
-            Dim frmplash As New frmSplash
-            frmplash.ShowDialog()
+            Dim splash As New frmSplash
+            splash.ShowDialog()
         End If
         ' Sets en-US on this thread before any data is loaded, so number and date formatting here
         ' does not follow the machine's regional settings.
@@ -156,24 +156,24 @@ Public Class FrmLogin
             Dim DBNAME As String = BaseClass.Encription.AES_Decrypt(ComDT.Rows(cbmbo1.SelectedIndex - 1)("DBNAME"), "ABCDEFG")
             Dim USERID As String = BaseClass.Encription.AES_Decrypt(ComDT.Rows(cbmbo1.SelectedIndex - 1)("USERID"), "ABCDEFG")
             Dim PasWord As String = BaseClass.Encription.AES_Decrypt(ComDT.Rows(cbmbo1.SelectedIndex - 1)("PASSWORD"), "ABCDEFG")
-            Dim PGCON02 As String = "Provider=SQLOLEDB.1;Password=" & PasWord & ";Persist Security Info=True;User ID= " & USERID & ";Initial Catalog=" & DBNAME & ";Data Source=" & SERVER
+            Dim COMCON As String = "Provider=SQLOLEDB.1;Password=" & PasWord & ";Persist Security Info=True;User ID= " & USERID & ";Initial Catalog=" & DBNAME & ";Data Source=" & SERVER
             Dim SERVER2 As String = BaseClass.Encription.AES_Decrypt(ComDT.Rows(cbmbo1.SelectedIndex - 1)("SERVER"), "ABCDEFG")
             Dim DBNAME2 As String = BaseClass.Encription.AES_Decrypt(ComDT.Rows(cbmbo1.SelectedIndex - 1)("DBNAME"), "ABCDEFG")
             Dim USERID2 As String = BaseClass.Encription.AES_Decrypt(ComDT.Rows(cbmbo1.SelectedIndex - 1)("USERID"), "ABCDEFG")
             Dim PasWord2 As String = BaseClass.Encription.AES_Decrypt(ComDT.Rows(cbmbo1.SelectedIndex - 1)("PASSWORD"), "ABCDEFG")
-            Dim PGCON03 As String = "Provider=SQLOLEDB.1;Password=" & PasWord2 & ";Persist Security Info=True;User ID= " & USERID2 & ";Initial Catalog=" & DBNAME2 & ";Data Source=" & SERVER2
+            Dim COMCON0 As String = "Provider=SQLOLEDB.1;Password=" & PasWord2 & ";Persist Security Info=True;User ID= " & USERID2 & ";Initial Catalog=" & DBNAME2 & ";Data Source=" & SERVER2
             ' Keeps the company connection string for other forms. It has no timeout appended.
-            COMID0 = PGCON03
+            COMID0 = COMCON0
 
             Try
                 ' The 5-second timeout is added only for this open, so an unreachable server fails
                 ' quickly and leaves this window open.
-                CN.Open(PGCON02 & ";Connection Timeout=5;")
+                CN.Open(COMCON & ";Connection Timeout=5;")
             Catch ex As Exception
                 SetFocusControls(login1, ToolTipIcon.Warning, "ไม่สามารถติดต่อกับฐานข้อมูลได้," + System.Environment.NewLine + "กรุณาตรวจสอบ Config", "", "")
                 Exit Sub
             End Try
-            LoadScriptDBBILL(PGCON02)
+            LoadScriptDBBILL(COMCON)
             LoadScriptDBPG("")
             ' At startup the main screen runs modally and the application ends when it closes.
             ' When another form owns this one, it only returns OK.

@@ -34,7 +34,7 @@ Module Module1
         Dim oToolTip As New System.Windows.Forms.ToolTip
         Dim _ControlParent As System.Windows.Forms.Control
         Dim _WorkingArea As Rectangle
-        Dim _WidthToolTip As Integer
+        Dim _DurationToolTip As Integer
 
         Try
             ' The hint is released with the control it points at.
@@ -51,11 +51,11 @@ Module Module1
             ' This value is passed as the duration argument of ToolTip.Show, so it is in
             ' milliseconds. For example, 10 characters give 750, raised to 1500, and 60 characters
             ' give 4500, cut to 4000.
-            _WidthToolTip = Len(pMessageWarning) * 75
+            _DurationToolTip = Len(pMessageWarning) * 75
 
-            Select Case _WidthToolTip
-                Case Is < 1500 : _WidthToolTip = 1500
-                Case Is > 4000 : _WidthToolTip = 4000
+            Select Case _DurationToolTip
+                Case Is < 1500 : _DurationToolTip = 1500
+                Case Is > 4000 : _DurationToolTip = 4000
             End Select
 
             ' In an MDI parent the hint goes to the active child, kept inside the MDI client area.
@@ -81,9 +81,9 @@ Module Module1
             ' The hint points at the control's centre by default. When either point is given, both
             ' must be numeric text, or the conversion fails and nothing is shown.
             If PointX = "" And PointY = "" Then
-                oToolTip.Show(pMessageWarning, _obj, New Point(_obj.Width / 2, _obj.height / 2), _WidthToolTip)
+                oToolTip.Show(pMessageWarning, _obj, New Point(_obj.Width / 2, _obj.height / 2), _DurationToolTip)
             Else
-                oToolTip.Show(pMessageWarning, _obj, New Point(PointX, PointY), _WidthToolTip)
+                oToolTip.Show(pMessageWarning, _obj, New Point(PointX, PointY), _DurationToolTip)
             End If
 
             _obj.Focus()
@@ -195,13 +195,13 @@ Module Module1
         cn.Close()
     End Sub
     ''' <summary>
-    ''' Pads with leading zeros to Degit digits: SetFormat(42, 5) gives "00042" and -42 gives
-    ''' "-00042". Longer values are not cut, so 123456 with 3 gives "123456", and Degit 0 gives
+    ''' Pads with leading zeros to the given number of Digits: SetFormat(42, 5) gives "00042" and -42 gives
+    ''' "-00042". Longer values are not cut, so 123456 with 3 gives "123456", and Digits 0 gives
     ''' "42".
     ''' </summary>
-    Public Function SetFormat(ByVal Value As Integer, ByVal Degit As Integer) As String
+    Public Function SetFormat(ByVal Value As Integer, ByVal Digits As Integer) As String
         Dim FormatStr As String = ""
-        For i As Integer = 1 To Degit
+        For i As Integer = 1 To Digits
             FormatStr = FormatStr & "0"
         Next
         SetFormat = Value.ToString(FormatStr)
