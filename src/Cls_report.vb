@@ -83,7 +83,6 @@ Public Class Cls_report
     ''' Builds the BOOK and DATE parameters and opens the preview form modally.
     ''' </summary>
     Public Sub showpaste(ByVal book As String, ByVal date1 As String)
-        Dim RptDoc As New CrystalDecisions.CrystalReports.Engine.ReportDocument()
         Dim prmFields As New CrystalDecisions.Shared.ParameterFields()
         Dim prmDiscrete As New CrystalDecisions.Shared.ParameterDiscreteValue
         Dim prmField As New CrystalDecisions.Shared.ParameterField
@@ -118,7 +117,6 @@ Public Class Cls_report
     ''' Builds BOOK, BOOK2 and DATE and opens the preview with them.
     ''' </summary>
     Public Sub showReceipt(ByVal book As String, ByVal book2 As String, ByVal date1 As String)
-        Dim RptDoc As New CrystalDecisions.CrystalReports.Engine.ReportDocument()
         Dim prmFields As New CrystalDecisions.Shared.ParameterFields()
         Dim prmDiscrete As New CrystalDecisions.Shared.ParameterDiscreteValue
         Dim prmField As New CrystalDecisions.Shared.ParameterField
@@ -179,7 +177,6 @@ Public Class Cls_report
     Public Sub showreport(ByVal datefrom As String, ByVal dateto As String, ByVal CusFrom As String, ByVal CusTo As String, ByVal BillFrom As String, ByVal BillTo As String)
         ' Date and customer ranges are always sent, and the bill or invoice range only for the two
         ' named report files.
-        Dim RptDoc As New CrystalDecisions.CrystalReports.Engine.ReportDocument()
         Dim prmFields As New CrystalDecisions.Shared.ParameterFields()
         Dim prmDiscrete As New CrystalDecisions.Shared.ParameterDiscreteValue
         Dim prmField As New CrystalDecisions.Shared.ParameterField
@@ -255,7 +252,6 @@ Public Class Cls_report
     ''' Customer and invoice ranges only, with no dates.
     ''' </summary>
     Public Sub showreport(ByVal CusFrom As String, ByVal CusTo As String, ByVal InvFrom As String, ByVal InvTo As String)
-        Dim RptDoc As New CrystalDecisions.CrystalReports.Engine.ReportDocument()
         Dim prmFields As New CrystalDecisions.Shared.ParameterFields()
         Dim prmDiscrete As New CrystalDecisions.Shared.ParameterDiscreteValue
         Dim prmField As New CrystalDecisions.Shared.ParameterField

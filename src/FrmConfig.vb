@@ -95,7 +95,6 @@ Public Class FrmConfig
         End Try
     End Sub
     Private Sub FrmConfig_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim cls As New Cls_api(Application.StartupPath & "\\FMSCONN.ini")
         Try
             Dim cnnexecute As New ADODB.Connection
 
@@ -170,7 +169,6 @@ Public Class FrmConfig
     ''' ones stay written; the error is logged and shown.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        Dim cnn As New ADODB.Connection
         Try
             savepaste()
             savereceipt()

@@ -543,8 +543,6 @@ Public Class FrmMain
             Me.BackgroundImage = New Bitmap(NewImg)
             Dim ms As New MemoryStream()
             NewImg.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
-            Dim Bdata As Byte()
-            Bdata = ms.GetBuffer
             NewImg.Dispose()
             ms.Close()
             ' Image.FromFile keeps the file open until disposal. Disposing here lets a later drop
@@ -747,8 +745,6 @@ Public Class FrmMain
         Me.BackgroundImage = New Bitmap(NewImg)
         Dim ms As New MemoryStream()
         NewImg.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
-        Dim Bdata As Byte()
-        Bdata = ms.GetBuffer
         NewImg.Dispose()
         ms.Close()
         orgImg.Dispose()
