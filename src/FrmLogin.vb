@@ -101,8 +101,7 @@ Public Class FrmLogin
             Me.Close()
         Else
             If System.Windows.Forms.MessageBox.Show("คุณต้องการออกจากระบบหรือไม่", "ผลการทำงาน", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                ' 1 is the ADODB open state.
-                If CN.State = 1 Then CN.Close()
+                If CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Close()
                 Me.Close()
             End If
         End If

@@ -467,7 +467,7 @@ Public Class FrmMain
             Try
                 cn.Execute(fc)
             Catch ex2 As Exception
-                If cn.State = 1 Then cn.Close()
+                If cn.State = ADODB.ObjectStateEnum.adStateOpen Then cn.Close()
                 Throw
             End Try
 
