@@ -178,7 +178,7 @@ Public Class FrmLogin
             ' When another form owns this one, it only returns OK.
             If ComID <> "0" And Me.Owner Is Nothing Then
                 Me.Hide()
-                Dim Frm1 As New frmMain
+                Dim Frm1 As New FrmMain
                 Frm1.ShowDialog()
                 Application.Exit()
             Else
