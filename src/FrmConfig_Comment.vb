@@ -53,7 +53,7 @@ Public Class FrmConfig_Comment
 
 
         Catch ex As Exception
-            ' One log file per day, named from year, month and day without leading zeros.
+            ' One log file per day, named from year, month and day, month and day two digits each.
             wr.writefile(Application.StartupPath.ToString & "\\", "log" & DateTime.Today.Year & DateTime.Today.Month.ToString("00") & DateTime.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & " " & "Load_Config_Comment " & ex.Source & ":" & ex.Message)
         End Try
 
