@@ -1,10 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
 Imports CrystalDecisions
-
-
-
-
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 ''' <summary>
