@@ -8,13 +8,13 @@ Public Class Cls_conn
 
 
     'เมนูกล่องข้อความ
-    Sub setcombo(ByRef cobo As ComboBox, ByVal dt1 As DataTable, ByVal first As String)
+    Sub setcombo(ByRef combo As ComboBox, ByVal dt1 As DataTable, ByVal first As String)
 
-        cobo.Items.Clear()
+        combo.Items.Clear()
         ' An empty first adds no leading item and leaves Text unchanged.
         If first <> "" Then
-            cobo.Items.Add(first)
-            cobo.Text = first
+            combo.Items.Add(first)
+            combo.Text = first
         End If
 
         If dt1.Rows.Count <> 0 Then
@@ -23,7 +23,7 @@ Public Class Cls_conn
             For k As Integer = 0 To dt1.Rows.Count - 1
                 ' Only the first column is used, and a DBNull there cannot be converted to String.
                 txtcode = dt1.Rows(k).Item(0)
-                cobo.Items.Add(txtcode)
+                combo.Items.Add(txtcode)
             Next
         End If
     End Sub
