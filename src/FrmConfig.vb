@@ -94,8 +94,7 @@ Public Class FrmConfig
             cnn.Close()
         End Try
     End Sub
-    Private Sub Form11_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim cls As New Cls_api(Application.StartupPath & "\\FMSCONN.ini")
+    Private Sub FrmConfig_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             Dim cnnexecute As New ADODB.Connection
 
@@ -170,7 +169,6 @@ Public Class FrmConfig
     ''' ones stay written; the error is logged and shown.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        Dim cnn As New ADODB.Connection
         Try
             savepaste()
             savereceipt()
@@ -268,11 +266,11 @@ Public Class FrmConfig
     ''' values are not cut, so (12345, "3") gives "12345". A non-numeric Running makes CInt throw.
     ''' </summary>
     Public Function RunningFormat(ByVal Value As Integer, ByVal Running As String) As Object
-        Dim StrFromat As String = ""
+        Dim StrFormat As String = ""
         For i = 1 To CInt(Running)
-            StrFromat = StrFromat & "0"
+            StrFormat = StrFormat & "0"
         Next
-        Return CDec(Value).ToString(StrFromat)
+        Return CDec(Value).ToString(StrFormat)
     End Function
 
 End Class
