@@ -69,7 +69,7 @@ Public Class FrmBatchPaste
     End Sub
 
 #End Region
-    Private Sub FrmBatchReceive_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmBatchPaste_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' cn holds the billing-note tables and CC holds the format settings. Each query must use
         ' the matching connection.
         cn.Open(SITDAT)
@@ -176,7 +176,7 @@ Public Class FrmBatchPaste
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtNew.Click
+    Private Sub BtNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtNew.Click
         Dim newbill As New FrmPasteBill
         ' billno is cleared so the new-note form starts blank. The reload afterwards selects
         ' whatever number billno holds when the dialog closes.
@@ -188,7 +188,7 @@ Public Class FrmBatchPaste
         GetData(billno)
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtOpen.Click
+    Private Sub BtOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtOpen.Click
         Dim PEdit As New FrmPasteBill
         PEdit.txtbillid.Text = GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(0).Value
         If PEdit.txtbillid.Text <> "" Then
@@ -230,10 +230,10 @@ Public Class FrmBatchPaste
             Exit Sub
         End If
         ' A double-click reuses the Open handler, which reads the current cell's row.
-        Button2_Click(Nothing, Nothing)
+        BtOpen_Click(Nothing, Nothing)
     End Sub
 
-    Private Sub txtpaste_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtbillid.Validated
+    Private Sub txtbillid_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtbillid.Validated
         If CheckBill(Me.txtbillid.Text.Trim) Then
             GetData(billno)
         Else

@@ -154,7 +154,7 @@ Partial Public Class FrmPasteBill
 
     End Sub
 
-    Private Sub datag1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Ck1.CellEndEdit
+    Private Sub Ck1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Ck1.CellEndEdit
         With Ck1
             Dim i As Integer
             Dim clr As Color

@@ -30,7 +30,7 @@ Partial Public Class FrmPasteBill
     ''' Only column 6, the remove flag, reacts to a double-click. Nothing is deleted once the bill
     ''' is posted.
     ''' </summary>
-    Private Sub datag1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Ck1.CellDoubleClick
+    Private Sub Ck1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Ck1.CellDoubleClick
         Dim i, j As Integer
         Dim sql As String
         If e.RowIndex = -1 Then Exit Sub

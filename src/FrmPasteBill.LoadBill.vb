@@ -231,7 +231,7 @@ Partial Public Class FrmPasteBill
         CbmCus.Items.Add(Str)
 
     End Sub
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmPasteBill_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' State 1 is adStateOpen, so each connection is opened only if it is not already open.
         If CC.State <> 1 Then CC.Open(SITDAT, , , -1)
         If C0.State <> 1 Then C0.Open(PGCON, , , -1)
