@@ -6,8 +6,8 @@ Public Class FrmBatchPaste
     Dim CC As New ADODB.Connection
 #Region "ToolBar"
     Private Sub btnfind2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnfind2.Click
-        Dim fseach As New FrmBillSearch
-        fseach.ShowDialog()
+        Dim search As New FrmBillSearch
+        search.ShowDialog()
         ' billno is read after the search dialog closes and drives both the text box and the
         ' reload.
         If billno <> "" Then

@@ -16,10 +16,10 @@ Partial Public Class FrmPasteBill
 
             Dim dt, dt1 As New DataTable
             Dim i, k As Integer
-            Dim loginBypass As Boolean = False
+            Dim NumberTaken As Boolean = False
 
             k = Ck1.Rows.Count()
-            bool = False
+            CanPrint = False
 
             If CbmCus.Items.Count < 0 Then
                 Exit Sub
@@ -33,24 +33,24 @@ Partial Public Class FrmPasteBill
             ' When BillStatus is 1, saving is skipped entirely and the statement is printed as it
             ' stands.
             If BillStatus = 1 Then
-                bool = True
+                CanPrint = True
             ElseIf BillStatus <> 1 Then
 
                 If Trim(txtbillid.Text) = "*** NEW ***" Then
 
                     Dim TmpID As String
-                    Dim mpQuery As String
-                    Dim dtmp As New DataTable
+                    Dim FormatQuery As String
+                    Dim dtFormat As New DataTable
                     TmpID = ""
                     ' A new number is PASTE_PREFIX followed by SetFormat of PASTE_NEXT and
                     ' PASTE_LEN for this ComID. If no format row exists, the fixed "PASTE-00001"
                     ' is used.
-                    mpQuery = "select PASTE_PREFIX, PASTE_LEN, PASTE_NEXT, RECEIPTID1_PREFIX, RECEIPTID1_LEN, RECEIPTID1_NEXT, RECEIPTID2_PREFIX, RECEIPTID2_LEN, RECEIPTID2_NEXT from PJBILLFORMAT where ID ='" & ComID & "' "
-                    dtmp = New BaseClass.BaseODBCIO(mpQuery, C0).options.QueryDT()
-                    If dtmp.Rows.Count() = 0 Then
+                    FormatQuery = "select PASTE_PREFIX, PASTE_LEN, PASTE_NEXT, RECEIPTID1_PREFIX, RECEIPTID1_LEN, RECEIPTID1_NEXT, RECEIPTID2_PREFIX, RECEIPTID2_LEN, RECEIPTID2_NEXT from PJBILLFORMAT where ID ='" & ComID & "' "
+                    dtFormat = New BaseClass.BaseODBCIO(FormatQuery, C0).options.QueryDT()
+                    If dtFormat.Rows.Count() = 0 Then
                         TmpID = "PASTE-00001"
                     Else
-                        TmpID = dtmp.Rows(0).Item("PASTE_PREFIX") & SetFormat(CInt(dtmp.Rows(0).Item("PASTE_NEXT")), CInt(dtmp.Rows(0).Item("PASTE_LEN")))
+                        TmpID = dtFormat.Rows(0).Item("PASTE_PREFIX") & SetFormat(CInt(dtFormat.Rows(0).Item("PASTE_NEXT")), CInt(dtFormat.Rows(0).Item("PASTE_LEN")))
                     End If
 
                     If TmpID <> "" Then
@@ -60,31 +60,31 @@ Partial Public Class FrmPasteBill
                         strSQL = "select ARID from TEMP_HEAD_AR where ARID ='" & TmpID & "'"
                         dt = New BaseClass.BaseODBCIO(strSQL, CN).options.QueryDT()
                         If dt.Rows.Count > 0 Then
-                            bool = False
+                            CanPrint = False
                             MessageBox.Show("ไม่สามารถทำรายการได้เนื่องจาก," & Environment.NewLine & "เลขที่ใบวางบิล " & dt.Rows(0).Item(0).ToString.Trim & "  ซ้ำ", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             Exit Sub
                         Else
                             ' The box takes the new number so the existence check and SaveHistory
-                            ' below both use it. loginBypass is set only on this fresh-allocation
+                            ' below both use it. NumberTaken is set only on this fresh-allocation
                             ' path.
                             txtbillid.Text = TmpID
                             Me.TmpPASTE = TmpID
-                            loginBypass = True
+                            NumberTaken = True
                         End If
                     End If
 
                 End If
-                Dim strInsert As String
-                strInsert = " select ARID from TEMP_HEAD_AR  "
+                Dim strSelect As String
+                strSelect = " select ARID from TEMP_HEAD_AR  "
                 ' Apostrophes are doubled so the bill number stays inside the SQL string literal.
-                strInsert = strInsert & " where ARID = '" & Replace(Trim(txtbillid.Text), "'", "''") & "'"
-                dt = New BaseClass.BaseODBCIO(strInsert, CN).options.QueryDT()
+                strSelect = strSelect & " where ARID = '" & Replace(Trim(txtbillid.Text), "'", "''") & "'"
+                dt = New BaseClass.BaseODBCIO(strSelect, CN).options.QueryDT()
                 ' No header row means this is the first save. An existing row needs the user's
                 ' consent to overwrite.
                 If dt.Rows.Count() = 0 Then
-                    bool = False
+                    CanPrint = False
 
-                    Call SaveHistory(loginBypass)
+                    Call SaveHistory(NumberTaken)
                 Else
 
                     If MessageBox.Show("เลขที่ใบวางบิล " & txtbillid.Text & "  ซ้ำ ต้องการ Update Data หรือไม่", "เตือน", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
@@ -92,16 +92,16 @@ Partial Public Class FrmPasteBill
                         Dim strP As String
                         Dim dtp As New DataTable
                         ' A HEAD_PASTE row for this ARID means a receipt has been issued, and the
-                        ' bill may no longer be edited. Here bool becomes True, so the statement
+                        ' bill may no longer be edited. Here CanPrint becomes True, so the statement
                         ' still prints without saving.
                         strP = "Select ARID from HEAD_PASTE where ARID ='" & Replace(Trim(txtbillid.Text), "'", "''") & "'"
                         dtp = New BaseClass.BaseODBCIO(strP, CN).options.QueryDT()
                         If dtp.Rows.Count > 0 Then
                             MessageBox.Show("เลขที่ใบวางบิล " & txtbillid.Text & " ได้ออกใบเสร็จรับเงินแล้ว ไม่สามารถแก้ไขได้", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                            bool = True
+                            CanPrint = True
                         Else
-                            Me.bool = False
-                            Call SaveHistory(loginBypass)
+                            Me.CanPrint = False
+                            Call SaveHistory(NumberTaken)
                         End If
 
                     Else
@@ -111,9 +111,9 @@ Partial Public Class FrmPasteBill
                 End If
             End If
 
-            ' The report runs only if bool is True here. It was reset to False before SaveHistory
+            ' The report runs only if CanPrint is True here. It was reset to False before SaveHistory
             ' was called.
-            If bool = True Then
+            If CanPrint = True Then
 
                 If ISEXPORT = True Then
                     If MsgBox("Print and export? (Yes =Print and Export,No =Print Only)", vbQuestion + vbYesNo, "ReportGenerator") = vbYes Then
@@ -137,7 +137,7 @@ Partial Public Class FrmPasteBill
             Else
                 MessageBox.Show("คุณยังไม่ได้เลือกรายการที่จะทำค่ะ", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ' Nothing was saved, so a number taken for it goes back for the next save.
-                If loginBypass Then txtbillid.Text = "*** NEW ***"
+                If NumberTaken Then txtbillid.Text = "*** NEW ***"
             End If
 
             chk2.Checked = False
@@ -288,10 +288,10 @@ Partial Public Class FrmPasteBill
 
             Dim dt, dtp As New DataTable
             Dim i, k As Integer
-            Dim loginBypass As Boolean = False
+            Dim NumberTaken As Boolean = False
 
             k = Ck1.Rows.Count()
-            bool = False
+            CanPrint = False
 
             If CbmCus.Items.Count < 0 Then
                 Exit Sub
@@ -305,15 +305,15 @@ Partial Public Class FrmPasteBill
             If Trim(txtbillid.Text) = "*** NEW ***" Then
 
                 Dim TmpID As String
-                Dim mpQuery As String
-                Dim dtmp As New DataTable
+                Dim FormatQuery As String
+                Dim dtFormat As New DataTable
                 TmpID = ""
-                mpQuery = "select PASTE_PREFIX, PASTE_LEN, PASTE_NEXT, RECEIPTID1_PREFIX, RECEIPTID1_LEN, RECEIPTID1_NEXT, RECEIPTID2_PREFIX, RECEIPTID2_LEN, RECEIPTID2_NEXT from PJBILLFORMAT where ID ='" & ComID & "' "
-                dtmp = New BaseClass.BaseODBCIO(mpQuery, C0).options.QueryDT()
-                If dtmp.Rows.Count() = 0 Then
+                FormatQuery = "select PASTE_PREFIX, PASTE_LEN, PASTE_NEXT, RECEIPTID1_PREFIX, RECEIPTID1_LEN, RECEIPTID1_NEXT, RECEIPTID2_PREFIX, RECEIPTID2_LEN, RECEIPTID2_NEXT from PJBILLFORMAT where ID ='" & ComID & "' "
+                dtFormat = New BaseClass.BaseODBCIO(FormatQuery, C0).options.QueryDT()
+                If dtFormat.Rows.Count() = 0 Then
                     TmpID = "PASTE-00001"
                 Else
-                    TmpID = dtmp.Rows(0).Item("PASTE_PREFIX") & SetFormat(CInt(dtmp.Rows(0).Item("PASTE_NEXT")), CInt(dtmp.Rows(0).Item("PASTE_LEN")))
+                    TmpID = dtFormat.Rows(0).Item("PASTE_PREFIX") & SetFormat(CInt(dtFormat.Rows(0).Item("PASTE_NEXT")), CInt(dtFormat.Rows(0).Item("PASTE_LEN")))
                 End If
 
                 If TmpID <> "" Then
@@ -321,25 +321,25 @@ Partial Public Class FrmPasteBill
                     strSQL = "select ARID from TEMP_HEAD_AR where ARID ='" & TmpID & "'"
                     dt = New BaseClass.BaseODBCIO(strSQL, CN).options.QueryDT()
                     If dt.Rows.Count > 0 Then
-                        bool = False
+                        CanPrint = False
                         MessageBox.Show("ไม่สามารถทำรายการได้เนื่องจาก," & Environment.NewLine & "เลขที่ใบวางบิล " & dt.Rows(0).Item(0).ToString.Trim & "  ซ้ำ", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     Else
                         txtbillid.Text = TmpID
                         Me.TmpPASTE = TmpID
-                        loginBypass = True
+                        NumberTaken = True
                     End If
                 End If
 
             End If
-            Dim strInsert As String
-            strInsert = " select ARID from TEMP_HEAD_AR  "
-            strInsert = strInsert & " where ARID = '" & Replace(Trim(txtbillid.Text), "'", "''") & "'"
-            dt = New BaseClass.BaseODBCIO(strInsert, CN).options.QueryDT()
+            Dim strSelect As String
+            strSelect = " select ARID from TEMP_HEAD_AR  "
+            strSelect = strSelect & " where ARID = '" & Replace(Trim(txtbillid.Text), "'", "''") & "'"
+            dt = New BaseClass.BaseODBCIO(strSelect, CN).options.QueryDT()
             If dt.Rows.Count() = 0 Then
-                bool = False
+                CanPrint = False
 
-                Call SaveHistory(loginBypass)
+                Call SaveHistory(NumberTaken)
             Else
 
                 If MessageBox.Show("เลขที่ใบวางบิล " & txtbillid.Text & "  ซ้ำ ต้องการ Update Data หรือไม่", "เตือน", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
@@ -354,8 +354,8 @@ Partial Public Class FrmPasteBill
                         MessageBox.Show("เลขที่ใบวางบิล " & txtbillid.Text & " ได้ออกใบเสร็จรับเงินแล้ว ไม่สามารถแก้ไขได้", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     Else
-                        Me.bool = False
-                        Call SaveHistory(loginBypass)
+                        Me.CanPrint = False
+                        Call SaveHistory(NumberTaken)
                     End If
 
                 Else
@@ -363,9 +363,9 @@ Partial Public Class FrmPasteBill
                 End If
             End If
 
-            ' Save offers the report only when bool is True. Otherwise it warns that nothing was
+            ' Save offers the report only when CanPrint is True. Otherwise it warns that nothing was
             ' selected.
-            If bool = True Then
+            If CanPrint = True Then
 
                 If MessageBox.Show("เลขที่ใบวางบิล " & txtbillid.Text & "  ต้องการออกรายงานหรือไม่", "ผลการทำงาน", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
 
@@ -379,7 +379,7 @@ Partial Public Class FrmPasteBill
             Else
                 MessageBox.Show("คุณยังไม่ได้เลือกรายการที่จะทำค่ะ", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ' Nothing was saved, so a number taken for it goes back for the next save.
-                If loginBypass Then txtbillid.Text = "*** NEW ***"
+                If NumberTaken Then txtbillid.Text = "*** NEW ***"
             End If
 
             ' The grid is reloaded with getdata after every completed save, whether or not the
@@ -403,10 +403,10 @@ Partial Public Class FrmPasteBill
             ' The shared billno, custid, custname and BillStatus are saved first, because the
             ' search dialog reports its pick through them. They are restored only if the dialog
             ' does not return Yes.
-            Dim tmp As String = billno
-            Dim tmp2 As String = custid
-            Dim tmp3 As String = custname
-            Dim tmp6 As String = BillStatus
+            Dim oldBillno As String = billno
+            Dim oldCustid As String = custid
+            Dim oldCustname As String = custname
+            Dim oldStatus As String = BillStatus
             billno = ""
             custid = ""
             custname = ""
@@ -462,10 +462,10 @@ Partial Public Class FrmPasteBill
                 Call CheckStatusBill()
 
             Else
-                billno = tmp
-                custid = tmp2
-                custname = tmp3
-                BillStatus = tmp6
+                billno = oldBillno
+                custid = oldCustid
+                custname = oldCustname
+                BillStatus = oldStatus
             End If
         Catch ex As Exception
             wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)

@@ -9,15 +9,15 @@ Imports System.Globalization.DateTimeFormatInfo
 Partial Public Class FrmPasteBill
     Inherits System.Windows.Forms.Form
 
-    Private Function ExportToExcel(ByVal ExelPath As String)
-        ' On any runtime error, ErrHand shows a message and then deletes the file at ExelPath
+    Private Function ExportToExcel(ByVal ExcelPath As String)
+        ' On any runtime error, ErrHand shows a message and then deletes the file at ExcelPath
         ' instead of keeping a partial export.
         On Error GoTo ErrHand
         Dim _row As Integer
-        Dim ff As New VerifyData
-        ff.Show()
-        ff.PBhead.Maximum = 100
-        ff.SetTextHeader("Loading...")
+        Dim progress As New VerifyData
+        progress.Show()
+        progress.PBhead.Maximum = 100
+        progress.SetTextHeader("Loading...")
         Dim xlApp As Excel.Application = Nothing
         Dim xlWorkBook As Excel.Workbook = Nothing
         Dim xlWorkSheet As Excel.Worksheet = Nothing
@@ -29,11 +29,11 @@ Partial Public Class FrmPasteBill
 
         If xlApp Is Nothing Then xlApp = CreateObject("Excel.Application")
         xlWorkBook = xlApp.Workbooks.Add
-        ' Saving right away gives the workbook its path, so the later Save() writes to ExelPath.
-        xlWorkBook.SaveAs(ExelPath)
+        ' Saving right away gives the workbook its path, so the later Save() writes to ExcelPath.
+        xlWorkBook.SaveAs(ExcelPath)
         xlWorkBook.Close()
 
-        xlWorkBook = xlApp.Workbooks.Open(ExelPath)
+        xlWorkBook = xlApp.Workbooks.Open(ExcelPath)
         With xlWorkBook.Sheets("Sheet1")
             .cells(1, 1).value = "ลำดับ"
             .cells(1, 1).columnwidth = 8
@@ -47,7 +47,7 @@ Partial Public Class FrmPasteBill
             .Cells(1, 3).ColumnWidth = 15
             .Cells(1, 3).Font.Size = 8
 
-            ff.SetTextPersenHeader(10)
+            progress.SetTextPersenHeader(10)
 
             .Cells(1, 4).Value = "เลขที่ใบสั่งซื้อ"
             .Cells(1, 4).ColumnWidth = 14.86
@@ -72,10 +72,10 @@ Partial Public Class FrmPasteBill
             .Cells(1, 9).Value = "Remark"
             .Cells(1, 9).ColumnWidth = 15.57
             .Cells(1, 9).Font.Size = 8
-            ff.SetTextPersenHeader(20)
+            progress.SetTextPersenHeader(20)
         End With
         Dim x As Integer
-        ff.SetTextPersenHeader(5)
+        progress.SetTextPersenHeader(5)
         On Error GoTo ErrHand
         nRow = 2
         For x = 0 To Ck1.Rows.Count - 1
@@ -166,7 +166,7 @@ Partial Public Class FrmPasteBill
             End If
         Next
 
-        ff.SetTextPersenHeader(40)
+        progress.SetTextPersenHeader(40)
 
         nRow = _row + 1
         xlWorkBook.Save()
@@ -191,21 +191,21 @@ Partial Public Class FrmPasteBill
         releaseObject(xlWorkBook)
         releaseObject(xlWorkSheet)
         KillExcel()
-        ff.SetTextPersenHeader(25)
-        MsgBox("Export Completed." & vbCrLf & "File : " & ExelPath, MsgBoxStyle.Information, "ReportGenerator")
-        ff.Close()
+        progress.SetTextPersenHeader(25)
+        MsgBox("Export Completed." & vbCrLf & "File : " & ExcelPath, MsgBoxStyle.Information, "ReportGenerator")
+        progress.Close()
         Exit Function
 ErrHand:
         MsgBox(Err.Description & "Export data", MsgBoxStyle.Critical, "ReportGenerator")
-        If xlWorkBook IsNot Nothing AndAlso System.IO.File.Exists(ExelPath) Then
+        If xlWorkBook IsNot Nothing AndAlso System.IO.File.Exists(ExcelPath) Then
             xlWorkBook.Save()
             xlWorkBook.Close()
-            Kill(ExelPath)
+            Kill(ExcelPath)
         End If
         If xlApp IsNot Nothing Then xlApp.Quit()
         releaseObject(xlWorkBook)
         releaseObject(xlApp)
-        ff.Close()
+        progress.Close()
     End Function
 
 End Class

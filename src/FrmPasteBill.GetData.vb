@@ -126,11 +126,11 @@ Partial Public Class FrmPasteBill
             snap = New BaseClass.BaseODBCIO(sqlnew, CN).options.QueryDT
             With Ck1
                 For i = 0 To snap.Rows.Count - 1
-                    Dim STR As String
+                    Dim PO As String
                     Dim index As Integer
-                    Dim strOld As String
-                    Dim strRight As String
-                    Dim strCenter As String
+                    Dim strBefore As String
+                    Dim strDash As String
+                    Dim strAfter As String
                     Dim STR1 As String
 
                     .Rows.Add()
@@ -146,17 +146,17 @@ Partial Public Class FrmPasteBill
                         .Rows(LRow).Cells(1).Value = ""
                     End If
                     If Not IsDBNull(snap.Rows(i).Item("IDCUSTPO")) Then
-                        STR = Trim(snap.Rows(i).Item("IDCUSTPO"))
+                        PO = Trim(snap.Rows(i).Item("IDCUSTPO"))
                         ' Only the first apostrophe is replaced with "-". For example, "AB'C"
                         ' becomes "AB-C", while "A'B'C" becomes "A-B'C".
-                        index = STR.IndexOf("'")
+                        index = PO.IndexOf("'")
                         If index <> -1 Then
-                            strOld = STR.Substring(0, index)
+                            strBefore = PO.Substring(0, index)
                             ' Takes everything after the apostrophe: Length - index - 1
                             ' characters.
-                            strCenter = Microsoft.VisualBasic.Right(STR, STR.Length - index - 1)
-                            strRight = "-"
-                            STR1 = strOld & strRight & strCenter
+                            strAfter = Microsoft.VisualBasic.Right(PO, PO.Length - index - 1)
+                            strDash = "-"
+                            STR1 = strBefore & strDash & strAfter
                             .Rows(LRow).Cells(2).Value = STR1
 
                         Else

@@ -269,16 +269,16 @@ Partial Public Class FrmPasteBill
         End If
     End Sub
 
-    Public WithEvents fdGLNo As BaseClass.FinderEditingControl
+    Public WithEvents ApplyAmountEditor As BaseClass.FinderEditingControl
     Private Sub Ck1_EditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles Ck1.EditingControlShowing
         If e.Control.GetType().FullName = GetType(BaseClass.FinderEditingControl).ToString Then
-            fdGLNo = e.Control
+            ApplyAmountEditor = e.Control
             ' Column 5 holds the amount due, which becomes the upper limit of the ApplyAmount
             ' editor.
-            fdGLNo.Max = Ck1.Rows(Ck1.CurrentRow.Index).Cells(5).Value
+            ApplyAmountEditor.Max = Ck1.Rows(Ck1.CurrentRow.Index).Cells(5).Value
             ' The cell value is copied into the editor only when it does not exceed Maximum.
-            If Ck1.CurrentCell.Value <= fdGLNo.Maximum Then
-                fdGLNo.Value = Ck1.CurrentCell.Value
+            If Ck1.CurrentCell.Value <= ApplyAmountEditor.Maximum Then
+                ApplyAmountEditor.Value = Ck1.CurrentCell.Value
             End If
         End If
     End Sub
@@ -295,12 +295,12 @@ Partial Public Class FrmPasteBill
     End Sub
 
     Private Sub Ck1_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles Ck1.CellValidating
-        If Ck1.Columns(e.ColumnIndex).Name = "ApplyAmount" And fdGLNo IsNot Nothing Then
-            ' fdGLNo is the last editor shown and stays Nothing until one appears. Cancelling
+        If Ck1.Columns(e.ColumnIndex).Name = "ApplyAmount" And ApplyAmountEditor IsNot Nothing Then
+            ' ApplyAmountEditor is the last editor shown and stays Nothing until one appears. Cancelling
             ' keeps focus in the cell until the amount is within Max.
-            If e.FormattedValue > fdGLNo.Max Then
+            If e.FormattedValue > ApplyAmountEditor.Max Then
                 e.Cancel = True
-                SetFocusControls(fdGLNo, ToolTipIcon.Warning, "Apply Amount < Amount Due." & Environment.NewLine & "Please try again", "", "")
+                SetFocusControls(ApplyAmountEditor, ToolTipIcon.Warning, "Apply Amount < Amount Due." & Environment.NewLine & "Please try again", "", "")
             End If
         End If
     End Sub

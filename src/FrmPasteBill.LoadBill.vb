@@ -236,7 +236,7 @@ Partial Public Class FrmPasteBill
         If CC.State <> 1 Then CC.Open(SITDAT, , , -1)
         If C0.State <> 1 Then C0.Open(PGCON, , , -1)
         If CN.State <> 1 Then CN.Open(SITDAT)
-        Dim s, s1, s2, s3, s4 As String
+        Dim Head1, Head2, Head3, Head4, Head5 As String
         Dim Dt As DataTable
 
         Dim sql = "Select * from CONFIG_COMMENT"
@@ -245,25 +245,25 @@ Partial Public Class FrmPasteBill
         ' With no CONFIG_COMMENT row the comment headers keep their designer text; the export
         ' widening and CheckStatusBill still run.
         If Dt.Rows.Count > 0 Then
-            s = Dt.Rows(0).Item("COM1").ToString
-            s1 = Dt.Rows(0).Item("COM2").ToString
-            s2 = Dt.Rows(0).Item("COM3").ToString
-            s3 = Dt.Rows(0).Item("COM4").ToString
-            s4 = Dt.Rows(0).Item("COM5").ToString
+            Head1 = Dt.Rows(0).Item("COM1").ToString
+            Head2 = Dt.Rows(0).Item("COM2").ToString
+            Head3 = Dt.Rows(0).Item("COM3").ToString
+            Head4 = Dt.Rows(0).Item("COM4").ToString
+            Head5 = Dt.Rows(0).Item("COM5").ToString
             With Ck1
                 ' Each DisplayIndex assignment shifts the other columns, so order matters. ChqIn and
                 ' then Column8 take slot 7 in turn, which pushes Comment1 to Comment5 right.
                 ' ApplyAmount is placed last at slot 5.
                 .Columns("Comment1").DisplayIndex = 7
-                .Columns("Comment1").HeaderText = s.Trim
+                .Columns("Comment1").HeaderText = Head1.Trim
                 .Columns("Comment2").DisplayIndex = 8
-                .Columns("Comment2").HeaderText = s1.Trim
+                .Columns("Comment2").HeaderText = Head2.Trim
                 .Columns("Comment3").DisplayIndex = 9
-                .Columns("Comment3").HeaderText = s2.Trim
+                .Columns("Comment3").HeaderText = Head3.Trim
                 .Columns("Comment4").DisplayIndex = 10
-                .Columns("Comment4").HeaderText = s3.Trim
+                .Columns("Comment4").HeaderText = Head4.Trim
                 .Columns("Comment5").DisplayIndex = 11
-                .Columns("Comment5").HeaderText = s4.Trim
+                .Columns("Comment5").HeaderText = Head5.Trim
                 .Columns("ChqIn").DisplayIndex = 7
                 .Columns("Column8").DisplayIndex = 7
                 .Columns("ApplyAmount").DisplayIndex = 5

@@ -10,24 +10,24 @@ Partial Public Class FrmPasteBill
         Return Convert.ToString(value).Replace("'", "''")
     End Function
 
-    Public Sub SaveHistory(ByVal Value As Boolean)
-        Dim STA As String
+    Public Sub SaveHistory(ByVal NumberTaken As Boolean)
+        Dim InvDate As String
         Dim Dt As New DataTable
-        Dim SQL, SQL1, ComName, STA2, ComADD1, ComADD2, ComADD3, ComADD4, ComADD5, ComNation, ComPhone1, ComPhone2 As String
+        Dim SQL, SQL1, ComName, DueDate, ComADD1, ComADD2, ComADD3, ComADD4, ComADD5, TermDesc, ComPhone1, ComPhone2 As String
         Dim I As Integer
-        Dim a As String
+        Dim ComState As String
         Dim IDnew, DetailAddress As String
         ' Nothing is written unless at least one grid row is ticked in cell 7 and the customer
         ' list is not empty. The connection is opened before this check.
-        bool = False
+        CanPrint = False
         For I = 0 To Ck1.Rows.Count - 1
             If Ck1.Rows(I).Cells(7).Value = "True" Then
-                bool = True
+                CanPrint = True
                 Exit For
             End If
         Next
         If CN.State <> ADODB.ObjectStateEnum.adStateOpen Then CN.Open(SITDAT)
-        If bool = False Or CbmCus.Items.Count < 1 Then
+        If CanPrint = False Or CbmCus.Items.Count < 1 Then
             Return
         End If
         '***********Update cac ban ghi cu ve table Portion******************
@@ -60,9 +60,9 @@ Partial Public Class FrmPasteBill
         SQL = SQL & " ORDER BY AROBL.IDCUST,ARRTA.TEXTDESC  DESC"
         Dt = New BaseClass.BaseODBCIO(SQL, CN).options.QueryDT
         If Dt.Rows.Count > 0 Then
-            ComNation = IIf(IsDBNull(Dt.Rows(0).Item("TEXTDESC").ToString) = True, "", Trim(Dt.Rows(0).Item("TEXTDESC").ToString))
+            TermDesc = IIf(IsDBNull(Dt.Rows(0).Item("TEXTDESC").ToString) = True, "", Trim(Dt.Rows(0).Item("TEXTDESC").ToString))
         Else
-            ComNation = ""
+            TermDesc = ""
         End If
 
         ' With more than one customer listed, the address comes from an account built from the
@@ -93,7 +93,7 @@ Partial Public Class FrmPasteBill
             ComADD3 = Trim(Dt.Rows(0).Item("TEXTSTRE3").ToString)
             ComADD4 = Trim(Dt.Rows(0).Item("TEXTSTRE4").ToString)
             ComADD5 = Trim(Dt.Rows(0).Item("NAMECITY").ToString)
-            a = Trim(Dt.Rows(0).Item("CODESTTE").ToString)
+            ComState = Trim(Dt.Rows(0).Item("CODESTTE").ToString)
             ComPhone1 = Trim(Dt.Rows(0).Item("TEXTPHON1").ToString)
             ComPhone2 = Trim(Dt.Rows(0).Item("TEXTPHON2").ToString)
             If ComName.IndexOf("'") > -1 Then
@@ -103,7 +103,7 @@ Partial Public Class FrmPasteBill
             ' Chr(13) splits the address into lines: the name, streets 1 and 2, then streets 3
             ' and 4 with city and state, then the phones. Apostrophes are stored as "-", not
             ' escaped.
-            DetailAddress = ComName & Chr(13) & ComADD1 & " " & ComADD2 & " " & Chr(13) & ComADD3 & " " & ComADD4 & " " & ComADD5 & " " & a & Chr(13) & ComPhone1 & " " & ComPhone2
+            DetailAddress = ComName & Chr(13) & ComADD1 & " " & ComADD2 & " " & Chr(13) & ComADD3 & " " & ComADD4 & " " & ComADD5 & " " & ComState & Chr(13) & ComPhone1 & " " & ComPhone2
             If DetailAddress.IndexOf("'") > -1 Then
                 Dim Iaddress As String = DetailAddress
                 DetailAddress = Iaddress.Replace("'", "-")
@@ -114,10 +114,10 @@ Partial Public Class FrmPasteBill
         SQL = " insert into TEMP_HEAD_AR (ARID,DATEOPEN,GROUPNAME,TERM,ADDNAME,ADDDETAIL,COMMENT,COMMENT2,COMMENT3,COMMENT4,COMMENT5)"
         ' GROUPNAME and the five comments come from the first grid row whether or not it is
         ' ticked. DATEOPEN is written as yyyyMMdd.
-        SQL = SQL & "values('" & SqlStr(Trim(txtbillid.Text)) & "','" & Format(dte1.Value, "yyyyMMdd") & "','" & SqlStr(Trim(Ck1.Rows(0).Cells(13).Value)) & "','" & SqlStr(Trim(ComNation)) & "','" & SqlStr(Trim(IDnew)) & "','" & SqlStr(Trim(DetailAddress)) & "','" & SqlStr(Trim(Ck1.Rows(0).Cells("COMMENT1").Value)) & "','" & SqlStr(Trim(Ck1.Rows(0).Cells("COMMENT2").Value)) & "','" & SqlStr(Trim(Ck1.Rows(0).Cells("COMMENT3").Value)) & "','" & SqlStr(Trim(Ck1.Rows(0).Cells("COMMENT4").Value)) & "','" & SqlStr(Trim(Ck1.Rows(0).Cells("COMMENT5").Value)) & "')"
+        SQL = SQL & "values('" & SqlStr(Trim(txtbillid.Text)) & "','" & Format(dte1.Value, "yyyyMMdd") & "','" & SqlStr(Trim(Ck1.Rows(0).Cells(13).Value)) & "','" & SqlStr(Trim(TermDesc)) & "','" & SqlStr(Trim(IDnew)) & "','" & SqlStr(Trim(DetailAddress)) & "','" & SqlStr(Trim(Ck1.Rows(0).Cells("COMMENT1").Value)) & "','" & SqlStr(Trim(Ck1.Rows(0).Cells("COMMENT2").Value)) & "','" & SqlStr(Trim(Ck1.Rows(0).Cells("COMMENT3").Value)) & "','" & SqlStr(Trim(Ck1.Rows(0).Cells("COMMENT4").Value)) & "','" & SqlStr(Trim(Ck1.Rows(0).Cells("COMMENT5").Value)) & "')"
         CN.Execute(SQL)
-        Dim ComADD As String
-        ComADD = ""
+        Dim CusName As String
+        CusName = ""
         SQL = ""
         For I = 0 To Ck1.Rows.Count - 1
             If Ck1.Rows(I).Cells(7).Value = "True" Then
@@ -126,15 +126,15 @@ Partial Public Class FrmPasteBill
                 If Ck1.Rows(I).Cells(11).Value Is Nothing Then
                     Ck1.Rows(I).Cells(11).Value = ""
                 End If
-                bool = True
+                CanPrint = True
                 ' Cells 3 and 4 must hold dd/MM/yyyy text; the Mid calls reorder it to
                 ' yyyyMMdd.
-                STA = Mid(Ck1.Rows(I).Cells(3).Value, 7, 4) & Mid(Ck1.Rows(I).Cells(3).Value, 4, 2) & Mid(Ck1.Rows(I).Cells(3).Value, 1, 2)
-                STA2 = Mid(Ck1.Rows(I).Cells(4).Value, 7, 4) & Mid(Ck1.Rows(I).Cells(4).Value, 4, 2) & Mid(Ck1.Rows(I).Cells(4).Value, 1, 2)
-                ComADD = CStr(Ck1.Rows(I).Cells(14).Value)
+                InvDate = Mid(Ck1.Rows(I).Cells(3).Value, 7, 4) & Mid(Ck1.Rows(I).Cells(3).Value, 4, 2) & Mid(Ck1.Rows(I).Cells(3).Value, 1, 2)
+                DueDate = Mid(Ck1.Rows(I).Cells(4).Value, 7, 4) & Mid(Ck1.Rows(I).Cells(4).Value, 4, 2) & Mid(Ck1.Rows(I).Cells(4).Value, 1, 2)
+                CusName = CStr(Ck1.Rows(I).Cells(14).Value)
                 If CStr(Ck1.Rows(I).Cells(14).Value).IndexOf("'") > -1 Then
                     Dim a1 As String = Ck1.Rows(I).Cells(14).Value
-                    ComADD = a1.Replace("'", "-")
+                    CusName = a1.Replace("'", "-")
                 End If
                 ' An invoice counts as fully paid when ApplyAmount equals the balance in cell
                 ' 5. A full payment removes any leftover remainder and writes a detail row
@@ -158,7 +158,7 @@ Partial Public Class FrmPasteBill
                         ' the net part, AMOUNT the applied gross and AMOUNTDUE the balance
                         ' from cell 5.
                         SQL1 = SQL1 & " insert into TEMP_DETAIL_AR (ARID,INVID,POID,DATEINV,DUEDATE,DESC1,VAT,AMOUNTVAT,AMOUNT,AMOUNTDUE,TYPE,CUSTID,CUSNAME,PORTION)"
-                        SQL1 = SQL1 & " values('" & SqlStr(Trim(txtbillid.Text)) & "','" & SqlStr(Ck1.Rows(I).Cells(1).Value) & "','" & SqlStr(Trim(Ck1.Rows(I).Cells(2).Value)) & "','" & SqlStr(Trim(STA)) & "','" & SqlStr(Trim(STA2)) & "','" & Ck1.Rows(I).Cells(11).Value.ToString.Trim.Replace("'", "''") & "'" & " ," & amountvat.ToString("###0.00") & "," & amount.ToString("###0.00") & "," & CDbl(Ck1.Rows(I).Cells("ApplyAmount").Value) & "," & CDbl(Ck1.Rows(I).Cells(5).Value) & ",1,'" & SqlStr(CStr(Ck1.Rows(I).Cells(0).Value)) & "','" & SqlStr(ComADD) & "',0);" & Environment.NewLine
+                        SQL1 = SQL1 & " values('" & SqlStr(Trim(txtbillid.Text)) & "','" & SqlStr(Ck1.Rows(I).Cells(1).Value) & "','" & SqlStr(Trim(Ck1.Rows(I).Cells(2).Value)) & "','" & SqlStr(Trim(InvDate)) & "','" & SqlStr(Trim(DueDate)) & "','" & Ck1.Rows(I).Cells(11).Value.ToString.Trim.Replace("'", "''") & "'" & " ," & amountvat.ToString("###0.00") & "," & amount.ToString("###0.00") & "," & CDbl(Ck1.Rows(I).Cells("ApplyAmount").Value) & "," & CDbl(Ck1.Rows(I).Cells(5).Value) & ",1,'" & SqlStr(CStr(Ck1.Rows(I).Cells(0).Value)) & "','" & SqlStr(CusName) & "',0);" & Environment.NewLine
                         CN.Execute(SQL1)
                     Else
                         Dim vatamount As Decimal = CDbl(Ck1.Rows(I).Cells("ApplyAmount").Value)
@@ -169,7 +169,7 @@ Partial Public Class FrmPasteBill
                             amountvat = vatamount - amount
                         End If
                         SQL1 = " insert into TEMP_DETAIL_AR (ARID,INVID,POID,DATEINV,DUEDATE,DESC1,VAT,AMOUNTVAT,AMOUNT,AMOUNTDUE,TYPE,CUSTID,CUSNAME,PORTION)"
-                        SQL1 = SQL1 & "values('" & SqlStr(Trim(txtbillid.Text)) & "','" & SqlStr(Ck1.Rows(I).Cells(1).Value) & "','" & SqlStr(Trim(Ck1.Rows(I).Cells(2).Value)) & "','" & SqlStr(Trim(STA)) & "','" & SqlStr(Trim(STA2)) & "','" & Ck1.Rows(I).Cells(11).Value.ToString.Trim.Replace("'", "''") & "'" & " ," & amountvat.ToString("###0.00") & "," & amount.ToString("###0.00") & "," & CDbl(Ck1.Rows(I).Cells("ApplyAmount").Value) & "," & CDbl(Ck1.Rows(I).Cells(5).Value) & ",1,'" & SqlStr(CStr(Ck1.Rows(I).Cells(0).Value)) & "','" & SqlStr(ComADD) & "',0);" & Environment.NewLine
+                        SQL1 = SQL1 & "values('" & SqlStr(Trim(txtbillid.Text)) & "','" & SqlStr(Ck1.Rows(I).Cells(1).Value) & "','" & SqlStr(Trim(Ck1.Rows(I).Cells(2).Value)) & "','" & SqlStr(Trim(InvDate)) & "','" & SqlStr(Trim(DueDate)) & "','" & Ck1.Rows(I).Cells(11).Value.ToString.Trim.Replace("'", "''") & "'" & " ," & amountvat.ToString("###0.00") & "," & amount.ToString("###0.00") & "," & CDbl(Ck1.Rows(I).Cells("ApplyAmount").Value) & "," & CDbl(Ck1.Rows(I).Cells(5).Value) & ",1,'" & SqlStr(CStr(Ck1.Rows(I).Cells(0).Value)) & "','" & SqlStr(CusName) & "',0);" & Environment.NewLine
                         CN.Execute(SQL1)
 
                     End If
@@ -183,7 +183,7 @@ Partial Public Class FrmPasteBill
                         CN.Execute(SQL1)
                     Else
                         SQL1 = " insert into temp_detail_ar_portion (INVID,POID,DATEINV,DUEDATE,DESC1,AMOUNT,AMOUNTDUE,TYPE,CUSTID,CUSNAME)"
-                        SQL1 = SQL1 & "values('" & SqlStr(Ck1.Rows(I).Cells(1).Value) & "','" & SqlStr(Trim(Ck1.Rows(I).Cells(2).Value)) & "','" & SqlStr(Trim(STA)) & "','" & SqlStr(Trim(STA2)) & "','" & Ck1.Rows(I).Cells(11).Value.ToString.Trim.Replace("'", "''") & "'" & "," & CDbl(Ck1.Rows(I).Cells(5).Value) - CDbl(Ck1.Rows(I).Cells("applyamount").Value) & "," & CDbl(Ck1.Rows(I).Cells(5).Value) - CDbl(Ck1.Rows(I).Cells("applyamount").Value) & ",1,'" & SqlStr(CStr(Ck1.Rows(I).Cells(0).Value)) & "','" & SqlStr(ComADD) & "');"
+                        SQL1 = SQL1 & "values('" & SqlStr(Ck1.Rows(I).Cells(1).Value) & "','" & SqlStr(Trim(Ck1.Rows(I).Cells(2).Value)) & "','" & SqlStr(Trim(InvDate)) & "','" & SqlStr(Trim(DueDate)) & "','" & Ck1.Rows(I).Cells(11).Value.ToString.Trim.Replace("'", "''") & "'" & "," & CDbl(Ck1.Rows(I).Cells(5).Value) - CDbl(Ck1.Rows(I).Cells("applyamount").Value) & "," & CDbl(Ck1.Rows(I).Cells(5).Value) - CDbl(Ck1.Rows(I).Cells("applyamount").Value) & ",1,'" & SqlStr(CStr(Ck1.Rows(I).Cells(0).Value)) & "','" & SqlStr(CusName) & "');"
                         CN.Execute(SQL1)
                     End If
                     Dim vatamount As Decimal = CDbl(Ck1.Rows(I).Cells("ApplyAmount").Value)
@@ -194,14 +194,14 @@ Partial Public Class FrmPasteBill
                         amountvat = vatamount - amount
                     End If
                     SQL1 = " insert into TEMP_DETAIL_AR (ARID,INVID,POID,DATEINV,DUEDATE,DESC1,VAT,AMOUNTVAT,AMOUNT,AMOUNTDUE,TYPE,CUSTID,CUSNAME,PORTION)"
-                    SQL1 = SQL1 & "values('" & SqlStr(Trim(txtbillid.Text)) & "','" & SqlStr(Ck1.Rows(I).Cells(1).Value) & "','" & SqlStr(Trim(Ck1.Rows(I).Cells(2).Value)) & "','" & SqlStr(Trim(STA)) & "','" & SqlStr(Trim(STA2)) & "','" & Ck1.Rows(I).Cells(11).Value.ToString.Trim.Replace("'", "''") & "'" & " ," & amountvat.ToString("###0.00") & "," & amount.ToString("###0.00") & "," & CDbl(Ck1.Rows(I).Cells("ApplyAmount").Value) & "," & CDbl(Ck1.Rows(I).Cells(5).Value) & ",1,'" & SqlStr(CStr(Ck1.Rows(I).Cells(0).Value)) & "','" & SqlStr(ComADD) & "',1);" & Environment.NewLine
+                    SQL1 = SQL1 & "values('" & SqlStr(Trim(txtbillid.Text)) & "','" & SqlStr(Ck1.Rows(I).Cells(1).Value) & "','" & SqlStr(Trim(Ck1.Rows(I).Cells(2).Value)) & "','" & SqlStr(Trim(InvDate)) & "','" & SqlStr(Trim(DueDate)) & "','" & Ck1.Rows(I).Cells(11).Value.ToString.Trim.Replace("'", "''") & "'" & " ," & amountvat.ToString("###0.00") & "," & amount.ToString("###0.00") & "," & CDbl(Ck1.Rows(I).Cells("ApplyAmount").Value) & "," & CDbl(Ck1.Rows(I).Cells(5).Value) & ",1,'" & SqlStr(CStr(Ck1.Rows(I).Cells(0).Value)) & "','" & SqlStr(CusName) & "',1);" & Environment.NewLine
                     CN.Execute(SQL1)
                 End If
             End If
         Next
         ' The paste counter moves forward only when the caller passes True. It runs on C0, not
         ' CN, and only after every row is saved.
-        If Value = True Then
+        If NumberTaken = True Then
             SQL = "Update PJBILLFORMAT SET PASTE_NEXT=PASTE_NEXT+1 where ID='" & SqlStr(ComID) & "'"
             C0.Execute(SQL)
         End If

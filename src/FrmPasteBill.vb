@@ -38,7 +38,7 @@ Partial Public Class FrmPasteBill
     ''' <summary>
     ''' False until code in this class sets it.
     ''' </summary>
-    Dim bool As Boolean = False
+    Dim CanPrint As Boolean = False
     Private nRow As Integer
     Dim Order As String = ""
     ''' <summary>

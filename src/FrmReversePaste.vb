@@ -495,15 +495,15 @@ Public Class FrmReversePaste
                         ' c.FormatDate. The three slash parts are joined in reverse, so
                         ' "05/03/2020" becomes "20200305". A blank date has no third part, so the
                         ' index throws and the Catch reports the row and skips it.
-                        Dim VS As String = Ck1.Rows(I).Cells(3).Value.ToString.Split("/")(2) & Ck1.Rows(I).Cells(3).Value.ToString.Split("/")(1) & Ck1.Rows(I).Cells(3).Value.ToString.Split("/")(0)
-                        Dim vs1 As String = Ck1.Rows(I).Cells(4).Value.ToString.Split("/")(2) & Ck1.Rows(I).Cells(4).Value.ToString.Split("/")(1) & Ck1.Rows(I).Cells(4).Value.ToString.Split("/")(0)
+                        Dim InvDate As String = Ck1.Rows(I).Cells(3).Value.ToString.Split("/")(2) & Ck1.Rows(I).Cells(3).Value.ToString.Split("/")(1) & Ck1.Rows(I).Cells(3).Value.ToString.Split("/")(0)
+                        Dim DueDate As String = Ck1.Rows(I).Cells(4).Value.ToString.Split("/")(2) & Ck1.Rows(I).Cells(4).Value.ToString.Split("/")(1) & Ck1.Rows(I).Cells(4).Value.ToString.Split("/")(0)
                         strsql = "INSERT INTO TEMP_PASTE_REVERSE VALUES('"
                         ' VALUES has no column list, so the order must match the columns of
                         ' TEMP_PASTE_REVERSE: bill, invoice, PO, invoice date, due date, amount,
                         ' customer. Cells(5) holds text formatted as "#,##0.00". It is parsed with
                         ' the current culture, so "1,234.50" becomes 1234.50 and is written as
                         ' "1234.50".
-                        strsql &= SqlText(Ck1.Rows(I).Cells(0).Value) & "','" & SqlText(Ck1.Rows(I).Cells(1).Value) & "','" & SqlText(Ck1.Rows(I).Cells(2).Value) & "','" & SqlText(VS) & "','" & SqlText(vs1) & "','" & CType(Ck1.Rows(I).Cells(5).Value, Decimal).ToString("###0.00") & "','" & SqlText(CbmCus.Text.Trim) & "');" & Environment.NewLine
+                        strsql &= SqlText(Ck1.Rows(I).Cells(0).Value) & "','" & SqlText(Ck1.Rows(I).Cells(1).Value) & "','" & SqlText(Ck1.Rows(I).Cells(2).Value) & "','" & SqlText(InvDate) & "','" & SqlText(DueDate) & "','" & CType(Ck1.Rows(I).Cells(5).Value, Decimal).ToString("###0.00") & "','" & SqlText(CbmCus.Text.Trim) & "');" & Environment.NewLine
                         ' A line with PORTION=1 gives its amount back to TEMP_DETAIL_AR_PORTION
                         ' before it is removed. These statements read the TEMP_DETAIL_AR row, so
                         ' the delete at the end of the batch must stay last.
