@@ -14,11 +14,9 @@ Partial Public Class FrmPasteBill
 
         Try
 
-            Dim dt, dt1 As New DataTable
-            Dim i, k As Integer
+            Dim dt As New DataTable
             Dim NumberTaken As Boolean = False
 
-            k = Ck1.Rows.Count()
             CanPrint = False
 
             If CbmCus.Items.Count < 0 Then
@@ -156,8 +154,6 @@ Partial Public Class FrmPasteBill
 
     Private Sub Ck1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Ck1.CellEndEdit
         With Ck1
-            Dim i As Integer
-            Dim clr As Color
             If CbmCus.Items.Count < 0 Or .Rows.Count < 0 Then Exit Sub
 
             If e.ColumnIndex = 7 Then
@@ -183,8 +179,7 @@ Partial Public Class FrmPasteBill
 
     Private Sub chk2_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk2.Validated
         With Ck1
-            Dim i, k As Integer
-            Dim clr As Color
+            Dim i As Integer
             If CbmCus.Items.Count < 0 Or .Rows.Count < 0 Then Exit Sub
 
             ' Checking selects only rows whose column 6 reads "No". Unchecking clears the flag on
@@ -209,7 +204,6 @@ Partial Public Class FrmPasteBill
     Private Sub btndel_Click(sender As Object, e As EventArgs) Handles btndel.Click
         Try
 
-            Dim dt As New DataTable
             Dim Str As String
 
             ' Nothing is deleted for an empty box, an unsaved "*** NEW ***" bill, or an empty
@@ -286,11 +280,9 @@ Partial Public Class FrmPasteBill
                 CN.Open(SITDAT)
             End If
 
-            Dim dt, dtp As New DataTable
-            Dim i, k As Integer
+            Dim dt As New DataTable
             Dim NumberTaken As Boolean = False
 
-            k = Ck1.Rows.Count()
             CanPrint = False
 
             If CbmCus.Items.Count < 0 Then

@@ -11,12 +11,11 @@ Partial Public Class FrmPasteBill
         For i As Integer = 1 To CType(Running, Integer)
             RunningResult = RunningResult & "0"
         Next
-        Return CType(Value, Decimal).ToString(RunningResult)
+        Return Value.ToString(RunningResult)
     End Function
     Sub getdata()
         Dim LRow As Integer
         Dim snap As New DataTable
-        Dim c1 As New DataTable
         Dim i As Integer
         Dim j As Integer
         Dim datefrom1 As String = Format(datefrom.Value, "yyyyMMdd")
@@ -129,9 +128,7 @@ Partial Public Class FrmPasteBill
                     Dim PO As String
                     Dim index As Integer
                     Dim strBefore As String
-                    Dim strDash As String
                     Dim strAfter As String
-                    Dim STR1 As String
 
                     .Rows.Add()
                     If Not IsDBNull(snap.Rows(i).Item("IDCUST")) Then
@@ -155,9 +152,7 @@ Partial Public Class FrmPasteBill
                             ' Takes everything after the apostrophe: Length - index - 1
                             ' characters.
                             strAfter = Microsoft.VisualBasic.Right(PO, PO.Length - index - 1)
-                            strDash = "-"
-                            STR1 = strBefore & strDash & strAfter
-                            .Rows(LRow).Cells(2).Value = STR1
+                            .Rows(LRow).Cells(2).Value = strBefore & "-" & strAfter
 
                         Else
                             .Rows(LRow).Cells(2).Value = Trim(snap.Rows(i).Item("IDCUSTPO"))

@@ -182,7 +182,6 @@ Partial Public Class FrmPasteBill
     Private Sub txtbillid_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtbillid.Validated
         Dim dt1 As DataTable
         Dim sql As String
-        Dim tmpbill, tmpcust, tmpname, tmpstatus As String
         If txtbillid.Text = TmpPASTE Then Exit Sub
         TmpPASTE = txtbillid.Text.Trim
         sql = ""
@@ -205,11 +204,6 @@ Partial Public Class FrmPasteBill
         End If
 
         Try
-            tmpbill = billno
-            tmpcust = custid
-            tmpname = custname
-            tmpstatus = BillStatus
-
             billno = ""
             custid = ""
             custname = ""

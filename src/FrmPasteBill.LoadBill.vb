@@ -23,8 +23,7 @@ Partial Public Class FrmPasteBill
         sql += "   GROUP BY TEMP_HEAD_AR.ADDNAME"
         sql += "  ORDER BY TEMP_HEAD_AR.ADDNAME"
 
-        Dim IO = New BaseClass.BaseODBCIO(sql, CN)
-        dt = IO.options.QueryDT()
+        dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT()
         ' The header query only checks that the bill exists. The LEFT JOIN returns a row even for
         ' a header with no detail lines, and the detail query below then exits at its own zero-row
         ' check.
@@ -43,8 +42,7 @@ Partial Public Class FrmPasteBill
             ' invoice number.
             sql += "   WHERE (TEMP_HEAD_AR.ARID = '" & Replace(Trim(billno), "'", "''") & "')"
             sql += "ORDER BY TEMP_DETAIL_AR.DATEINV,TEMP_DETAIL_AR.INVID"
-            Dim IO1 = New BaseClass.BaseODBCIO(sql, CN)
-            dt = IO1.options.QueryDT()
+            dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT()
             Dim gv As BaseClass.BaseGridview = Ck1
             i = 0
             If dt.Rows.Count = 0 Then
@@ -240,8 +238,7 @@ Partial Public Class FrmPasteBill
         Dim Dt As DataTable
 
         Dim sql = "Select * from CONFIG_COMMENT"
-        Dim IO1 = New BaseClass.BaseODBCIO(sql, CC)
-        Dt = IO1.options.QueryDT()
+        Dt = New BaseClass.BaseODBCIO(sql, CC).options.QueryDT()
         ' With no CONFIG_COMMENT row the comment headers keep their designer text; the export
         ' widening and CheckStatusBill still run.
         If Dt.Rows.Count > 0 Then
@@ -301,8 +298,7 @@ Partial Public Class FrmPasteBill
         sql += "   TEMP_HEAD_AR ON TEMP_DETAIL_AR.ARID = TEMP_HEAD_AR.ARID"
         sql += " GROUP BY TEMP_HEAD_AR.ARID, TEMP_DETAIL_AR.CUSNAME, TEMP_DETAIL_AR.CUSTID, TEMP_HEAD_AR.GROUPNAME"
         sql += " ORDER BY TEMP_HEAD_AR.ARID"
-        Dim IO2 = New BaseClass.BaseODBCIO(sql, CN)
-        Dim DT = IO2.options.QueryDT()
+        Dim DT = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT()
         Frm.gridView.DataSource = DT
 
         Frm.Value = txtbillid.Text
@@ -363,8 +359,7 @@ Partial Public Class FrmPasteBill
             sql += " GROUP BY  TEMP_DETAIL_AR.CUSTID"
             sql += " ORDER BY TEMP_DETAIL_AR.CUSTID"
 
-            Dim IO3 = New BaseClass.BaseODBCIO(sql, CN)
-            dt = IO3.options.QueryDT()
+            dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT()
             If dt.Rows.Count > 0 Then
                 For i = 0 To dt.Rows.Count - 1
                     CbmCus.Items.Add(dt.Rows(i).Item("CUSTID"))

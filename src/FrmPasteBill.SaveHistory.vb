@@ -97,16 +97,14 @@ Partial Public Class FrmPasteBill
             ComPhone1 = Trim(Dt.Rows(0).Item("TEXTPHON1").ToString)
             ComPhone2 = Trim(Dt.Rows(0).Item("TEXTPHON2").ToString)
             If ComName.IndexOf("'") > -1 Then
-                Dim INAME As String = ComName
-                ComName = INAME.Replace("'", "-")
+                ComName = ComName.Replace("'", "-")
             End If
             ' Chr(13) splits the address into lines: the name, streets 1 and 2, then streets 3
             ' and 4 with city and state, then the phones. Apostrophes are stored as "-", not
             ' escaped.
             DetailAddress = ComName & Chr(13) & ComADD1 & " " & ComADD2 & " " & Chr(13) & ComADD3 & " " & ComADD4 & " " & ComADD5 & " " & ComState & Chr(13) & ComPhone1 & " " & ComPhone2
             If DetailAddress.IndexOf("'") > -1 Then
-                Dim Iaddress As String = DetailAddress
-                DetailAddress = Iaddress.Replace("'", "-")
+                DetailAddress = DetailAddress.Replace("'", "-")
             End If
         End If
         SQL = ""
@@ -133,8 +131,7 @@ Partial Public Class FrmPasteBill
                 DueDate = Mid(Ck1.Rows(I).Cells(4).Value, 7, 4) & Mid(Ck1.Rows(I).Cells(4).Value, 4, 2) & Mid(Ck1.Rows(I).Cells(4).Value, 1, 2)
                 CusName = CStr(Ck1.Rows(I).Cells(14).Value)
                 If CStr(Ck1.Rows(I).Cells(14).Value).IndexOf("'") > -1 Then
-                    Dim a1 As String = Ck1.Rows(I).Cells(14).Value
-                    CusName = a1.Replace("'", "-")
+                    CusName = CusName.Replace("'", "-")
                 End If
                 ' An invoice counts as fully paid when ApplyAmount equals the balance in cell
                 ' 5. A full payment removes any leftover remainder and writes a detail row
