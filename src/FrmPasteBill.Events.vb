@@ -276,7 +276,7 @@ Partial Public Class FrmPasteBill
         Try
 
             ' Save opens CN with SITDAT if it is not already open, before any query runs.
-            If Not CN.State = ConnectionState.Open Then
+            If Not CN.State = ADODB.ObjectStateEnum.adStateOpen Then
                 CN.Open(SITDAT)
             End If
 

@@ -75,7 +75,7 @@ Partial Public Class FrmPasteBill
     Private Sub CbmCus_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CbmCus.SelectedIndexChanged
         Dim dt As DataTable
         ' In ADODB a State of 1 means open, so the connection is opened only when it is closed.
-        If CN.State <> 1 Then
+        If CN.State <> ADODB.ObjectStateEnum.adStateOpen Then
             CN.Open(SITDAT)
         End If
         dt = New BaseClass.BaseODBCIO("SELECT IDCUST, NAMECUST,CODETERR FROM ARCUS where IDCUST='" & Replace(CbmCus.Text, "'", "''") & "'", CN).options.QueryDT

@@ -231,9 +231,9 @@ Partial Public Class FrmPasteBill
     End Sub
     Private Sub FrmPasteBill_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' State 1 is adStateOpen, so each connection is opened only if it is not already open.
-        If CC.State <> 1 Then CC.Open(SITDAT, , , -1)
-        If C0.State <> 1 Then C0.Open(PGCON, , , -1)
-        If CN.State <> 1 Then CN.Open(SITDAT)
+        If CC.State <> ADODB.ObjectStateEnum.adStateOpen Then CC.Open(SITDAT, , , -1)
+        If C0.State <> ADODB.ObjectStateEnum.adStateOpen Then C0.Open(PGCON, , , -1)
+        If CN.State <> ADODB.ObjectStateEnum.adStateOpen Then CN.Open(SITDAT)
         Dim Head1, Head2, Head3, Head4, Head5 As String
         Dim Dt As DataTable
 

@@ -322,7 +322,7 @@ Public Class FrmReversePaste
 
     Private Sub FrmReversePaste_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' 1 is the ADODB open state, so an already open CN is not opened again.
-        If CN.State <> 1 Then
+        If CN.State <> ADODB.ObjectStateEnum.adStateOpen Then
             CN.Open(SITDAT)
         End If
         CC.Open(PGCON)
