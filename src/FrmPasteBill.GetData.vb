@@ -11,12 +11,11 @@ Partial Public Class FrmPasteBill
         For i As Integer = 1 To CType(Running, Integer)
             RunningResult = RunningResult & "0"
         Next
-        Return CType(Value, Decimal).ToString(RunningResult)
+        Return Value.ToString(RunningResult)
     End Function
     Sub getdata()
         Dim LRow As Integer
         Dim snap As New DataTable
-        Dim c1 As New DataTable
         Dim i As Integer
         Dim j As Integer
         Dim datefrom1 As String = Format(datefrom.Value, "yyyyMMdd")
@@ -126,12 +125,10 @@ Partial Public Class FrmPasteBill
             snap = New BaseClass.BaseODBCIO(sqlnew, CN).options.QueryDT
             With Ck1
                 For i = 0 To snap.Rows.Count - 1
-                    Dim STR As String
+                    Dim PO As String
                     Dim index As Integer
-                    Dim strOld As String
-                    Dim strRight As String
-                    Dim strCenter As String
-                    Dim STR1 As String
+                    Dim strBefore As String
+                    Dim strAfter As String
 
                     .Rows.Add()
                     If Not IsDBNull(snap.Rows(i).Item("IDCUST")) Then
@@ -146,18 +143,16 @@ Partial Public Class FrmPasteBill
                         .Rows(LRow).Cells(1).Value = ""
                     End If
                     If Not IsDBNull(snap.Rows(i).Item("IDCUSTPO")) Then
-                        STR = Trim(snap.Rows(i).Item("IDCUSTPO"))
+                        PO = Trim(snap.Rows(i).Item("IDCUSTPO"))
                         ' Only the first apostrophe is replaced with "-". For example, "AB'C"
                         ' becomes "AB-C", while "A'B'C" becomes "A-B'C".
-                        index = STR.IndexOf("'")
+                        index = PO.IndexOf("'")
                         If index <> -1 Then
-                            strOld = STR.Substring(0, index)
+                            strBefore = PO.Substring(0, index)
                             ' Takes everything after the apostrophe: Length - index - 1
                             ' characters.
-                            strCenter = Microsoft.VisualBasic.Right(STR, STR.Length - index - 1)
-                            strRight = "-"
-                            STR1 = strOld & strRight & strCenter
-                            .Rows(LRow).Cells(2).Value = STR1
+                            strAfter = Microsoft.VisualBasic.Right(PO, PO.Length - index - 1)
+                            .Rows(LRow).Cells(2).Value = strBefore & "-" & strAfter
 
                         Else
                             .Rows(LRow).Cells(2).Value = Trim(snap.Rows(i).Item("IDCUSTPO"))

@@ -30,7 +30,7 @@ Partial Public Class FrmPasteBill
     ''' Only column 6, the remove flag, reacts to a double-click. Nothing is deleted once the bill
     ''' is posted.
     ''' </summary>
-    Private Sub datag1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Ck1.CellDoubleClick
+    Private Sub Ck1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Ck1.CellDoubleClick
         Dim i, j As Integer
         Dim sql As String
         If e.RowIndex = -1 Then Exit Sub
@@ -75,7 +75,7 @@ Partial Public Class FrmPasteBill
     Private Sub CbmCus_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CbmCus.SelectedIndexChanged
         Dim dt As DataTable
         ' In ADODB a State of 1 means open, so the connection is opened only when it is closed.
-        If CN.State <> 1 Then
+        If CN.State <> ADODB.ObjectStateEnum.adStateOpen Then
             CN.Open(SITDAT)
         End If
         dt = New BaseClass.BaseODBCIO("SELECT IDCUST, NAMECUST,CODETERR FROM ARCUS where IDCUST='" & Replace(CbmCus.Text, "'", "''") & "'", CN).options.QueryDT
@@ -182,7 +182,6 @@ Partial Public Class FrmPasteBill
     Private Sub txtbillid_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtbillid.Validated
         Dim dt1 As DataTable
         Dim sql As String
-        Dim tmpbill, tmpcust, tmpname, tmpstatus As String
         If txtbillid.Text = TmpPASTE Then Exit Sub
         TmpPASTE = txtbillid.Text.Trim
         sql = ""
@@ -205,11 +204,6 @@ Partial Public Class FrmPasteBill
         End If
 
         Try
-            tmpbill = billno
-            tmpcust = custid
-            tmpname = custname
-            tmpstatus = BillStatus
-
             billno = ""
             custid = ""
             custname = ""
@@ -269,16 +263,16 @@ Partial Public Class FrmPasteBill
         End If
     End Sub
 
-    Public WithEvents fdGLNo As BaseClass.FinderEditingControl
+    Public WithEvents ApplyAmountEditor As BaseClass.FinderEditingControl
     Private Sub Ck1_EditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles Ck1.EditingControlShowing
         If e.Control.GetType().FullName = GetType(BaseClass.FinderEditingControl).ToString Then
-            fdGLNo = e.Control
+            ApplyAmountEditor = e.Control
             ' Column 5 holds the amount due, which becomes the upper limit of the ApplyAmount
             ' editor.
-            fdGLNo.Max = Ck1.Rows(Ck1.CurrentRow.Index).Cells(5).Value
+            ApplyAmountEditor.Max = Ck1.Rows(Ck1.CurrentRow.Index).Cells(5).Value
             ' The cell value is copied into the editor only when it does not exceed Maximum.
-            If Ck1.CurrentCell.Value <= fdGLNo.Maximum Then
-                fdGLNo.Value = Ck1.CurrentCell.Value
+            If Ck1.CurrentCell.Value <= ApplyAmountEditor.Maximum Then
+                ApplyAmountEditor.Value = Ck1.CurrentCell.Value
             End If
         End If
     End Sub
@@ -295,12 +289,12 @@ Partial Public Class FrmPasteBill
     End Sub
 
     Private Sub Ck1_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles Ck1.CellValidating
-        If Ck1.Columns(e.ColumnIndex).Name = "ApplyAmount" And fdGLNo IsNot Nothing Then
-            ' fdGLNo is the last editor shown and stays Nothing until one appears. Cancelling
+        If Ck1.Columns(e.ColumnIndex).Name = "ApplyAmount" And ApplyAmountEditor IsNot Nothing Then
+            ' ApplyAmountEditor is the last editor shown and stays Nothing until one appears. Cancelling
             ' keeps focus in the cell until the amount is within Max.
-            If e.FormattedValue > fdGLNo.Max Then
+            If e.FormattedValue > ApplyAmountEditor.Max Then
                 e.Cancel = True
-                SetFocusControls(fdGLNo, ToolTipIcon.Warning, "Apply Amount < Amount Due." & Environment.NewLine & "Please try again", "", "")
+                SetFocusControls(ApplyAmountEditor, ToolTipIcon.Warning, "Apply Amount < Amount Due." & Environment.NewLine & "Please try again", "", "")
             End If
         End If
     End Sub

@@ -23,8 +23,7 @@ Partial Public Class FrmPasteBill
         sql += "   GROUP BY TEMP_HEAD_AR.ADDNAME"
         sql += "  ORDER BY TEMP_HEAD_AR.ADDNAME"
 
-        Dim IO = New BaseClass.BaseODBCIO(sql, CN)
-        dt = IO.options.QueryDT()
+        dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT()
         ' The header query only checks that the bill exists. The LEFT JOIN returns a row even for
         ' a header with no detail lines, and the detail query below then exits at its own zero-row
         ' check.
@@ -43,8 +42,7 @@ Partial Public Class FrmPasteBill
             ' invoice number.
             sql += "   WHERE (TEMP_HEAD_AR.ARID = '" & Replace(Trim(billno), "'", "''") & "')"
             sql += "ORDER BY TEMP_DETAIL_AR.DATEINV,TEMP_DETAIL_AR.INVID"
-            Dim IO1 = New BaseClass.BaseODBCIO(sql, CN)
-            dt = IO1.options.QueryDT()
+            dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT()
             Dim gv As BaseClass.BaseGridview = Ck1
             i = 0
             If dt.Rows.Count = 0 Then
@@ -231,39 +229,38 @@ Partial Public Class FrmPasteBill
         CbmCus.Items.Add(Str)
 
     End Sub
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmPasteBill_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' State 1 is adStateOpen, so each connection is opened only if it is not already open.
-        If CC.State <> 1 Then CC.Open(SITDAT, , , -1)
-        If C0.State <> 1 Then C0.Open(PGCON, , , -1)
-        If CN.State <> 1 Then CN.Open(SITDAT)
-        Dim s, s1, s2, s3, s4 As String
+        If CC.State <> ADODB.ObjectStateEnum.adStateOpen Then CC.Open(SITDAT, , , -1)
+        If C0.State <> ADODB.ObjectStateEnum.adStateOpen Then C0.Open(PGCON, , , -1)
+        If CN.State <> ADODB.ObjectStateEnum.adStateOpen Then CN.Open(SITDAT)
+        Dim Head1, Head2, Head3, Head4, Head5 As String
         Dim Dt As DataTable
 
         Dim sql = "Select * from CONFIG_COMMENT"
-        Dim IO1 = New BaseClass.BaseODBCIO(sql, CC)
-        Dt = IO1.options.QueryDT()
+        Dt = New BaseClass.BaseODBCIO(sql, CC).options.QueryDT()
         ' With no CONFIG_COMMENT row the comment headers keep their designer text; the export
         ' widening and CheckStatusBill still run.
         If Dt.Rows.Count > 0 Then
-            s = Dt.Rows(0).Item("COM1").ToString
-            s1 = Dt.Rows(0).Item("COM2").ToString
-            s2 = Dt.Rows(0).Item("COM3").ToString
-            s3 = Dt.Rows(0).Item("COM4").ToString
-            s4 = Dt.Rows(0).Item("COM5").ToString
+            Head1 = Dt.Rows(0).Item("COM1").ToString
+            Head2 = Dt.Rows(0).Item("COM2").ToString
+            Head3 = Dt.Rows(0).Item("COM3").ToString
+            Head4 = Dt.Rows(0).Item("COM4").ToString
+            Head5 = Dt.Rows(0).Item("COM5").ToString
             With Ck1
                 ' Each DisplayIndex assignment shifts the other columns, so order matters. ChqIn and
                 ' then Column8 take slot 7 in turn, which pushes Comment1 to Comment5 right.
                 ' ApplyAmount is placed last at slot 5.
                 .Columns("Comment1").DisplayIndex = 7
-                .Columns("Comment1").HeaderText = s.Trim
+                .Columns("Comment1").HeaderText = Head1.Trim
                 .Columns("Comment2").DisplayIndex = 8
-                .Columns("Comment2").HeaderText = s1.Trim
+                .Columns("Comment2").HeaderText = Head2.Trim
                 .Columns("Comment3").DisplayIndex = 9
-                .Columns("Comment3").HeaderText = s2.Trim
+                .Columns("Comment3").HeaderText = Head3.Trim
                 .Columns("Comment4").DisplayIndex = 10
-                .Columns("Comment4").HeaderText = s3.Trim
+                .Columns("Comment4").HeaderText = Head4.Trim
                 .Columns("Comment5").DisplayIndex = 11
-                .Columns("Comment5").HeaderText = s4.Trim
+                .Columns("Comment5").HeaderText = Head5.Trim
                 .Columns("ChqIn").DisplayIndex = 7
                 .Columns("Column8").DisplayIndex = 7
                 .Columns("ApplyAmount").DisplayIndex = 5
@@ -301,8 +298,7 @@ Partial Public Class FrmPasteBill
         sql += "   TEMP_HEAD_AR ON TEMP_DETAIL_AR.ARID = TEMP_HEAD_AR.ARID"
         sql += " GROUP BY TEMP_HEAD_AR.ARID, TEMP_DETAIL_AR.CUSNAME, TEMP_DETAIL_AR.CUSTID, TEMP_HEAD_AR.GROUPNAME"
         sql += " ORDER BY TEMP_HEAD_AR.ARID"
-        Dim IO2 = New BaseClass.BaseODBCIO(sql, CN)
-        Dim DT = IO2.options.QueryDT()
+        Dim DT = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT()
         Frm.gridView.DataSource = DT
 
         Frm.Value = txtbillid.Text
@@ -363,8 +359,7 @@ Partial Public Class FrmPasteBill
             sql += " GROUP BY  TEMP_DETAIL_AR.CUSTID"
             sql += " ORDER BY TEMP_DETAIL_AR.CUSTID"
 
-            Dim IO3 = New BaseClass.BaseODBCIO(sql, CN)
-            dt = IO3.options.QueryDT()
+            dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT()
             If dt.Rows.Count > 0 Then
                 For i = 0 To dt.Rows.Count - 1
                     CbmCus.Items.Add(dt.Rows(i).Item("CUSTID"))
