@@ -244,7 +244,7 @@ Public Class FrmBatchReceive
     End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtNew.Click
+    Private Sub BtNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtNew.Click
 
         Dim rc As New FrmReceiptBill
         ' The shared bill values are cleared so the dialog starts on a new batch. The reload
@@ -259,7 +259,7 @@ Public Class FrmBatchReceive
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtOpen.Click
+    Private Sub BtOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtOpen.Click
         Dim rc As New FrmReceiptBill
 
         rc.txtbill.Text = GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(2).Value
@@ -306,7 +306,7 @@ Public Class FrmBatchReceive
         If e.RowIndex = -1 Then
 
         Else
-            Button2_Click(Nothing, Nothing)
+            BtOpen_Click(Nothing, Nothing)
         End If
     End Sub
 

@@ -10,7 +10,7 @@ Public Class FrmDateReceive
     Dim r As New Cls_report
     Dim bool As Boolean = False
     Dim CN As New ADODB.Connection
-    Private Sub Form12_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmDateReceive_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Every query on this form goes through CN, so it is opened before any handler can run.
         CN.Open(SITDAT)
         ' Starting the picker at the current time can also fill the three boxes through

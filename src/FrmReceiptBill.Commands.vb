@@ -446,7 +446,7 @@ Partial Public Class FrmReceiptBill
     ''' <summary>
     ''' State 1 means the connection is already open, so each one is opened only when needed.
     ''' </summary>
-    Private Sub Form6_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmReceiptBill_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         If Not CN.State = 1 Then CN.Open(SITDAT)
         If Not CC.State = 1 Then CC.Open(PGCON)

@@ -15,7 +15,7 @@ Public Class FrmReceiveSearch
     ''' </summary>
     Public Where As String = ""
 
-    Private Sub Form8_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmReceiveSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CN.Open(SITDAT)
         CboCondField11.Items.Clear()
         CboCondField11.Items.Add("Receive ID")

@@ -59,7 +59,7 @@ Public Class FrmReverseReceive
     ''' <summary>
     ''' F5 in the receipt box opens the receipt search.
     ''' </summary>
-    Private Sub txtbillid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtReceive.KeyDown
+    Private Sub txtReceive_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtReceive.KeyDown
         If e.KeyCode = Keys.F5 Then
             btnf_Click(Nothing, Nothing)
         End If
@@ -69,7 +69,7 @@ Public Class FrmReverseReceive
     ''' Resolves the typed receipt and/or box value to a header, then loads the grid. If several
     ''' rows come back, the last one's values stay in the box. No match clears all three fields.
     ''' </summary>
-    Private Sub txtbillid_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtReceive.Validated
+    Private Sub txtReceive_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtReceive.Validated
         If txtReceive.Text.Trim = "" And CbmCus.Text.Trim = "" Then Exit Sub
 
         Dim SQL As String = ""
@@ -331,7 +331,7 @@ Public Class FrmReverseReceive
         End With
     End Sub
 
-    Private Sub FrmReversePaste_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmReverseReceive_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' CN is opened only if it is not already open. Every query and the save on this form run
         ' through CN.
         If CN.State <> ConnectionState.Open Then CN.Open(SITDAT)
@@ -350,7 +350,7 @@ Public Class FrmReverseReceive
     End Sub
 
 
-    Private Sub FrmReversePaste_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
+    Private Sub FrmReverseReceive_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
         ' Stretches the name label up to the left edge of the tick-all panel.
         TxCusName.Width = Panel2.Location.X - TxCusName.Location.X
     End Sub
@@ -412,7 +412,7 @@ Public Class FrmReverseReceive
         End Try
     End Sub
     ''' <summary>
-    ''' Same lookup as txtbillid_Validated, run when the box loses focus.
+    ''' Same lookup as txtReceive_Validated, run when the box loses focus.
     ''' </summary>
     Private Sub CbmCus_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CbmCus.Validated
         If txtReceive.Text.Trim = "" And CbmCus.Text.Trim = "" Then Exit Sub
@@ -476,7 +476,7 @@ Public Class FrmReverseReceive
     End Sub
 
 
-    Private Sub Ck1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Datag5.CellEndEdit
+    Private Sub Datag5_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Datag5.CellEndEdit
         With Datag5
             If CbmCus.Text.Trim = "" Or .Rows.Count < 0 Then Exit Sub
 
@@ -491,7 +491,7 @@ Public Class FrmReverseReceive
         End With
     End Sub
 
-    Private Sub Ck1_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Datag5.CellContentClick
+    Private Sub Datag5_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Datag5.CellContentClick
         With Datag5
             If CbmCus.Text.Trim = "" Or .Rows.Count < 0 Then Exit Sub
 
@@ -509,7 +509,7 @@ Public Class FrmReverseReceive
         End With
     End Sub
 
-    Private Sub Ck1_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Datag5.CellContentDoubleClick
+    Private Sub Datag5_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Datag5.CellContentDoubleClick
         With Datag5
             If CbmCus.Text.Trim = "" Or .Rows.Count < 0 Then Exit Sub
 
