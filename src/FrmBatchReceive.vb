@@ -103,8 +103,8 @@ Public Class FrmBatchReceive
     End Sub
 
     Private Sub FrmBatchReceive_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        If CN.State = 1 Then CN.Close()
-        If CC.State = 1 Then CC.Close()
+        If CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Close()
+        If CC.State = ADODB.ObjectStateEnum.adStateOpen Then CC.Close()
     End Sub
 
 

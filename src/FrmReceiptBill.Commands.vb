@@ -98,7 +98,7 @@ Partial Public Class FrmReceiptBill
 
     Sub GetDataLIST()
 
-        If Not CN.State = 1 Then CN.Open(SITDAT)
+        If Not CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Open(SITDAT)
 
         ' The box may hold either a receipt or a tax number, so both columns are searched.
         Dim SQL As String = "select * from HEAD_PASTE where BILLID ='" & txtpaste.Text.Trim.Replace("'", "''") & "' or TAXID ='" & txtpaste.Text.Trim.Replace("'", "''") & "'"
@@ -448,9 +448,9 @@ Partial Public Class FrmReceiptBill
     ''' </summary>
     Private Sub FrmReceiptBill_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        If Not CN.State = 1 Then CN.Open(SITDAT)
-        If Not CC.State = 1 Then CC.Open(PGCON)
-        If Not C0.State = 1 Then C0.Open(PGCON)
+        If Not CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Open(SITDAT)
+        If Not CC.State = ADODB.ObjectStateEnum.adStateOpen Then CC.Open(PGCON)
+        If Not C0.State = ADODB.ObjectStateEnum.adStateOpen Then C0.Open(PGCON)
         Dim SQL As String = "Select * from CONFIG_COMMENT"
         Dim dt As DataTable = New BaseODBCIO(SQL, CN).options.QueryDT
         ' With no CONFIG_COMMENT row only the comment headers are skipped.
@@ -505,9 +505,9 @@ Partial Public Class FrmReceiptBill
     End Sub
 
     Private Sub FrmReceiptBill_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        If CN.State = 1 Then CN.Close()
-        If CC.State = 1 Then CC.Close()
-        If C0.State = 1 Then C0.Close()
+        If CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Close()
+        If CC.State = ADODB.ObjectStateEnum.adStateOpen Then CC.Close()
+        If C0.State = ADODB.ObjectStateEnum.adStateOpen Then C0.Close()
     End Sub
 
     Private Sub SplitContainer1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SplitContainer1.MouseDoubleClick

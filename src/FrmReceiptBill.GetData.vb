@@ -16,9 +16,9 @@ Partial Public Class FrmReceiptBill
         Dim DT As New DataTable
         Dim DT1 As New DataTable
 
-        ' State 1 is adStateOpen. Only cc is opened here; the main query below runs on cn, which
+        ' Only cc is opened here; the main query below runs on cn, which
         ' must already be open.
-        If cc.State <> 1 Then cc.Open(PGCON)
+        If cc.State <> ADODB.ObjectStateEnum.adStateOpen Then cc.Open(PGCON)
         ' Needs a PJBILLFORMAT row for ComID with a non-null VATSUS, otherwise Rows(0) or the
         ' string conversion throws.
         CODETAX = New BaseODBCIO("select * from PJBILLFORMAT where id='" & ComID & "'", cc).options.QueryDT.Rows(0)("VATSUS")

@@ -42,7 +42,7 @@ Public Class FrmReceiveSearch
     End Sub
 
     Private Sub FrmReceiveSearch_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        If CN.State = 1 Then CN.Close()
+        If CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Close()
     End Sub
     Sub ShowCust11(ByVal receiptmode As String)
         Dim rid As Integer = 1

@@ -334,7 +334,7 @@ Public Class FrmReverseReceive
     Private Sub FrmReverseReceive_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' CN is opened only if it is not already open. Every query and the save on this form run
         ' through CN.
-        If CN.State <> ConnectionState.Open Then CN.Open(SITDAT)
+        If CN.State <> ADODB.ObjectStateEnum.adStateOpen Then CN.Open(SITDAT)
         CC.Open(PGCON)
         Dim ap As New Cls_api(Application.StartupPath & "\\FMSCONN.ini")
         CheckStatusBill()
@@ -601,7 +601,7 @@ Public Class FrmReverseReceive
     End Sub
 
     Private Sub FrmReverseReceive_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        If CN.State = ConnectionState.Open Then CN.Close()
-        If CC.State = ConnectionState.Open Then CC.Close()
+        If CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Close()
+        If CC.State = ADODB.ObjectStateEnum.adStateOpen Then CC.Close()
     End Sub
 End Class
