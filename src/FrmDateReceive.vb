@@ -155,8 +155,7 @@ Public Class FrmDateReceive
     ''' </summary>
     Private Sub btnprint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnprint.Click
         Try
-            Dim sql As String = "", dt As New DataTable, dt1 As New DataTable
-            Dim count As Integer = 0
+            Dim sql As String = "", dt As New DataTable
 
             sql = " SELECT  TEMP_HEAD_AR.ARID "
             sql = sql + "   FROM TEMP_DETAIL_AR LEFT OUTER JOIN"
@@ -165,7 +164,6 @@ Public Class FrmDateReceive
             sql = sql + "   GROUP BY TEMP_HEAD_AR.ARID"
             sql = sql + "  ORDER BY TEMP_HEAD_AR.ARID"
             dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT
-            count = dt.Rows.Count
             If CbmCus.Items.Count < 0 Then
                 Exit Sub
             End If
@@ -239,7 +237,7 @@ Public Class FrmDateReceive
     Sub SaveHistory()
         Dim sql As String = ""
         Dim dt As New DataTable
-        Dim strComa As String = "", Postcode As String = ""
+        Dim strComa As String = ""
         bool = False
         Dim dt2 As New DataTable
         Dim i As Integer
@@ -276,8 +274,7 @@ Public Class FrmDateReceive
         sql = sql + " FROM         ARRTA RIGHT OUTER JOIN"
         sql = sql + "       AROBL ON ARRTA.CODETERM = AROBL.CODETERM"
         sql = sql + " WHERE     (AROBL.IDCUST = '" & SqlText(Trim(CbmCus.Items(0).ToString)) & "')"
-        Postcode = " ORDER BY AROBL.IDCUST,ARRTA.TEXTDESC  DESC"
-        sql = sql & Postcode
+        sql = sql & " ORDER BY AROBL.IDCUST,ARRTA.TEXTDESC  DESC"
         dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT
         If dt.Rows.Count > 0 Then
             strComa = If(IsDBNull(dt.Rows(0)("TEXTDESC")), "", Trim(dt.Rows(0)("TEXTDESC")))
@@ -472,8 +469,7 @@ Public Class FrmDateReceive
 
     Private Sub btnsave1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsave1.Click
         Try
-            Dim sql As String = "", dt As New DataTable, dt1 As New DataTable, dt2 As New DataTable
-            Dim count As Integer = 0
+            Dim sql As String = "", dt As New DataTable, dt2 As New DataTable
             sql = " SELECT  TEMP_HEAD_AR.ARID "
             sql = sql + "   FROM TEMP_DETAIL_AR LEFT OUTER JOIN"
             sql = sql + "        TEMP_HEAD_AR ON TEMP_DETAIL_AR.ARID = TEMP_HEAD_AR.ARID"
@@ -481,7 +477,6 @@ Public Class FrmDateReceive
             sql = sql + "   GROUP BY TEMP_HEAD_AR.ARID"
             sql = sql + "  ORDER BY TEMP_HEAD_AR.ARID"
             dt2 = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT
-            count = dt2.Rows.Count
 
             If txtbillid.Text.Trim = "*** NEW ***" Then
                 SetFocusControls(txtbillid, ToolTipIcon.Warning, "ไม่มีเลขใบวางบิลไม่สามารถออก Cheque ได้", "", "")

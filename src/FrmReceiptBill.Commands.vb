@@ -218,7 +218,6 @@ Partial Public Class FrmReceiptBill
                         MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
 
 
-                    Dim dgv As BaseGridview = datag5
                     ' Details go first: the header updates below test which numbers still appear
                     ' in DETAIL_PASTE.
                     Dim SQL As String = " delete from DETAIL_PASTE  "
@@ -239,7 +238,6 @@ Partial Public Class FrmReceiptBill
                     SQL = SQL & " update HEAD_PASTE set BILLID ='' where ID in( select id from HEAD_PASTE where BILLID not in (select BILLID from DETAIL_PASTE ));" & System.Environment.NewLine
                     SQL = SQL & " update HEAD_PASTE set TAXID ='' where ID in( select id from HEAD_PASTE where TAXID not in (select TAXID from DETAIL_PASTE ));" & System.Environment.NewLine
                     CN.Execute(SQL)
-                    dgv = Nothing
                     txtpaste.Text = "*** NEW ***"
                     datag5.Rows.Clear()
                     chk5.Checked = False

@@ -14,7 +14,6 @@ Partial Public Class FrmReceiptBill
 
 
         Dim DT As New DataTable
-        Dim DT1 As New DataTable
 
         ' Only cc is opened here; the main query below runs on cn, which
         ' must already be open.

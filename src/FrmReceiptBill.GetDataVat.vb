@@ -17,10 +17,6 @@ Partial Public Class FrmReceiptBill
     End Function
     Public Sub getdataVat(ByVal Value As String)
         Dim AC_MASTER As DataTable
-        Dim dbGroupNo As DataTable
-        Dim Y As Integer = 0
-        AC_MASTER = New DataTable
-        dbGroupNo = New DataTable
         Dim str As String
         ' Rows(0) throws when PJBILLFORMAT has no row for ComID.
         Dim aServiceVAT As String = CStr(New BaseClass.BaseODBCIO("select * from PJBILLFORMAT where id='" & Replace(CStr(ComID), "'", "''") & "'", C0).options.QueryDT.Rows(0).Item("VATSUS"))

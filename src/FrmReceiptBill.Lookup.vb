@@ -33,10 +33,8 @@ Partial Public Class FrmReceiptBill
     End Sub
 
     Function receiptbill() As String ' ผลลัพท์คือ RC-00001
-        Dim cnn As New Cls_conn
         Dim cBill_prefix As String = ""
         Dim cBill_Number As String = ""
-        Dim cBill As String = ""
         Dim strSql = "select PASTE_PREFIX, PASTE_LEN, PASTE_NEXT, RECEIPTID1_PREFIX, RECEIPTID1_LEN, RECEIPTID1_NEXT, RECEIPTID2_PREFIX, RECEIPTID2_LEN, RECEIPTID2_NEXT from PJBILLFORMAT where ID ='" & ComID & "' "
         Dim dt = (New BaseClass.BaseODBCIO(strSql, C0)).options.QueryDT
         ' With no PJBILLFORMAT row for ComID, the fixed default RC-00001 is proposed.
@@ -51,15 +49,12 @@ Partial Public Class FrmReceiptBill
         End If
         ' Both parts are trimmed before joining, so padding stored in either column never ends up
         ' inside the number.
-        cBill = cBill_prefix.Trim & cBill_Number.Trim
-        Return cBill
+        Return cBill_prefix.Trim & cBill_Number.Trim
     End Function
 
     Function receiptbillVat() As String ' ผลลัพท์คือ RC-00001
-        Dim cnn As New Cls_conn
         Dim cBill_prefix As String = ""
         Dim cBill_Number As String = ""
-        Dim cBill As String = ""
         Dim strSql = "select PASTE_PREFIX, PASTE_LEN, PASTE_NEXT, RECEIPTID1_PREFIX, RECEIPTID1_LEN, RECEIPTID1_NEXT, RECEIPTID2_PREFIX, RECEIPTID2_LEN, RECEIPTID2_NEXT from PJBILLFORMAT where ID ='" & ComID & "' "
         Dim dt = (New BaseClass.BaseODBCIO(strSql, C0)).options.QueryDT
         If dt.Rows.Count = 0 Then
@@ -71,8 +66,7 @@ Partial Public Class FrmReceiptBill
             cBill_prefix = dt.Rows(0)("RECEIPTID2_PREFIX")
             cBill_Number = SetFormat(dt.Rows(0)("RECEIPTID2_NEXT"), dt.Rows(0)("RECEIPTID2_LEN"))
         End If
-        cBill = cBill_prefix.Trim & cBill_Number.Trim
-        Return cBill
+        Return cBill_prefix.Trim & cBill_Number.Trim
     End Function
 
     Private Sub BtNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtNew.Click
@@ -186,13 +180,6 @@ Partial Public Class FrmReceiptBill
             End If
             tmpPaste = txtbill.Text
         Else
-            Dim ttype, xbill, xpaste, xtbill, xtpaste, ststus, xcusname As String
-            xpaste = book
-            xtbill = booktax
-            xbill = billno
-            xtpaste = custid
-            xcusname = custname
-            ststus = BillStatus
             custname = ""
             book = ""
             booktax = ""
@@ -298,12 +285,6 @@ Partial Public Class FrmReceiptBill
                 getdata("")
             End If
         Else
-            Dim ttype, xbill, xpaste, xtbill, xtpaste, ststus, xcusname As String
-            xpaste = book
-            xbill = billno
-            xtbill = booktax
-            ststus = BillStatus
-            xcusname = custname
             custid = ""
             custname = ""
             book = ""
@@ -372,12 +353,6 @@ Partial Public Class FrmReceiptBill
                 getdata("")
             End If
         Else
-            Dim ttype, xbill, xpaste, xtbill, xtpaste, ststus, xcusname As String
-            xpaste = book
-            xbill = billno
-            xtbill = booktax
-            ststus = BillStatus
-            xcusname = custname
             custid = ""
             custname = ""
             book = ""

@@ -336,7 +336,6 @@ Public Class FrmReverseReceive
         ' through CN.
         If CN.State <> ADODB.ObjectStateEnum.adStateOpen Then CN.Open(SITDAT)
         CC.Open(PGCON)
-        Dim ap As New Cls_api(Application.StartupPath & "\\FMSCONN.ini")
         CheckStatusBill()
         If ReceiptCustomer = False Then
             Label4.Text = "ใบวางบิล"
