@@ -64,8 +64,8 @@ Public Class FrmBatchReceive
 
 
             ExecuteWithParams(CN, str, args.ToArray())
-            Dim coldn As Integer = GV_show.FirstDisplayedScrollingRowIndex
-            Dim rown As Integer = GV_show.CurrentCell.RowIndex
+            Dim firstShownRow As Integer = GV_show.FirstDisplayedScrollingRowIndex
+            Dim currentRow As Integer = GV_show.CurrentCell.RowIndex
 
             If CheckBill(txtpaste.Text.Trim) = True Then
                 GetData(book, IIf(billno.Trim = "", booktax, billno))
@@ -75,9 +75,9 @@ Public Class FrmBatchReceive
             ' The scroll position and row are restored only while posted rows are shown. When they
             ' are hidden, the posted row drops out and the saved indexes would point at other
             ' rows.
-            If GV_show.Rows.Count >= coldn And Ch_post.Checked = True Then
-                GV_show.FirstDisplayedScrollingRowIndex = coldn
-                GV_show.CurrentCell = GV_show.Rows(rown).Cells(1)
+            If GV_show.Rows.Count >= firstShownRow And Ch_post.Checked = True Then
+                GV_show.FirstDisplayedScrollingRowIndex = firstShownRow
+                GV_show.CurrentCell = GV_show.Rows(currentRow).Cells(1)
 
 
             End If

@@ -8,7 +8,7 @@ Public Class FrmDateReceive
     Dim c As New Cls_conn
     Dim wr As New Cls_file
     Dim r As New Cls_report
-    Dim bool As Boolean = False
+    Dim saved As Boolean = False
     Dim CN As New ADODB.Connection
     Private Sub FrmDateReceive_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Every query on this form goes through CN, so it is opened before any handler can run.
@@ -176,27 +176,27 @@ Public Class FrmDateReceive
                 ' "(none)" as the default. CInt on a non-numeric LEN throws, and the catch logs
                 ' it, leaving "*** NEW ***" in the box.
                 Dim api As Cls_api = New Cls_api(Application.StartupPath + "\\FMSCONN.ini")
-                Dim id As String = api.GetString("FORMATPASTEID", "PREFIX", "(none)")
-                Dim idl As String = api.GetString("FORMATPASTEID", "LEN", "(none)")
-                Dim idlen As String = ""
+                Dim prefix As String = api.GetString("FORMATPASTEID", "PREFIX", "(none)")
+                Dim digits As String = api.GetString("FORMATPASTEID", "LEN", "(none)")
+                Dim zeroMask As String = ""
                 Dim idnum As Long = 0
-                If idl <> "" Or idl <> "(none)" Then
-                    For i As Integer = 0 To CInt(idl) - 1
-                        idlen = idlen + "0"
+                If digits <> "" Or digits <> "(none)" Then
+                    For i As Integer = 0 To CInt(digits) - 1
+                        zeroMask = zeroMask + "0"
                     Next
-                    sql = "select MAX(ARID) as ARID from TEMP_HEAD_AR where ARID LIKE '" & SqlText(Trim(id)) & "%'"
+                    sql = "select MAX(ARID) as ARID from TEMP_HEAD_AR where ARID LIKE '" & SqlText(Trim(prefix)) & "%'"
                     dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT
                     If IsDBNull(dt.Rows(0)(0)) Then
                         idnum = 1
                     Else
                         If dt.Rows.Count > 0 Then
-                            idnum = Mid(CStr(dt.Rows(0)("ARID")), (Len(Trim(id)) + 1))
+                            idnum = Mid(CStr(dt.Rows(0)("ARID")), (Len(Trim(prefix)) + 1))
                             idnum += 1
                         End If
                     End If
                     ' The zero mask pads the number to LEN digits: LEN 5 and number 43 give
                     ' "00043" after the prefix.
-                    txtbillid.Text = Trim(id) + Format(idnum, idlen)
+                    txtbillid.Text = Trim(prefix) + Format(idnum, zeroMask)
 
                 End If
             End If
@@ -204,14 +204,14 @@ Public Class FrmDateReceive
             sql = sql + " where ARID = '" + SqlText(Trim(txtbillid.Text)) & "'"
             dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT
             If dt.Rows.Count = 0 Then
-                ' SaveHistory sets bool itself. It stays False when SaveHistory returns early, so
+                ' SaveHistory sets saved itself. It stays False when SaveHistory returns early, so
                 ' the warning shows instead of the preview.
-                bool = False
+                saved = False
                 SaveHistory()
             Else
-                bool = True
+                saved = True
             End If
-            If bool Then
+            If saved Then
                 TMPFILE = "statement.rpt"
                 book = txtbillid.Text
                 date1 = Format(dte1.Value, "yyyyMMdd")
@@ -237,8 +237,8 @@ Public Class FrmDateReceive
     Sub SaveHistory()
         Dim sql As String = ""
         Dim dt As New DataTable
-        Dim strComa As String = ""
-        bool = False
+        Dim term As String = ""
+        saved = False
         Dim dt2 As New DataTable
         Dim i As Integer
         Dim s1, s2, s3, s4, s5, s7, s8, s10, s11 As String
@@ -251,12 +251,12 @@ Public Class FrmDateReceive
         dt2 = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT
         For i = 0 To dt2.Rows.Count - 1
             If dt2.Rows(i)(7).Value = "True" Then
-                bool = True
+                saved = True
                 Exit For
             End If
         Next
-        ' Nothing is deleted or inserted unless the loop above set bool.
-        If Not bool Or CbmCus.Items.Count < 0 Then
+        ' Nothing is deleted or inserted unless the loop above set saved.
+        If Not saved Or CbmCus.Items.Count < 0 Then
             Exit Sub
         End If
         ' The head and detail rows for this id are deleted before the inserts, so running again
@@ -277,9 +277,9 @@ Public Class FrmDateReceive
         sql = sql & " ORDER BY AROBL.IDCUST,ARRTA.TEXTDESC  DESC"
         dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT
         If dt.Rows.Count > 0 Then
-            strComa = If(IsDBNull(dt.Rows(0)("TEXTDESC")), "", Trim(dt.Rows(0)("TEXTDESC")))
+            term = If(IsDBNull(dt.Rows(0)("TEXTDESC")), "", Trim(dt.Rows(0)("TEXTDESC")))
         Else
-            strComa = ""
+            term = ""
         End If
       
         ' With more than one customer, and the first one found in ARCUS, the address comes from
@@ -322,12 +322,12 @@ Public Class FrmDateReceive
         sql = " insert into TEMP_HEAD_AR (ARID,DATEOPEN,GROUPNAME,TERM,ADDNAME,ADDDETAIL,COMMENT)"
         ' COMMENT starts empty; btnsave1 fills it later, together with DATECHQ, through an update.
         sql = sql + "values('" & SqlText(Trim(txtbillid.Text)) & "','" & Format(dte1.Value, "yyyyMMdd") & _
-                "','" & SqlText(Trim(dt.Rows(0)(13).Value)) & "','" & SqlText(Trim(strComa)) & "','" & SqlText(Trim(s1)) & "','" & SqlText(Trim(s9)) & "','" + "')"
+                "','" & SqlText(Trim(dt.Rows(0)(13).Value)) & "','" & SqlText(Trim(term)) & "','" & SqlText(Trim(s1)) & "','" & SqlText(Trim(s9)) & "','" + "')"
         CN.Execute(sql)
         sql = ""
         For i = 0 To dt2.Rows.Count - 1
             If dt2.Rows(i)(7).Value = "True" Then
-                bool = True
+                saved = True
                 ' Reorders dd/MM/yyyy text to yyyyMMdd by taking characters 7-10, then 4-5, then
                 ' 1-2.
                 s2 = Mid(CStr(dt2.Rows(i)(3).Value), 7, 4) + Mid(CStr(dt2.Rows(i)(3).Value), 4, 2) + Mid(CStr(dt2.Rows(i)(3).Value), 1, 2)
@@ -494,23 +494,23 @@ Public Class FrmDateReceive
             End If
             If Trim(txtbillid.Text) = "*** NEW ***" Then
                 Dim api As Cls_api = New Cls_api(Application.StartupPath + "\\FMSCONN.ini")
-                Dim id As String = api.GetString("FORMATPASTEID", "PREFIX", "(none)")
-                Dim idl As String = api.GetString("FORMATPASTEID", "LEN", "(none)")
-                Dim idlen As String = ""
+                Dim prefix As String = api.GetString("FORMATPASTEID", "PREFIX", "(none)")
+                Dim digits As String = api.GetString("FORMATPASTEID", "LEN", "(none)")
+                Dim zeroMask As String = ""
                 Dim idnum As Long = 0
-                If idl <> "" Or idl <> "(none)" Then
+                If digits <> "" Or digits <> "(none)" Then
                      
-                    For i As Integer = 0 To CInt(idl) - 1
-                        idlen = idlen + "0"
+                    For i As Integer = 0 To CInt(digits) - 1
+                        zeroMask = zeroMask + "0"
                     Next
 
                     ' The width is LEN plus the prefix length. VB adds the text LEN to the number,
                     ' so LEN "5" with a 2-character prefix gives 7. MAX on ARID compares text, so
                     ' without this filter an id of another width with the same prefix could win;
                     ' "AR9" sorts above "AR10".
-                    Dim Len_ As Integer = idl + Len(id)
-                    sql = "select MAX(ARID) as ARID from TEMP_HEAD_AR where ARID LIKE '" & SqlText(Trim(id)) & "%'"
-                    sql = sql + " and len(ARID) =" & Len_
+                    Dim width As Integer = digits + Len(prefix)
+                    sql = "select MAX(ARID) as ARID from TEMP_HEAD_AR where ARID LIKE '" & SqlText(Trim(prefix)) & "%'"
+                    sql = sql + " and len(ARID) =" & width
                     dt = New BaseClass.BaseODBCIO(sql, CN).options.QueryDT
                     ' MAX over no matching rows still returns one row holding NULL, so the first
                     ' note for a prefix gets number 1.
@@ -521,11 +521,11 @@ Public Class FrmDateReceive
                             ' The number is the text after the prefix. With prefix "AR", "AR00042"
                             ' gives 42, which becomes 43 and is formatted with the zero mask as
                             ' "AR00043".
-                            idnum = Mid(CStr(dt.Rows(0)("ARID")), (Len(Trim(id)) + 1))
+                            idnum = Mid(CStr(dt.Rows(0)("ARID")), (Len(Trim(prefix)) + 1))
                             idnum += 1
                         End If
                     End If
-                    txtbillid.Text = Trim(id) + Format(idnum, idlen)
+                    txtbillid.Text = Trim(prefix) + Format(idnum, zeroMask)
 
                 End If
             End If
@@ -604,11 +604,11 @@ Public Class FrmDateReceive
     End Sub
 
     Private Sub DTDRC_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles DTDRC_Y.KeyPress, DTDRC_M.KeyPress, DTDRC_D.KeyPress
-        Dim numb As String = "0123456789"
+        Dim allowed As String = "0123456789"
         ' Backspace (code 8) passes and other non-digits are swallowed. Delete raises no KeyPress,
         ' so it still works.
         If Asc(e.KeyChar) = Keys.Back Then Exit Sub
-        If InStr(numb, e.KeyChar.ToString()) = 0 Then e.Handled = True
+        If InStr(allowed, e.KeyChar.ToString()) = 0 Then e.Handled = True
     End Sub
 
     Private Sub txtbillid_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtbillid.Validated

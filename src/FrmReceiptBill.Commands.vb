@@ -18,17 +18,17 @@ Partial Public Class FrmReceiptBill
             End If
 
             ' A bill with status 1 is already saved and is printed as it stands; any other status
-            ' is saved first, and printing depends on that save setting bool.
+            ' is saved first, and printing depends on that save setting saved to True.
             If BillStatus = 1 Then
-                bool = True
+                saved = True
             ElseIf Not BillStatus = 1 Then
                 SaveReceipt()
 
             End If
 
-            If bool = True Then
+            If saved = True Then
 
-                If Printsplit = False And bool = True Then
+                If Printsplit = False And saved = True Then
                     Group_Header.Visible = False
                 End If
 
@@ -103,9 +103,9 @@ Partial Public Class FrmReceiptBill
         ' The box may hold either a receipt or a tax number, so both columns are searched.
         Dim SQL As String = "select * from HEAD_PASTE where BILLID ='" & txtpaste.Text.Trim.Replace("'", "''") & "' or TAXID ='" & txtpaste.Text.Trim.Replace("'", "''") & "'"
         Dim dt As DataTable = New BaseODBCIO(SQL, CN).options.QueryDT
-        Dim dtiFOmat As New System.Globalization.DateTimeFormatInfo
-        dtiFOmat.ShortDatePattern = "yyyyMMdd"
-        ci.DateTimeFormat = dtiFOmat
+        Dim dateFormat As New System.Globalization.DateTimeFormatInfo
+        dateFormat.ShortDatePattern = "yyyyMMdd"
+        ci.DateTimeFormat = dateFormat
         ' With no matching header, or a date that does not parse, the picker keeps its current
         ' value.
         Try
@@ -303,8 +303,8 @@ Partial Public Class FrmReceiptBill
 
         Dim chk As Boolean = False
         Dim SQL As String
-        Dim arto As Boolean = False
-        Dim arvat As Boolean = False
+        Dim newReceiptNo As Boolean = False
+        Dim newTaxNo As Boolean = False
         With datag5
             For i As Integer = 0 To .Rows.Count - 1
                 ' One ticked row in column 8 is enough to count as a selection.
@@ -318,7 +318,7 @@ Partial Public Class FrmReceiptBill
             ' An empty grid passes this check, and with Printsplit on no ticked row is required at
             ' all.
             If datag5.RowCount > 0 And chk = False Then
-                bool = False
+                saved = False
                 MessageBox.Show("คุณยังไม่ได้เลือกรายการที่จะทำค่ะ", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -334,13 +334,13 @@ Partial Public Class FrmReceiptBill
                 SQL = "select BILLID as BID from HEAD_PASTE where (BILLID='" & receiptbill() & "') or (TAXID='" & receiptbill() & "')"
                 dt = New BaseODBCIO(SQL, CN).options.QueryDT
                 If dt.Rows.Count > 0 Then
-                    bool = False
+                    saved = False
                     MessageBox.Show("ไม่สามารถทำรายการได้เนื่องจาก," & Environment.NewLine & _
                                     "เลขที่ใบเสร็จรับเงิน " & dt.Rows(0)(0).ToString.Trim & "  ซ้ำ", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
                     txtpaste.Text = receiptbill()
-                    arto = True
+                    newReceiptNo = True
                 End If
             End If
 
@@ -348,13 +348,13 @@ Partial Public Class FrmReceiptBill
                 SQL = "select TAXID as BID from HEAD_PASTE where (BILLID='" & receiptbillVat() & "') or (TAXID='" & receiptbillVat() & "')"
                 dt = New BaseODBCIO(SQL, CN).options.QueryDT
                 If dt.Rows.Count > 0 Then
-                    bool = False
+                    saved = False
                     MessageBox.Show("ไม่สามารถทำรายการได้เนื่องจาก," & Environment.NewLine & _
                                     "เลขที่ใบเสร็จรับเงิน " & dt.Rows(0)(0).ToString.Trim & "  ซ้ำ", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
                     txtpaste.Text = receiptbillVat()
-                    arvat = True
+                    newTaxNo = True
                 End If
             End If
 
@@ -365,11 +365,11 @@ Partial Public Class FrmReceiptBill
             txtpaste.Text = "*** NEW ***"
         End If
 
-        ' bool is reset to False here, and every early exit above also leaves it False, so callers
+        ' saved is reset to False here, and every early exit above also leaves it False, so callers
         ' print only if it ends True after SaveHistory1.
-        bool = False
+        saved = False
 
-        SaveHistory1(arto, arvat)
+        SaveHistory1(newReceiptNo, newTaxNo)
 
     End Sub
 
@@ -387,9 +387,9 @@ Partial Public Class FrmReceiptBill
 
             SaveReceipt()
 
-            If bool = True Then
+            If saved = True Then
 
-                If Printsplit = False And bool = True Then
+                If Printsplit = False And saved = True Then
                     Group_Header.Visible = False
                 End If
 

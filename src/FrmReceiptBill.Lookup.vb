@@ -102,9 +102,9 @@ Partial Public Class FrmReceiptBill
         ' A RowIndex of -1 is the header row.
         If e.RowIndex = -1 Then Exit Sub
         If e.ColumnIndex = 7 Then
-            Dim updateRow2, cole As Integer
-            updateRow2 = e.RowIndex
-            cole = e.ColumnIndex
+            Dim rowIndex, columnIndex As Integer
+            rowIndex = e.RowIndex
+            columnIndex = e.ColumnIndex
 
             ' Lines are removed only when column 7 reads "Yes" and BillStatus is 0.
             If datag5.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = "Yes" And BillStatus = 0 Then
@@ -125,9 +125,9 @@ Partial Public Class FrmReceiptBill
                 ' Reloading drops the deleted line, so the same index now points at the line that
                 ' followed it. The count check stops an out-of-range selection when the last line
                 ' was the one removed.
-                If datag5.Rows.Count > updateRow2 Then
-                    datag5.CurrentCell = datag5.Rows(updateRow2).Cells(cole)
-                    datag5.Rows(updateRow2).Selected = True
+                If datag5.Rows.Count > rowIndex Then
+                    datag5.CurrentCell = datag5.Rows(rowIndex).Cells(columnIndex)
+                    datag5.Rows(rowIndex).Selected = True
                 End If
             End If
         End If
@@ -138,9 +138,9 @@ Partial Public Class FrmReceiptBill
     Private Sub datag55_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         If e.RowIndex = -1 Then Exit Sub
         If e.ColumnIndex = 7 Then
-            Dim updateRow2, cole As Integer
-            updateRow2 = e.RowIndex
-            cole = e.ColumnIndex
+            Dim rowIndex, columnIndex As Integer
+            rowIndex = e.RowIndex
+            columnIndex = e.ColumnIndex
 
         End If
     End Sub

@@ -12,13 +12,13 @@ Partial Public Class FrmReceiptBill
     Sub SaveHistory1(ByVal ValueRV As Boolean, ByVal ValueIC As Boolean)
         Dim s As String
         Dim i As Integer
-        Dim bys As Boolean
-        bys = False
-        Dim s1 As String
-        Dim s2 As String
-        Dim s3 As String
-        Dim s4 As String
-        Dim s5 As String
+        Dim ticked As Boolean
+        ticked = False
+        Dim invDate As String
+        Dim addDetail As String
+        Dim addName As String
+        Dim groupName As String
+        Dim dueDate As String
         Dim ORG As String
         ' Takes the first CSCOM row, so it throws if CSCOM is empty. The value is stored in the
         ' header's TERM column.
@@ -26,12 +26,12 @@ Partial Public Class FrmReceiptBill
         Dim DTSS As DataTable
         For i = 0 To datag5.Rows.Count - 1
             If datag5.Rows(i).Cells(8).Value = True Then
-                bys = True : Exit For
+                ticked = True : Exit For
             End If
         Next
         ' Returns before anything is deleted when no row is ticked, so existing records for this
         ' number are kept.
-        If bys = False Then Exit Sub
+        If ticked = False Then Exit Sub
         s = "SELECT isnull(max(ID),0)as ID FROM HEAD_PASTE"
         DTSS = New BaseODBCIO(s, CN).options.QueryDT
         ' New ID is the highest existing ID plus one, for example 41 becomes 42. On an empty table
@@ -61,13 +61,13 @@ Partial Public Class FrmReceiptBill
 
         End If
         DT1 = New BaseODBCIO(s, CN).options.QueryDT
-        s3 = ""
-        s2 = ""
-        s4 = ""
+        addName = ""
+        addDetail = ""
+        groupName = ""
         If DT1.Rows.Count > 0 Then
-            s3 = Trim(DT1.Rows(0).Item("ADDNAME"))
-            s2 = Trim(DT1.Rows(0).Item("ADDDETAIL"))
-            s4 = Trim(DT1.Rows(0).Item("GroupName"))
+            addName = Trim(DT1.Rows(0).Item("ADDNAME"))
+            addDetail = Trim(DT1.Rows(0).Item("ADDDETAIL"))
+            groupName = Trim(DT1.Rows(0).Item("GroupName"))
         End If
         s = ""
         s = " insert into HEAD_PASTE (BILLID,ARID,DATEOPEN,GROUPNAME,ADDNAME,ADDDETAIL,TAXID,ID,TTYPE,TERM,VPOST,COMMENT,COMMENT2,COMMENT3,COMMENT4,COMMENT5)"
@@ -76,17 +76,17 @@ Partial Public Class FrmReceiptBill
         ' cells 17 to 21 of the first grid row, ticked or not.
         If BillType = "RECEIPT" Then
             s &= "values('" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & Trim(txtbill.Text).Replace("'", "''") & "','"
-            s &= Format(dtepaste.Value, "yyyyMMdd") & "','" & s4.Replace("'", "''") & "','" & s3.Replace("'", "''") & "','" & s2.Replace("'", "''") & "','','" & ReceiptIndex & "','" & IIf(ReceiptCustomer, "1", "0") & "','" & ORG.Replace("'", "''") & "','0','" & Trim(datag5.Rows(0).Cells(17).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(18).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(19).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(20).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(21).Value).Replace("'", "''") & "')"
+            s &= Format(dtepaste.Value, "yyyyMMdd") & "','" & groupName.Replace("'", "''") & "','" & addName.Replace("'", "''") & "','" & addDetail.Replace("'", "''") & "','','" & ReceiptIndex & "','" & IIf(ReceiptCustomer, "1", "0") & "','" & ORG.Replace("'", "''") & "','0','" & Trim(datag5.Rows(0).Cells(17).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(18).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(19).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(20).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(21).Value).Replace("'", "''") & "')"
         ElseIf BillType = "TAX" Then
             s &= "values('','" & Trim(txtbill.Text).Replace("'", "''") & "','"
-            s &= Format(dtepaste.Value, "yyyyMMdd") & "','" & s4.Replace("'", "''") & "','" & s3.Replace("'", "''") & "','" & s2.Replace("'", "''") & "','" & txtpaste.Text.Replace("*** NEW ***", "").Replace("'", "''") & "','" & ReceiptIndex & "','" & IIf(ReceiptCustomer, "1", "0") & "','" & ORG.Replace("'", "''") & "','0','" & Trim(datag5.Rows(0).Cells(17).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(18).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(19).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(20).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(21).Value).Replace("'", "''") & "')"
+            s &= Format(dtepaste.Value, "yyyyMMdd") & "','" & groupName.Replace("'", "''") & "','" & addName.Replace("'", "''") & "','" & addDetail.Replace("'", "''") & "','" & txtpaste.Text.Replace("*** NEW ***", "").Replace("'", "''") & "','" & ReceiptIndex & "','" & IIf(ReceiptCustomer, "1", "0") & "','" & ORG.Replace("'", "''") & "','0','" & Trim(datag5.Rows(0).Cells(17).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(18).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(19).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(20).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(21).Value).Replace("'", "''") & "')"
         ElseIf Ra_Receipt.Checked Then
 
             s &= "values('" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & Trim(txtbill.Text).Replace("'", "''") & "','"
-            s &= Format(dtepaste.Value, "yyyyMMdd") & "','" & s4.Replace("'", "''") & "','" & s3.Replace("'", "''") & "','" & s2.Replace("'", "''") & "','','" & ReceiptIndex & "','" & IIf(ReceiptCustomer, "1", "0") & "','" & ORG.Replace("'", "''") & "','0','" & Trim(datag5.Rows(0).Cells(17).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(18).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(19).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(20).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(21).Value).Replace("'", "''") & "')"
+            s &= Format(dtepaste.Value, "yyyyMMdd") & "','" & groupName.Replace("'", "''") & "','" & addName.Replace("'", "''") & "','" & addDetail.Replace("'", "''") & "','','" & ReceiptIndex & "','" & IIf(ReceiptCustomer, "1", "0") & "','" & ORG.Replace("'", "''") & "','0','" & Trim(datag5.Rows(0).Cells(17).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(18).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(19).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(20).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(21).Value).Replace("'", "''") & "')"
         ElseIf Ra_Tax.Checked Then
             s &= "values('','" & Trim(txtbill.Text).Replace("'", "''") & "','"
-            s &= Format(dtepaste.Value, "yyyyMMdd") & "','" & s4.Replace("'", "''") & "','" & s3.Replace("'", "''") & "','" & s2.Replace("'", "''") & "','" & txtpaste.Text.Replace("*** NEW ***", "").Replace("'", "''") & "','" & ReceiptIndex & "','" & IIf(ReceiptCustomer, "1", "0") & "','" & ORG.Replace("'", "''") & "','0','" & Trim(datag5.Rows(0).Cells(17).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(18).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(19).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(20).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(21).Value).Replace("'", "''") & "')"
+            s &= Format(dtepaste.Value, "yyyyMMdd") & "','" & groupName.Replace("'", "''") & "','" & addName.Replace("'", "''") & "','" & addDetail.Replace("'", "''") & "','" & txtpaste.Text.Replace("*** NEW ***", "").Replace("'", "''") & "','" & ReceiptIndex & "','" & IIf(ReceiptCustomer, "1", "0") & "','" & ORG.Replace("'", "''") & "','0','" & Trim(datag5.Rows(0).Cells(17).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(18).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(19).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(20).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(0).Cells(21).Value).Replace("'", "''") & "')"
         End If
         CN.Execute(s)
         Dim DT As DataTable
@@ -96,7 +96,7 @@ Partial Public Class FrmReceiptBill
 
                 ' Only ticked rows are saved, and each needs a numeric amount in cell 5.
                 If datag5.Rows(i).Cells(8).Value = True Then
-                    bys = True
+                    ticked = True
                     If IsNumeric(datag5.Rows(i).Cells(5).Value) Then
                         s = ""
                         If ReceiptCustomer = True Then
@@ -112,30 +112,30 @@ Partial Public Class FrmReceiptBill
                         ' Turns grid text laid out as dd/MM/yyyy into yyyyMMdd by character
                         ' position. For example "AB/CD/EFGH" becomes "EFGHCDAB". Any other layout
                         ' gives a wrong date string.
-                        s1 = Mid(datag5.Rows(i).Cells(3).Value, 7, 4) & Mid(datag5.Rows(i).Cells(3).Value, 4, 2) & Mid(datag5.Rows(i).Cells(3).Value, 1, 2)
-                        s5 = Mid(datag5.Rows(i).Cells(4).Value, 7, 4) & Mid(datag5.Rows(i).Cells(4).Value, 4, 2) & Mid(datag5.Rows(i).Cells(4).Value, 1, 2)
+                        invDate = Mid(datag5.Rows(i).Cells(3).Value, 7, 4) & Mid(datag5.Rows(i).Cells(3).Value, 4, 2) & Mid(datag5.Rows(i).Cells(3).Value, 1, 2)
+                        dueDate = Mid(datag5.Rows(i).Cells(4).Value, 7, 4) & Mid(datag5.Rows(i).Cells(4).Value, 4, 2) & Mid(datag5.Rows(i).Cells(4).Value, 1, 2)
                         s = " insert into DETAIL_PASTE(BILLID,INVID,POID,DATEINV,DUEDATE,DESC1,VAT,AMOUNTVAT,AMOUNT,AMOUNTDUE,AMOUNT1,TYPE,CUSTID,CUSNAME,TAXID,ID)"
                         ' Printsplit takes priority and saves the row in receipt form, with the
                         ' number in BILLID.
                         If Printsplit Then
 
-                            s &= "values('" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
+                            s &= "values('" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(invDate).Replace("'", "''") & "','" & Trim(dueDate).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
                             ' AMOUNT and AMOUNTDUE both get cell 5, and TYPE is always 1.
                             s &= " ," & CDbl(datag5.Rows(i).Cells(10).Value) & "," & CDbl(datag5.Rows(i).Cells(11).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(6).Value) & ",1,'" & Replace(CStr(datag5.Rows(i).Cells(0).Value), "'", "''") & "','" & Replace(CStr(datag5.Rows(i).Cells(15).Value), "'", "''") & "','','" & ReceiptIndex & "')"
 
                         ElseIf BillType = "RECEIPT" Then
 
-                            s &= "values('" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
+                            s &= "values('" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(invDate).Replace("'", "''") & "','" & Trim(dueDate).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
                             s &= " ," & CDbl(datag5.Rows(i).Cells(10).Value) & "," & CDbl(datag5.Rows(i).Cells(11).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(6).Value) & ",1,'" & Replace(CStr(datag5.Rows(i).Cells(0).Value), "'", "''") & "','" & Replace(CStr(datag5.Rows(i).Cells(15).Value), "'", "''") & "','','" & ReceiptIndex & "')"
                         ElseIf BillType = "TAX" Then
 
-                            s &= "values('','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
+                            s &= "values('','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(invDate).Replace("'", "''") & "','" & Trim(dueDate).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
                             s &= " ," & CDbl(datag5.Rows(i).Cells(10).Value) & "," & CDbl(datag5.Rows(i).Cells(11).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(6).Value) & ",1,'" & Replace(CStr(datag5.Rows(i).Cells(0).Value), "'", "''") & "','" & Replace(CStr(datag5.Rows(i).Cells(15).Value), "'", "''") & "','" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & ReceiptIndex & "')"
                         ElseIf Ra_Receipt.Checked Then
-                            s &= "values('" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
+                            s &= "values('" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(invDate).Replace("'", "''") & "','" & Trim(dueDate).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
                             s &= " ," & CDbl(datag5.Rows(i).Cells(10).Value) & "," & CDbl(datag5.Rows(i).Cells(11).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(6).Value) & ",1,'" & Replace(CStr(datag5.Rows(i).Cells(0).Value), "'", "''") & "','" & Replace(CStr(datag5.Rows(i).Cells(15).Value), "'", "''") & "','','" & ReceiptIndex & "')"
                         ElseIf Ra_Tax.Checked Then
-                            s &= "values('','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(s1).Replace("'", "''") & "','" & Trim(s5).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
+                            s &= "values('','" & Trim(datag5.Rows(i).Cells(1).Value).Replace("'", "''") & "','" & Trim(datag5.Rows(i).Cells(2).Value).Replace("'", "''") & "','" & Trim(invDate).Replace("'", "''") & "','" & Trim(dueDate).Replace("'", "''") & "','" & datag5.Rows(i).Cells(12).Value.ToString.Replace("'", "''") & "'"
                             s &= " ," & CDbl(datag5.Rows(i).Cells(10).Value) & "," & CDbl(datag5.Rows(i).Cells(11).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(5).Value) & "," & CDbl(datag5.Rows(i).Cells(6).Value) & ",1,'" & Replace(CStr(datag5.Rows(i).Cells(0).Value), "'", "''") & "','" & Replace(CStr(datag5.Rows(i).Cells(15).Value), "'", "''") & "','" & Trim(txtpaste.Text.Replace("*** NEW ***", "")).Replace("'", "''") & "','" & ReceiptIndex & "')"
 
                         End If
@@ -166,7 +166,7 @@ Partial Public Class FrmReceiptBill
             s = "Update PJBILLFORMAT SET RECEIPTID2_NEXT=RECEIPTID2_NEXT+1 where ID='" & Module1.ComID & "'"
             C0.Execute(s)
         End If
-        bool = bys
+        saved = ticked
     End Sub
 
 End Class

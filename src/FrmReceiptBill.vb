@@ -68,7 +68,7 @@ Partial Public Class FrmReceiptBill
     Private c As New Cls_conn
     Private wr As New Cls_file
     Private r As New Cls_report
-    Dim bool As Boolean = False
+    Dim saved As Boolean = False
     ''' <summary>
     ''' The settings path is built from the executable's folder, not the current working directory,
     ''' and the file object is created with each form instance.

@@ -32,7 +32,7 @@ Public Class FrmReceiveSearch
 
         ' The search box is empty on load, so the starts-with pattern is just '%' and every
         ' matching document is listed.
-        ShowCust11(receiptmode)
+        ShowReceipts(receiptmode)
         ' This only moves the POST column on screen. Code still reads it as Cells(8).
         datag6.Columns(8).DisplayIndex = 3
     End Sub
@@ -44,12 +44,12 @@ Public Class FrmReceiveSearch
     Private Sub FrmReceiveSearch_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Close()
     End Sub
-    Sub ShowCust11(ByVal receiptmode As String)
+    Sub ShowReceipts(ByVal receiptmode As String)
         Dim rid As Integer = 1
         Dim dt1 As DataTable
         Dim i As Integer
-        Dim Str11 As String
-        Dim Str21 As String = ""
+        Dim sql As String
+        Dim condition As String = ""
         ' Single quotes are doubled so typed text stays inside the quoted LIKE pattern.
         Dim searchText As String = TxtSearch11.Text.Replace("'", "''")
         Try
@@ -62,37 +62,37 @@ Public Class FrmReceiveSearch
                     Select Case CboCondi11.SelectedIndex
                         Case 0
                             ' Starts With on "R01" gives 'R01%'. Contains With gives '%R01%'.
-                            Str21 &= "HEAD_PASTE.BILLID  Like '" & searchText & "%'"
+                            condition &= "HEAD_PASTE.BILLID  Like '" & searchText & "%'"
                         Case 1
-                            Str21 &= "HEAD_PASTE.BILLID  Like '%" & searchText & "%'"
+                            condition &= "HEAD_PASTE.BILLID  Like '%" & searchText & "%'"
                     End Select
                 Case 1
                     Select Case CboCondi11.SelectedIndex
                         Case 0
-                            Str21 &= "HEAD_PASTE.TAXID  Like '" & searchText & "%'"
+                            condition &= "HEAD_PASTE.TAXID  Like '" & searchText & "%'"
                         Case 1
-                            Str21 &= "HEAD_PASTE.TAXID  Like '%" & searchText & "%'"
+                            condition &= "HEAD_PASTE.TAXID  Like '%" & searchText & "%'"
                     End Select
                 Case 2
                     Select Case CboCondi11.SelectedIndex
                         Case 0
-                            Str21 &= "HEAD_PASTE.ARID  Like '" & searchText & "%'"
+                            condition &= "HEAD_PASTE.ARID  Like '" & searchText & "%'"
                         Case 1
-                            Str21 &= "HEAD_PASTE.ARID  Like '%" & searchText & "%'"
+                            condition &= "HEAD_PASTE.ARID  Like '%" & searchText & "%'"
                     End Select
                 Case 3
                     Select Case CboCondi11.SelectedIndex
                         Case 0
-                            Str21 &= " HEAD_PASTE.ADDNAME  Like '" & searchText & "%'"
+                            condition &= " HEAD_PASTE.ADDNAME  Like '" & searchText & "%'"
                         Case 1
-                            Str21 &= " HEAD_PASTE.ADDNAME  Like '%" & searchText & "%'"
+                            condition &= " HEAD_PASTE.ADDNAME  Like '%" & searchText & "%'"
                     End Select
                 Case 4
                     Select Case CboCondi11.SelectedIndex
                         Case 0
-                            Str21 &= " HEAD_PASTE .ADDDETAIL  Like '" & searchText & "%'"
+                            condition &= " HEAD_PASTE .ADDDETAIL  Like '" & searchText & "%'"
                         Case 1
-                            Str21 &= " HEAD_PASTE .ADDDETAIL  Like '%" & searchText & "%'"
+                            condition &= " HEAD_PASTE .ADDDETAIL  Like '%" & searchText & "%'"
                     End Select
             End Select
 
@@ -101,62 +101,62 @@ Public Class FrmReceiveSearch
                 If receiptmode = "ALL" Then
                     ' In ALL mode each header can appear twice: once by BILLID tagged RECEIPT and
                     ' once by TAXID tagged TAX. BID fills both number columns.
-                    Str11 = " SELECT     tmp1.BID AS BILLID,tmp1.BID AS TAXID, HEAD_PASTE.ID, HEAD_PASTE.ARID,HEAD_PASTE.GROUPNAME, " _
+                    sql = " SELECT     tmp1.BID AS BILLID,tmp1.BID AS TAXID, HEAD_PASTE.ID, HEAD_PASTE.ARID,HEAD_PASTE.GROUPNAME, " _
                         & "HEAD_PASTE.ADDNAME, HEAD_PASTE.ADDDETAIL,TMP1.TT, isnull(HEAD_PASTE .VPOST,0)as VPOST  "
                 Else
-                    Str11 = " SELECT  HEAD_PASTE.BILLID,HEAD_PASTE.TAXID,HEAD_PASTE.ID,HEAD_PASTE.ARID,HEAD_PASTE.GROUPNAME," _
+                    sql = " SELECT  HEAD_PASTE.BILLID,HEAD_PASTE.TAXID,HEAD_PASTE.ID,HEAD_PASTE.ARID,HEAD_PASTE.GROUPNAME," _
                         & "HEAD_PASTE.ADDNAME as ADDNAME ,DETAIL_PASTE.CUSNAME as ADDDETAIL,isnull(HEAD_PASTE .VPOST,0)as VPOST "
                 End If
 
-                Str11 &= "   FROM         HEAD_PASTE LEFT JOIN "
-                Str11 &= "   DETAIL_PASTE ON HEAD_PASTE.ID = DETAIL_PASTE.ID "
+                sql &= "   FROM         HEAD_PASTE LEFT JOIN "
+                sql &= "   DETAIL_PASTE ON HEAD_PASTE.ID = DETAIL_PASTE.ID "
                 If receiptmode = "VAT" Then
-                    Str11 &= " AND HEAD_PASTE.TAXID = DETAIL_PASTE.TAXID "
+                    sql &= " AND HEAD_PASTE.TAXID = DETAIL_PASTE.TAXID "
                 Else
                     If receiptmode = "ALL" Then
-                        Str11 &= " inner join (select BILLID as BID,'RECEIPT' as TT from HEAD_PASTE UNION all select TAXID as BID,'TAX' as TT from HEAD_PASTE )as TMP1 on tmp1.BID = HEAD_PASTE.BILLID or tmp1.BID =HEAD_PASTE .TAXID "
+                        sql &= " inner join (select BILLID as BID,'RECEIPT' as TT from HEAD_PASTE UNION all select TAXID as BID,'TAX' as TT from HEAD_PASTE )as TMP1 on tmp1.BID = HEAD_PASTE.BILLID or tmp1.BID =HEAD_PASTE .TAXID "
                     Else
-                        Str11 &= " AND HEAD_PASTE.BILLID = DETAIL_PASTE.BILLID "
+                        sql &= " AND HEAD_PASTE.BILLID = DETAIL_PASTE.BILLID "
                     End If
 
                 End If
-                Str11 &= "   WHERE " & Str21
+                sql &= "   WHERE " & condition
                 If Where <> "" Then
-                    Str11 &= Where
+                    sql &= Where
                 End If
                 If receiptmode = "VAT" Then
-                    Str11 &= " and HEAD_PASTE.TAXID <>''"
+                    sql &= " and HEAD_PASTE.TAXID <>''"
                 Else
                     If receiptmode = "ALL" Then
-                        Str11 &= " and tmp1.BID<>''"
+                        sql &= " and tmp1.BID<>''"
                     Else
-                        Str11 &= " and HEAD_PASTE.BILLID<>''"
+                        sql &= " and HEAD_PASTE.BILLID<>''"
 
                     End If
 
                 End If
                 ' A null TTYPE counts as 0. Only rows whose type matches ReceiptCustomer (1 when
                 ' True, else 0) are listed.
-                Str11 &= " and isnull(HEAD_PASTE.TTYPE,0)='" & IIf(ReceiptCustomer = True, 1, 0) & "'"
+                sql &= " and isnull(HEAD_PASTE.TTYPE,0)='" & IIf(ReceiptCustomer = True, 1, 0) & "'"
                 ' Grouping removes the repeats caused by one header joining several DETAIL_PASTE
                 ' lines. ALL mode adds tmp1.BID and TT to the grouping so the receipt row and the
                 ' tax row stay separate.
-                Str11 &= " group by HEAD_PASTE.BILLID, HEAD_PASTE.TAXID, HEAD_PASTE.ID, HEAD_PASTE.ARID, HEAD_PASTE.GROUPNAME, " _
+                sql &= " group by HEAD_PASTE.BILLID, HEAD_PASTE.TAXID, HEAD_PASTE.ID, HEAD_PASTE.ARID, HEAD_PASTE.GROUPNAME, " _
                 & "HEAD_PASTE.ADDNAME,DETAIL_PASTE.CUSNAME,HEAD_PASTE.VPOST,HEAD_PASTE.ADDDETAIL "
                 If receiptmode = "VAT" Then
-                    Str11 &= " ORDER BY HEAD_PASTE.TAXID"
+                    sql &= " ORDER BY HEAD_PASTE.TAXID"
                 Else
                     If receiptmode = "ALL" Then
-                        Str11 &= " ,tmp1.BID,TMP1.TT  ORDER BY BILLID "
+                        sql &= " ,tmp1.BID,TMP1.TT  ORDER BY BILLID "
                     Else
-                        Str11 &= "   ORDER BY HEAD_PASTE.BILLID"
+                        sql &= "   ORDER BY HEAD_PASTE.BILLID"
 
                     End If
 
 
                 End If
 
-                dt1 = New BaseODBCIO(Str11, CN).options.QueryDT
+                dt1 = New BaseODBCIO(sql, CN).options.QueryDT
                 If dt1.Rows.Count > 0 Then
 
                     For i = 0 To dt1.Rows.Count - 1
@@ -209,13 +209,13 @@ Public Class FrmReceiveSearch
     End Sub
 
     Private Sub btnsearch11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsearch11.Click
-        ShowCust11(receiptmode)
+        ShowReceipts(receiptmode)
     End Sub
 
     Private Sub TxtSearch11_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtSearch11.TextChanged
         ' Auto Search starts checked, so every keystroke runs a new query.
         If chkAuto11.Checked = True Then
-            ShowCust11(receiptmode)
+            ShowReceipts(receiptmode)
         End If
     End Sub
 
