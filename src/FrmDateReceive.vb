@@ -63,7 +63,7 @@ Public Class FrmDateReceive
         Catch ex As Exception
             ' The log file name is year, month and day, with two digits each for month and day:
             ' month 1 day 12 ends in "0112" and month 11 day 2 in "1102".
-            wr.writefile(Application.StartupPath.ToString + "\\", "log" + (Date.Today.Year).ToString + (Date.Today.Month).ToString("00") + (Date.Today.Day).ToString("00") + ".txt", _
+            wr.writefile(Application.StartupPath + "\\", "log" + (Date.Today.Year).ToString + (Date.Today.Month).ToString("00") + (Date.Today.Day).ToString("00") + ".txt", _
           (Date.Now.ToString) + "btnf_Click " + ex.Source + ":" + ex.Message)
         End Try
     End Sub
@@ -225,7 +225,7 @@ Public Class FrmDateReceive
             End If
            
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString + "\\", "log" + (Date.Today.Year).ToString + (Date.Today.Month).ToString("00") + (Date.Today.Day).ToString("00") + ".txt", _
+            wr.writefile(Application.StartupPath + "\\", "log" + (Date.Today.Year).ToString + (Date.Today.Month).ToString("00") + (Date.Today.Day).ToString("00") + ".txt", _
            (Date.Now.ToString) + "BtnPrint " + ex.Source + ":" + ex.Message)
         End Try
     End Sub
@@ -462,7 +462,7 @@ Public Class FrmDateReceive
                 End With
             Next
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString + "\\", "log" + (Date.Today.Year).ToString + (Date.Today.Month).ToString("00") + (Date.Today.Day).ToString("00") + ".txt", _
+            wr.writefile(Application.StartupPath + "\\", "log" + (Date.Today.Year).ToString + (Date.Today.Month).ToString("00") + (Date.Today.Day).ToString("00") + ".txt", _
           (Date.Now.ToString) + "Refreshnew " + ex.Source + ":" + ex.Message)
         End Try
     End Sub
@@ -572,7 +572,7 @@ Public Class FrmDateReceive
                 End If
             End If
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString + "\\", "log" + (Date.Today.Year).ToString + (Date.Today.Month).ToString("00") + (Date.Today.Day).ToString("00") + ".txt", _
+            wr.writefile(Application.StartupPath + "\\", "log" + (Date.Today.Year).ToString + (Date.Today.Month).ToString("00") + (Date.Today.Day).ToString("00") + ".txt", _
           (Date.Now.ToString) + "btnsave1 " + ex.Source + ":" + ex.Message)
         End Try
     End Sub

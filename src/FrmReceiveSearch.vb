@@ -202,7 +202,7 @@ Public Class FrmReceiveSearch
         Catch ex As Exception
             ' Errors are only written to a daily log in the startup folder. Month and day take two
             ' digits each in the file name.
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & "FROM8 " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & "FROM8 " & ex.Source & ":" & ex.Message)
         End Try
         Cursor.Current = Cursors.Default
 

@@ -200,7 +200,7 @@ Public Class FrmReverseReceive
             End If
         Catch ex As Exception
             ' The log file name uses the year, then month and day two digits each.
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
         End Try
 
 
@@ -407,7 +407,7 @@ Public Class FrmReverseReceive
             End If
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & "BtnFind " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & "BtnFind " & ex.Source & ":" & ex.Message)
         End Try
     End Sub
     ''' <summary>
