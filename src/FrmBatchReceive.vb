@@ -64,8 +64,8 @@ Public Class FrmBatchReceive
 
 
             ExecuteWithParams(CN, str, args.ToArray())
-            Dim coldn As Integer = GV_show.FirstDisplayedScrollingRowIndex
-            Dim rown As Integer = GV_show.CurrentCell.RowIndex
+            Dim firstShownRow As Integer = GV_show.FirstDisplayedScrollingRowIndex
+            Dim currentRow As Integer = GV_show.CurrentCell.RowIndex
 
             If CheckBill(txtpaste.Text.Trim) = True Then
                 GetData(book, IIf(billno.Trim = "", booktax, billno))
@@ -75,9 +75,9 @@ Public Class FrmBatchReceive
             ' The scroll position and row are restored only while posted rows are shown. When they
             ' are hidden, the posted row drops out and the saved indexes would point at other
             ' rows.
-            If GV_show.Rows.Count >= coldn And Ch_post.Checked = True Then
-                GV_show.FirstDisplayedScrollingRowIndex = coldn
-                GV_show.CurrentCell = GV_show.Rows(rown).Cells(1)
+            If GV_show.Rows.Count >= firstShownRow And Ch_post.Checked = True Then
+                GV_show.FirstDisplayedScrollingRowIndex = firstShownRow
+                GV_show.CurrentCell = GV_show.Rows(currentRow).Cells(1)
 
 
             End If
@@ -103,8 +103,8 @@ Public Class FrmBatchReceive
     End Sub
 
     Private Sub FrmBatchReceive_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        If CN.State = 1 Then CN.Close()
-        If CC.State = 1 Then CC.Close()
+        If CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Close()
+        If CC.State = ADODB.ObjectStateEnum.adStateOpen Then CC.Close()
     End Sub
 
 
@@ -244,7 +244,7 @@ Public Class FrmBatchReceive
     End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtNew.Click
+    Private Sub BtNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtNew.Click
 
         Dim rc As New FrmReceiptBill
         ' The shared bill values are cleared so the dialog starts on a new batch. The reload
@@ -259,7 +259,7 @@ Public Class FrmBatchReceive
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtOpen.Click
+    Private Sub BtOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtOpen.Click
         Dim rc As New FrmReceiptBill
 
         rc.txtbill.Text = GV_show.Rows(GV_show.CurrentCell.RowIndex).Cells(2).Value
@@ -306,7 +306,7 @@ Public Class FrmBatchReceive
         If e.RowIndex = -1 Then
 
         Else
-            Button2_Click(Nothing, Nothing)
+            BtOpen_Click(Nothing, Nothing)
         End If
     End Sub
 

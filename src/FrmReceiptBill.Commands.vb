@@ -18,17 +18,17 @@ Partial Public Class FrmReceiptBill
             End If
 
             ' A bill with status 1 is already saved and is printed as it stands; any other status
-            ' is saved first, and printing depends on that save setting bool.
+            ' is saved first, and printing depends on that save setting saved to True.
             If BillStatus = 1 Then
-                bool = True
+                saved = True
             ElseIf Not BillStatus = 1 Then
                 SaveReceipt()
 
             End If
 
-            If bool = True Then
+            If saved = True Then
 
-                If Printsplit = False And bool = True Then
+                If Printsplit = False And saved = True Then
                     Group_Header.Visible = False
                 End If
 
@@ -89,7 +89,7 @@ Partial Public Class FrmReceiptBill
         Catch ex As Exception
             ' Month and day take two digits each, so month 3, day 5 gives a file name ending
             ' "0305.txt".
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "Print(6) " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "Print(6) " & ex.Source & ":" & ex.Message)
             MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -98,14 +98,14 @@ Partial Public Class FrmReceiptBill
 
     Sub GetDataLIST()
 
-        If Not CN.State = 1 Then CN.Open(SITDAT)
+        If Not CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Open(SITDAT)
 
         ' The box may hold either a receipt or a tax number, so both columns are searched.
         Dim SQL As String = "select * from HEAD_PASTE where BILLID ='" & txtpaste.Text.Trim.Replace("'", "''") & "' or TAXID ='" & txtpaste.Text.Trim.Replace("'", "''") & "'"
         Dim dt As DataTable = New BaseODBCIO(SQL, CN).options.QueryDT
-        Dim dtiFOmat As New System.Globalization.DateTimeFormatInfo
-        dtiFOmat.ShortDatePattern = "yyyyMMdd"
-        ci.DateTimeFormat = dtiFOmat
+        Dim dateFormat As New System.Globalization.DateTimeFormatInfo
+        dateFormat.ShortDatePattern = "yyyyMMdd"
+        ci.DateTimeFormat = dateFormat
         ' With no matching header, or a date that does not parse, the picker keeps its current
         ' value.
         Try
@@ -218,7 +218,6 @@ Partial Public Class FrmReceiptBill
                         MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
 
 
-                    Dim dgv As BaseGridview = datag5
                     ' Details go first: the header updates below test which numbers still appear
                     ' in DETAIL_PASTE.
                     Dim SQL As String = " delete from DETAIL_PASTE  "
@@ -239,7 +238,6 @@ Partial Public Class FrmReceiptBill
                     SQL = SQL & " update HEAD_PASTE set BILLID ='' where ID in( select id from HEAD_PASTE where BILLID not in (select BILLID from DETAIL_PASTE ));" & System.Environment.NewLine
                     SQL = SQL & " update HEAD_PASTE set TAXID ='' where ID in( select id from HEAD_PASTE where TAXID not in (select TAXID from DETAIL_PASTE ));" & System.Environment.NewLine
                     CN.Execute(SQL)
-                    dgv = Nothing
                     txtpaste.Text = "*** NEW ***"
                     datag5.Rows.Clear()
                     chk5.Checked = False
@@ -250,7 +248,7 @@ Partial Public Class FrmReceiptBill
             GetDataLIST()
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "del(6) " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "del(6) " & ex.Source & ":" & ex.Message)
             MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -305,8 +303,8 @@ Partial Public Class FrmReceiptBill
 
         Dim chk As Boolean = False
         Dim SQL As String
-        Dim arto As Boolean = False
-        Dim arvat As Boolean = False
+        Dim newReceiptNo As Boolean = False
+        Dim newTaxNo As Boolean = False
         With datag5
             For i As Integer = 0 To .Rows.Count - 1
                 ' One ticked row in column 8 is enough to count as a selection.
@@ -320,7 +318,7 @@ Partial Public Class FrmReceiptBill
             ' An empty grid passes this check, and with Printsplit on no ticked row is required at
             ' all.
             If datag5.RowCount > 0 And chk = False Then
-                bool = False
+                saved = False
                 MessageBox.Show("คุณยังไม่ได้เลือกรายการที่จะทำค่ะ", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
@@ -336,13 +334,13 @@ Partial Public Class FrmReceiptBill
                 SQL = "select BILLID as BID from HEAD_PASTE where (BILLID='" & receiptbill() & "') or (TAXID='" & receiptbill() & "')"
                 dt = New BaseODBCIO(SQL, CN).options.QueryDT
                 If dt.Rows.Count > 0 Then
-                    bool = False
+                    saved = False
                     MessageBox.Show("ไม่สามารถทำรายการได้เนื่องจาก," & Environment.NewLine & _
                                     "เลขที่ใบเสร็จรับเงิน " & dt.Rows(0)(0).ToString.Trim & "  ซ้ำ", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
                     txtpaste.Text = receiptbill()
-                    arto = True
+                    newReceiptNo = True
                 End If
             End If
 
@@ -350,13 +348,13 @@ Partial Public Class FrmReceiptBill
                 SQL = "select TAXID as BID from HEAD_PASTE where (BILLID='" & receiptbillVat() & "') or (TAXID='" & receiptbillVat() & "')"
                 dt = New BaseODBCIO(SQL, CN).options.QueryDT
                 If dt.Rows.Count > 0 Then
-                    bool = False
+                    saved = False
                     MessageBox.Show("ไม่สามารถทำรายการได้เนื่องจาก," & Environment.NewLine & _
                                     "เลขที่ใบเสร็จรับเงิน " & dt.Rows(0)(0).ToString.Trim & "  ซ้ำ", "เตือน", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
                     txtpaste.Text = receiptbillVat()
-                    arvat = True
+                    newTaxNo = True
                 End If
             End If
 
@@ -367,11 +365,11 @@ Partial Public Class FrmReceiptBill
             txtpaste.Text = "*** NEW ***"
         End If
 
-        ' bool is reset to False here, and every early exit above also leaves it False, so callers
+        ' saved is reset to False here, and every early exit above also leaves it False, so callers
         ' print only if it ends True after SaveHistory1.
-        bool = False
+        saved = False
 
-        SaveHistory1(arto, arvat)
+        SaveHistory1(newReceiptNo, newTaxNo)
 
     End Sub
 
@@ -389,9 +387,9 @@ Partial Public Class FrmReceiptBill
 
             SaveReceipt()
 
-            If bool = True Then
+            If saved = True Then
 
-                If Printsplit = False And bool = True Then
+                If Printsplit = False And saved = True Then
                     Group_Header.Visible = False
                 End If
 
@@ -438,7 +436,7 @@ Partial Public Class FrmReceiptBill
             tx_RunTax.Text = receiptbillVat()
             chk5.Checked = False
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "Save(6) " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "Save(6) " & ex.Source & ":" & ex.Message)
             MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -446,11 +444,11 @@ Partial Public Class FrmReceiptBill
     ''' <summary>
     ''' State 1 means the connection is already open, so each one is opened only when needed.
     ''' </summary>
-    Private Sub Form6_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmReceiptBill_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        If Not CN.State = 1 Then CN.Open(SITDAT)
-        If Not CC.State = 1 Then CC.Open(PGCON)
-        If Not C0.State = 1 Then C0.Open(PGCON)
+        If Not CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Open(SITDAT)
+        If Not CC.State = ADODB.ObjectStateEnum.adStateOpen Then CC.Open(PGCON)
+        If Not C0.State = ADODB.ObjectStateEnum.adStateOpen Then C0.Open(PGCON)
         Dim SQL As String = "Select * from CONFIG_COMMENT"
         Dim dt As DataTable = New BaseODBCIO(SQL, CN).options.QueryDT
         ' With no CONFIG_COMMENT row only the comment headers are skipped.
@@ -505,9 +503,9 @@ Partial Public Class FrmReceiptBill
     End Sub
 
     Private Sub FrmReceiptBill_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        If CN.State = 1 Then CN.Close()
-        If CC.State = 1 Then CC.Close()
-        If C0.State = 1 Then C0.Close()
+        If CN.State = ADODB.ObjectStateEnum.adStateOpen Then CN.Close()
+        If CC.State = ADODB.ObjectStateEnum.adStateOpen Then CC.Close()
+        If C0.State = ADODB.ObjectStateEnum.adStateOpen Then C0.Close()
     End Sub
 
     Private Sub SplitContainer1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SplitContainer1.MouseDoubleClick
