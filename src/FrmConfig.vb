@@ -150,7 +150,7 @@ Public Class FrmConfig
             cnnexecute.Close()
         Catch ex As Exception
             ' Month and day are appended with two digits each.
-            wr.writefile(Application.StartupPath.ToString() & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString() & "from11 " & ex.Source + ":" + ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString() & "from11 " & ex.Source + ":" + ex.Message)
         End Try
     End Sub
     Private Sub close1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles close1.Click
@@ -179,7 +179,7 @@ Public Class FrmConfig
             GV_BASE.Refresh()
             MessageBox.Show("Save Sucess!", "Info", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString() & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString() & "from11(Save) " & ex.Source + ":" + ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString() & "from11(Save) " & ex.Source + ":" + ex.Message)
             MessageBox.Show("Save Fail!" & Environment.NewLine & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub

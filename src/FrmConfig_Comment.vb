@@ -54,7 +54,7 @@ Public Class FrmConfig_Comment
 
         Catch ex As Exception
             ' One log file per day, named from year, month and day, month and day two digits each.
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & DateTime.Today.Year & DateTime.Today.Month.ToString("00") & DateTime.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & " " & "Load_Config_Comment " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & DateTime.Today.Year & DateTime.Today.Month.ToString("00") & DateTime.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & " " & "Load_Config_Comment " & ex.Source & ":" & ex.Message)
         End Try
 
         CC.Close()
@@ -137,7 +137,7 @@ Public Class FrmConfig_Comment
 
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & DateTime.Today.Year & DateTime.Today.Month.ToString("00") & DateTime.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & " " & "Save_Config_Comment " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & DateTime.Today.Year & DateTime.Today.Month.ToString("00") & DateTime.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & " " & "Save_Config_Comment " & ex.Source & ":" & ex.Message)
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -155,7 +155,7 @@ Public Class FrmConfig_Comment
 
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & DateTime.Today.Year & DateTime.Today.Month.ToString("00") & DateTime.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & " " & "Update_Config_Comment " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & DateTime.Today.Year & DateTime.Today.Month.ToString("00") & DateTime.Today.Day.ToString("00") & ".txt", DateTime.Now.ToString & " " & "Update_Config_Comment " & ex.Source & ":" & ex.Message)
         End Try
     End Sub
 End Class

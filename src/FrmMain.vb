@@ -65,7 +65,7 @@ Public Class FrmMain
             ' The log file name is "log" plus the year, month and day, month and day two digits
             ' each, so month 3 and day 5 add "0305" after the year. Any failure ends here and is not rethrown, so
             ' FrmMain_Load carries on with the next table step.
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE TEMP_HEAD_AR " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE TEMP_HEAD_AR " & ex.Source & ":" & ex.Message)
         End Try
 
     End Sub
@@ -110,7 +110,7 @@ Public Class FrmMain
             End Try
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE TEMP_HEAD_AR " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE TEMP_HEAD_AR " & ex.Source & ":" & ex.Message)
         End Try
 
     End Sub
@@ -144,7 +144,7 @@ Public Class FrmMain
             End Try
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE DETAIL_PASTE " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE DETAIL_PASTE " & ex.Source & ":" & ex.Message)
         End Try
 
     End Sub
@@ -192,7 +192,7 @@ Public Class FrmMain
             End Try
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE TEMP_DETAIL_AR " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE TEMP_DETAIL_AR " & ex.Source & ":" & ex.Message)
         End Try
 
     End Sub
@@ -245,7 +245,7 @@ Public Class FrmMain
             End Try
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE HEAD_PASTE " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE HEAD_PASTE " & ex.Source & ":" & ex.Message)
         End Try
 
     End Sub
@@ -293,7 +293,7 @@ Public Class FrmMain
             End Try
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE DETAIL_PASTE " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "TABLE DETAIL_PASTE " & ex.Source & ":" & ex.Message)
         End Try
 
     End Sub
@@ -491,7 +491,7 @@ Public Class FrmMain
 
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "FROM1 " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "FROM1 " & ex.Source & ":" & ex.Message)
         End Try
 
 

@@ -144,7 +144,7 @@ Partial Public Class FrmPasteBill
             ' Errors are written to a daily log and shown to the user. Month and
             ' day take two digits each, so month 1 day 12 gives "...0112". In
             ' VB "\\" is two backslash characters, not an escape.
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "BtnPrint " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "BtnPrint " & ex.Source & ":" & ex.Message)
             MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
 
@@ -266,7 +266,7 @@ Partial Public Class FrmPasteBill
             End If
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & " From3(Del) " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & " From3(Del) " & ex.Source & ":" & ex.Message)
             MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
@@ -384,7 +384,7 @@ Partial Public Class FrmPasteBill
 
         Catch ex As Exception
 
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnsave1 " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnsave1 " & ex.Source & ":" & ex.Message)
             MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
@@ -460,7 +460,7 @@ Partial Public Class FrmPasteBill
                 BillStatus = oldStatus
             End If
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
 
         End Try
     End Sub

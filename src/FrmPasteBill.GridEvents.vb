@@ -170,7 +170,7 @@ Partial Public Class FrmPasteBill
             Ck1.Rows.Clear()
             If CbmCus.Items.Count > 0 Then getdata()
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString() & "BtnGo " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString() & "BtnGo " & ex.Source & ":" & ex.Message)
         End Try
     End Sub
     Private Sub Ch_showAll_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Ch_showAll.Validated
@@ -253,7 +253,7 @@ Partial Public Class FrmPasteBill
 
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString() & "btnf_Click " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString() & "btnf_Click " & ex.Source & ":" & ex.Message)
         End Try
     End Sub
 

@@ -217,7 +217,7 @@ Partial Public Class FrmPasteBill
         Catch ex As Exception
             ' The log file name is the year followed by the month and day, two digits each, so
             ' month 3, day 5 ends in 0305.txt.
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "BtnFind " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "BtnFind " & ex.Source & ":" & ex.Message)
         End Try
     End Sub
 
@@ -372,7 +372,7 @@ Partial Public Class FrmPasteBill
             Call getdata1()
 
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
         End Try
     End Sub
     Private Sub btngo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btngo.Click
@@ -383,7 +383,7 @@ Partial Public Class FrmPasteBill
                 Call getdata()
             End If
         Catch ex As Exception
-            wr.writefile(Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "BtnGo " & ex.Source & ":" & ex.Message)
+            wr.writefile(Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "BtnGo " & ex.Source & ":" & ex.Message)
         End Try
 
 

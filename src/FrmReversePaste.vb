@@ -104,7 +104,7 @@ Public Class FrmReversePaste
             Catch ex As Exception
                 ' The log file name joins year, two-digit month and two-digit day, so each date
                 ' has its own file.
-                wr.writefile(System.Windows.Forms.Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
+                wr.writefile(System.Windows.Forms.Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
             End Try
         Else
             ' On no match only the bill number is cleared, and the customer code is kept.
@@ -152,7 +152,7 @@ Public Class FrmReversePaste
                 Call CheckStatusBill()
             End If
         Catch ex As Exception
-            wr.writefile(System.Windows.Forms.Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
+            wr.writefile(System.Windows.Forms.Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
         End Try
     End Sub
 
@@ -370,7 +370,7 @@ Public Class FrmReversePaste
                 End With
             End If
         Catch ex As Exception
-            wr.writefile(System.Windows.Forms.Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "BtnFind " & ex.Source & ":" & ex.Message)
+            wr.writefile(System.Windows.Forms.Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "BtnFind " & ex.Source & ":" & ex.Message)
         End Try
     End Sub
 
@@ -408,7 +408,7 @@ Public Class FrmReversePaste
                 getdata1()
                 Call CheckStatusBill()
             Catch ex As Exception
-                wr.writefile(System.Windows.Forms.Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
+                wr.writefile(System.Windows.Forms.Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnf_Click " & ex.Source & ":" & ex.Message)
             End Try
         Else
             ' On no match all three inputs are cleared, unlike the bill-number lookup.
@@ -535,7 +535,7 @@ Public Class FrmReversePaste
                         CN.Execute(strsql)
                     End If
                 Catch ex As Exception
-                    wr.writefile(System.Windows.Forms.Application.StartupPath.ToString & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnsave1_Click " & ex.Source & ":" & ex.Message)
+                    wr.writefile(System.Windows.Forms.Application.StartupPath & "\\", "log" & Date.Today.Year & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00") & ".txt", Date.Now.ToString & "btnsave1_Click " & ex.Source & ":" & ex.Message)
                     MessageBox.Show(ex.Message, "Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
